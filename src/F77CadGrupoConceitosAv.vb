@@ -1,0 +1,300 @@
+Imports VBLibrary
+
+Partial Friend Class F77CadGrupoConceitosAv
+    Inherits VB6Form
+
+    Private oCadGrupoConceitoAv As New o77CadGrupoConceitoAv
+    Private oGrupoConceitoAv As New o77GrupoConceitoAv
+
+    Public Event Selecao(ByVal pCodGrupoConc As o77GrupoConceitoAv)
+    Private sUsrPrivInd As String = ""
+    Private fLoading As Boolean
+    Private fInclusao As Boolean
+    Private fModoExibe As Boolean
+    Private sCodGrupo As String = ""
+    Private sGrupoDesc As String = ""
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+        'This call is required by the Windows Form Designer.
+        InitializeComponents()
+        ' The toolbar click handler is attached here, not with Handles.
+        AddHandler CRTBAR1.Clicado, AddressOf CRTBAR1_Clicado
+    End Sub
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub InitializeComponents()
+        MyBase.ObjectIsInitializing = True
+        InitializeComponent()
+        MyBase.ObjectIsInitializing = False
+    End Sub
+
+    Private Sub chkDesativado_Click() Handles chkDesativado.Click
+        If Not fLoading Then
+            Call CRTBAR1.CR_SetBarra("220112000")
+        End If
+    End Sub
+
+    Private Sub cmdConceitos_Click() Handles cmdConceitos.Click
+        Dim frm As New f77CadConceitoAv()
+        VB6Methods.Load6(frm)
+        frm.Exibe(False, sCodGrupo, sGrupoDesc)
+    End Sub
+
+    Private Sub Form_Load() Handles MyBase.Load
+        setaHelpContextID(Me)
+        Icon = FMDI.Icon
+
+        With SSTab1
+            .Tab = 0
+            .set_TabCaption(1, "...")
+            .set_TabEnabled(1, False)
+        End With
+
+        sUsrPrivInd = D_Priv.CONCEITOAV
+
+        With oCadGrupoConceitoAv
+            .BDClasse = HSIS.BDClasse
+            .BDConexao = HSIS.BDConexao
+        End With
+
+        With oAudit
+            .CR_iClasseBD = HSIS.BDClasse
+            .CR_iConexao = HSIS.BDConexao
+        End With
+    End Sub
+
+    Private Sub Form_Unload(ByRef Cancel As Short) Handles MyBase.Unload
+        On Error Resume Next
+
+        ' The caller receives whatever group was last loaded. Errors are ignored here so a failing
+        ' handler cannot stop the form from closing.
+        RaiseEvent Selecao(oGrupoConceitoAv)
+
+        VB6Methods.Unload6(Me)
+    End Sub
+
+    Private Sub grGrid_Click() Handles grGrid.Click
+        With grGrid
+            .Col = 0
+            If .Text = "" Then
+                sCodGrupo = ""
+                sGrupoDesc = ""
+                cmdConceitos.Enabled = False
+                Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+            Else
+                sCodGrupo = Trim(.Text)
+                ' This must be set before sCarregaObjeto, which loads by the text in txtCodGrupo.
+                txtCodGrupo.Text = (sCodGrupo & vbNullString)
+                .Col = 1
+                sGrupoDesc = Trim(.Text)
+                ' Returns to column 0 so later reads of Text give the code.
+                .Col = 0
+                cmdConceitos.Enabled = True
+                Call sCarregaObjeto()
+                Call CRTBAR1.CR_SetBarra("211211000")
+                ' Extends the selection to the last column so the whole row is highlighted.
+                .ColSel = .Cols - 1
+            End If
+        End With
+
+    End Sub
+
+    Private Sub grGrid_DblClick() Handles grGrid.DblClick
+        With grGrid
+            .Col = 0
+
+            If .Text = "" Then
+                sCodGrupo = ""
+                sGrupoDesc = ""
+                Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+            Else
+                sCodGrupo = Trim(.Text)
+                txtCodGrupo.Text = sCodGrupo
+                .Col = 1
+                sGrupoDesc = Trim(.Text)
+                .Col = 0
+                Call sCarregaObjeto()
+                Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBAltera)
+                .ColSel = .Cols - 1
+            End If
+        End With
+    End Sub
+
+    Private Sub SSTab1_Click(ByRef PreviousTab As Short) Handles SSTab1.Click
+        ' Leaving the edit tab cancels the pending edit.
+        If PreviousTab = 1 Then
+            CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+        End If
+    End Sub
+
+    Private Sub txtDescricao_Change() Handles txtDescricao.Change
+        If Not fLoading Then
+            Call CRTBAR1.CR_SetBarra("220112000")
+        End If
+    End Sub
+
+    Public Sub Exibe(ByVal ModoSelecao As Boolean, ByVal pCodigo As String)
+
+        With CRTBAR1
+            .CR_MostraTitulo(HSIS.MostraTituloTBar)
+            .CR_ModeloNovo = True
+            .CR_PermiteSelecao = ModoSelecao
+            Call .CR_SetBarra("122222000")
+        End With
+
+        fModoExibe = ModoSelecao
+        sCodGrupo = pCodigo
+
+        With grGrid
+            .Cols = 3
+            .Row = 0
+            .Col = 0
+            .set_ColAlignment(0, VBLibrary.MSFlexGridLib.AlignmentSettings.flexAlignRightCenter)
+            .set_ColWidth(0, 1200)
+            .Text = "Código"
+            .Col = 1
+            .set_ColAlignment(1, VBLibrary.MSFlexGridLib.AlignmentSettings.flexAlignLeftBottom)
+            .set_ColWidth(1, 4350)
+            .Text = "Descrição"
+            .Col = 2
+            .set_ColAlignment(2, VBLibrary.MSFlexGridLib.AlignmentSettings.flexAlignLeftBottom)
+            ' The last column takes the width left after the first two, less 350.
+            .set_ColWidth(2, CInt(.Width - .get_ColWidth(0) - .get_ColWidth(1) - 350))
+            .Text = "Desativado"
+        End With
+
+        Call sCarregaGrade()
+        ' Shows the form modally, so Exibe returns only after the form closes.
+        Me.Show(1, Nothing)
+    End Sub
+
+    Public Sub MostraTituloTBar(ByVal Mostra As Boolean)
+        Call CRTBAR1.CR_MostraTitulo(Mostra)
+    End Sub
+
+    Private Sub sCarregaGrade()
+        Dim iRegSelect As Short
+
+        On Error GoTo TrataErro
+
+        MousePointer = VBRUN.MousePointerConstants.vbHourglass
+        ' Keeps txtDescricao_Change and chkDesativado_Click from changing the toolbar while the
+        ' code fills the fields.
+        fLoading = True
+        Dim iGRid As Short
+        With grGrid
+            .Cols = 3
+            .Rows = 1
+            ' Pre-sizes the grid to the rows that fit its height at 230 per row, so a height of
+            ' 2300 gives 10 rows. Rows with no data stay blank, which is why the click handlers
+            ' test for empty text.
+            .Rows = CInt(.Height / 230)
+        End With
+        iGRid = 0
+        grGrid.Redraw = False
+        With oCadGrupoConceitoAv
+            .Carrega("", fModoExibe)
+            If Not .GrupoConceitoAv Is Nothing Then
+                ' The loop variable is the oGrupoConceitoAv field. After a load it holds the last
+                ' listed group until sCarregaObjeto replaces it.
+                For Each oGrupoConceitoAv In .GrupoConceitoAv
+                    iGRid = iGRid + 1
+                    With grGrid
+                        ' Rows are added only once the data runs past the pre-sized rows.
+                        If iGRid > .Rows - 1 Then
+                            .Rows = iGRid + 1
+                        End If
+                        .Row = iGRid
+                        .Col = 0
+                        .Text = oGrupoConceitoAv.CodGrupo
+                        If sCodGrupo = oGrupoConceitoAv.CodGrupo Then
+                            iRegSelect = iGRid
+                        End If
+                        .Col = 1
+                        .Text = oGrupoConceitoAv.Descricao
+                        .Col = 2
+                        ' Zero shows as "Não" and any other value shows as "Sim".
+                        .Text = If(oGrupoConceitoAv.Desativado = 0, "Não", "Sim")
+
+                    End With
+                    ' Lets pending window messages run on each row while fLoading is still True.
+                    VB6Methods.DoEvents6()
+                Next
+            End If
+        End With
+        If iGRid > 0 Then
+            SSTab1.Enabled = True
+            If fModoExibe And sCodGrupo <> "" Then
+                Call sCarregaObjeto()
+                grGrid.Row = iRegSelect
+                grGrid.Col = 0
+                grGrid.ColSel = grGrid.Cols - 1
+
+                Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBAltera)
+
+                ' Cleared so the preselection runs once. Later reloads then pass False to Carrega.
+                fModoExibe = False
+            End If
+        End If
+
+ProxReg:
+        fLoading = False
+        grGrid.Redraw = True
+        MousePointer = VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+
+TrataErro:
+        Call J_sExibeMsg(Err, "sCarregaGrade")
+        Resume ProxReg
+        Resume
+    End Sub
+
+    Private Sub sCarregaObjeto()
+        On Error GoTo TrataErro
+        MousePointer = VBRUN.MousePointerConstants.vbHourglass
+        fLoading = True
+
+        With oCadGrupoConceitoAv
+            ' Loads by the code in txtCodGrupo, then reads only the first returned item.
+            .Carrega(txtCodGrupo.Text & vbNullString, False)
+
+            If Not .GrupoConceitoAv Is Nothing Then
+                oGrupoConceitoAv = .Item(1)
+                With oGrupoConceitoAv
+                    sCodGrupo = .CodGrupo
+                    txtDescricao.Text = .Descricao
+                    chkDesativado.Value = CType(.Desativado, VBRUN.CheckBoxConstants)
+                End With
+            End If
+        End With
+
+ProxReg:
+        fLoading = False
+        MousePointer = VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+TrataErro:
+        Call J_sExibeMsg(Err, "sCarregaObjeto")
+        Resume ProxReg
+    End Sub
+
+    Private Sub sLimpaTela()
+
+        On Error GoTo TrataErro
+        MousePointer = VBRUN.MousePointerConstants.vbHourglass
+        fLoading = True
+
+        txtCodGrupo.Text = ""
+        txtDescricao.Text = ""
+        chkDesativado.Value = VBRUN.CheckBoxConstants.vbUnchecked
+
+ProxReg:
+        fLoading = False
+        MousePointer = VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+TrataErro:
+        Call J_sExibeMsg(Err, "sLimpaTela")
+        Resume ProxReg
+    End Sub
+End Class

@@ -1,0 +1,417 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class f77CadItemCompet
+#Region "Windows Form Designer generated code "
+    <System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
+        MyBase.New()
+        'This call is required by the Windows Form Designer.
+        InitializeComponents()
+        AddHandler CRTBAR1.Clicado, AddressOf CRTBAR1_Clicado
+    End Sub
+    <System.Diagnostics.DebuggerNonUserCode()> Protected Overrides Sub InitializeComponents()
+        MyBase.ObjectIsInitializing = True
+        InitializeComponent()
+        MyBase.ObjectIsInitializing = False
+    End Sub
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
+        Try
+            If Disposing Then
+                If Not components Is Nothing Then
+                    components.Dispose()
+                End If
+            End If
+        Finally
+            MyBase.Dispose(Disposing)
+        End Try
+    End Sub
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+    Public WithEvents txCodCompetencia As VBLibrary.VB6TextBox
+    Public WithEvents picTitulo As VBLibrary.VB6PictureBox
+    Public WithEvents lblTitulo As VBLibrary.VB6Label
+    Public WithEvents lblSubtitulo As VBLibrary.VB6Label
+    Public WithEvents CRTBAR1 As CRToolBar80.CRTBAR
+    Public WithEvents SSTab1 As VBLibrary.VB6SSTab
+    Public WithEvents SSTab1_TabPage0 As System.Windows.Forms.TabPage
+    Public WithEvents grGrid As VBLibrary.VB6MSFlexGrid
+    Public WithEvents SSTab1_TabPage1 As System.Windows.Forms.TabPage
+    Public WithEvents txDenominacao As VBLibrary.VB6TextBox
+    Public WithEvents txCodGrupoConceitos As VBLibrary.VB6TextBox
+    Public WithEvents cmdPL As VBLibrary.VB6CommandButton
+    Public WithEvents txDescricao As VBLibrary.VB6TextBox
+    Public WithEvents txCodItem As VBLibrary.VB6TextBox
+    Public WithEvents Label4 As VBLibrary.VB6Label
+    Public WithEvents lblGrupoConceitos As VBLibrary.VB6Label
+    Public WithEvents lblGrupoConceitosTit As VBLibrary.VB6Label
+    Public WithEvents Label2 As VBLibrary.VB6Label
+    Public WithEvents Label1 As VBLibrary.VB6Label
+    Public WithEvents lblCompetencia As VBLibrary.VB6Label
+    Public WithEvents Label0 As VBLibrary.VB6Label
+    Public WithEvents chkDesativada As VBLibrary.VB6CheckBox
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(f77CadItemCompet))
+        Me.txCodCompetencia = New VBLibrary.VB6TextBox()
+        Me.picTitulo = New VBLibrary.VB6PictureBox()
+        Me.lblTitulo = New VBLibrary.VB6Label()
+        Me.lblSubtitulo = New VBLibrary.VB6Label()
+        Me.CRTBAR1 = New CRToolBar80.CRTBAR()
+        Me.SSTab1 = New VBLibrary.VB6SSTab()
+        Me.SSTab1_TabPage0 = New System.Windows.Forms.TabPage()
+        Me.grGrid = New VBLibrary.VB6MSFlexGrid()
+        Me.SSTab1_TabPage1 = New System.Windows.Forms.TabPage()
+        Me.chkDesativada = New VBLibrary.VB6CheckBox()
+        Me.txDenominacao = New VBLibrary.VB6TextBox()
+        Me.txCodGrupoConceitos = New VBLibrary.VB6TextBox()
+        Me.cmdPL = New VBLibrary.VB6CommandButton()
+        Me.txDescricao = New VBLibrary.VB6TextBox()
+        Me.txCodItem = New VBLibrary.VB6TextBox()
+        Me.Label4 = New VBLibrary.VB6Label()
+        Me.lblGrupoConceitos = New VBLibrary.VB6Label()
+        Me.lblGrupoConceitosTit = New VBLibrary.VB6Label()
+        Me.Label2 = New VBLibrary.VB6Label()
+        Me.Label1 = New VBLibrary.VB6Label()
+        Me.lblCompetencia = New VBLibrary.VB6Label()
+        Me.Label0 = New VBLibrary.VB6Label()
+        CType(Me.picTitulo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.picTitulo.SuspendLayout()
+        CType(Me.CRTBAR1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SSTab1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SSTab1.SuspendLayout()
+        Me.SSTab1_TabPage0.SuspendLayout()
+        CType(Me.grGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SSTab1_TabPage1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'txCodCompetencia
+        '
+        Me.txCodCompetencia.Enabled = False
+        Me.txCodCompetencia.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txCodCompetencia.Location = New System.Drawing.Point(76, 92)
+        Me.txCodCompetencia.MaxLength = 8
+        Me.txCodCompetencia.Name = "txCodCompetencia"
+        Me.txCodCompetencia.Size = New System.Drawing.Size(68, 20)
+        Me.txCodCompetencia.TabIndex = 13
+        Me.txCodCompetencia.TabStop = False
+        '
+        'picTitulo
+        '
+        Me.picTitulo.BackColor = System.Drawing.SystemColors.HighlightText
+        Me.picTitulo.BorderStyle = VBLibrary.VB6BorderStyleConstants.FixedSingle
+        Me.picTitulo.Controls.Add(Me.lblTitulo)
+        Me.picTitulo.Controls.Add(Me.lblSubtitulo)
+        Me.picTitulo.Dock = System.Windows.Forms.DockStyle.Top
+        Me.picTitulo.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.picTitulo.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.picTitulo.Location = New System.Drawing.Point(0, 0)
+        Me.picTitulo.Name = "picTitulo"
+        Me.picTitulo.Size = New System.Drawing.Size(438, 49)
+        Me.picTitulo.TabIndex = 4
+        '
+        'lblTitulo
+        '
+        Me.lblTitulo.AutoSize = True
+        Me.lblTitulo.BackColor = System.Drawing.SystemColors.Control
+        Me.lblTitulo.BackStyle = VBLibrary.VB6BackStyleConstants.Transparent
+        Me.lblTitulo.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblTitulo.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblTitulo.Location = New System.Drawing.Point(12, 8)
+        Me.lblTitulo.Name = "lblTitulo"
+        Me.lblTitulo.Size = New System.Drawing.Size(130, 13)
+        Me.lblTitulo.TabIndex = 6
+        Me.lblTitulo.Text = "Itens da Competência"
+        '
+        'lblSubtitulo
+        '
+        Me.lblSubtitulo.AutoSize = True
+        Me.lblSubtitulo.BackColor = System.Drawing.SystemColors.Control
+        Me.lblSubtitulo.BackStyle = VBLibrary.VB6BackStyleConstants.Transparent
+        Me.lblSubtitulo.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblSubtitulo.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblSubtitulo.Location = New System.Drawing.Point(28, 28)
+        Me.lblSubtitulo.Name = "lblSubtitulo"
+        Me.lblSubtitulo.Size = New System.Drawing.Size(241, 13)
+        Me.lblSubtitulo.TabIndex = 5
+        Me.lblSubtitulo.Text = "Cadastro de Itens avaliação de uma competência"
+        '
+        'CRTBAR1
+        '
+        Me.CRTBAR1.Align = VBLibrary.VBRUN.AlignConstants.vbAlignTop
+        Me.CRTBAR1.BackColor = System.Drawing.SystemColors.Control
+        Me.CRTBAR1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.CRTBAR1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CRTBAR1.Location = New System.Drawing.Point(0, 49)
+        Me.CRTBAR1.Name = "CRTBAR1"
+        Me.CRTBAR1.Size = New System.Drawing.Size(438, 39)
+        Me.CRTBAR1.TabIndex = 7
+        '
+        'SSTab1
+        '
+        Me.SSTab1.Controls.Add(Me.SSTab1_TabPage0)
+        Me.SSTab1.Controls.Add(Me.SSTab1_TabPage1)
+        Me.SSTab1.Enabled = False
+        Me.SSTab1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.SSTab1.ItemSize = New System.Drawing.Size(62, 20)
+        Me.SSTab1.Location = New System.Drawing.Point(8, 120)
+        Me.SSTab1.Multiline = True
+        Me.SSTab1.Name = "SSTab1"
+        Me.SSTab1.SelectedIndex = 0
+        Me.SSTab1.ShowToolTips = True
+        Me.SSTab1.Size = New System.Drawing.Size(424, 229)
+        Me.SSTab1.SizeMode = System.Windows.Forms.TabSizeMode.FillToRight
+        Me.SSTab1.Tab = CType(0, Short)
+        Me.SSTab1.TabCaptionAlignment = System.Drawing.StringAlignment.Center
+        Me.SSTab1.TabIndex = 8
+        Me.SSTab1.TabMaxWidth = 0.0!
+        '
+        'SSTab1_TabPage0
+        '
+        Me.SSTab1_TabPage0.BackColor = System.Drawing.SystemColors.Control
+        Me.SSTab1_TabPage0.Controls.Add(Me.grGrid)
+        Me.SSTab1_TabPage0.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.SSTab1_TabPage0.Location = New System.Drawing.Point(4, 24)
+        Me.SSTab1_TabPage0.Name = "SSTab1_TabPage0"
+        Me.SSTab1_TabPage0.Size = New System.Drawing.Size(416, 201)
+        Me.SSTab1_TabPage0.TabIndex = 0
+        Me.SSTab1_TabPage0.Text = "Cadastro"
+        '
+        'grGrid
+        '
+        Me.grGrid.AllowBigSelection = False
+        Me.grGrid.AllowUserResizing = VBLibrary.MSFlexGridLib.AllowUserResizeSettings.flexResizeColumns
+        Me.grGrid.Appearance = VBLibrary.MSFlexGridLib.AppearanceSettings.flexFlat
+        Me.grGrid.BackColorBkg = System.Drawing.Color.Empty
+        Me.grGrid.BackColorFixed = System.Drawing.Color.Empty
+        Me.grGrid.BackColorSel = System.Drawing.Color.Empty
+        Me.grGrid.BorderStyle = VBLibrary.MSFlexGridLib.BorderStyleSettings.flexBorderNone
+        Me.grGrid.FixedCols = 0
+        Me.grGrid.FocusRect = VBLibrary.MSFlexGridLib.FocusRectSettings.flexFocusNone
+        Me.grGrid.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.grGrid.ForeColorFixed = System.Drawing.Color.Empty
+        Me.grGrid.ForeColorSel = System.Drawing.Color.Empty
+        Me.grGrid.FormatString = Nothing
+        Me.grGrid.GridColor = System.Drawing.Color.Empty
+        Me.grGrid.GridColorFixed = System.Drawing.Color.Empty
+        Me.grGrid.GridLines = VBLibrary.MSFlexGridLib.GridLineSettings.flexGridNone
+        Me.grGrid.GridLinesFixed = VBLibrary.MSFlexGridLib.GridLineSettings.flexGridNone
+        Me.grGrid.GridLineWidth = CType(0, Short)
+        Me.grGrid.HighLight = VBLibrary.MSFlexGridLib.HighLightSettings.flexHighlightNever
+        Me.grGrid.Location = New System.Drawing.Point(6, 9)
+        Me.grGrid.Name = "grGrid"
+        Me.grGrid.Redraw = False
+        Me.grGrid.SelectionMode = VBLibrary.MSFlexGridLib.SelectionModeSettings.flexSelectionByRow
+        Me.grGrid.Size = New System.Drawing.Size(405, 183)
+        Me.grGrid.TabIndex = 9
+        '
+        'SSTab1_TabPage1
+        '
+        Me.SSTab1_TabPage1.BackColor = System.Drawing.SystemColors.Control
+        Me.SSTab1_TabPage1.Controls.Add(Me.chkDesativada)
+        Me.SSTab1_TabPage1.Controls.Add(Me.txDenominacao)
+        Me.SSTab1_TabPage1.Controls.Add(Me.txCodGrupoConceitos)
+        Me.SSTab1_TabPage1.Controls.Add(Me.cmdPL)
+        Me.SSTab1_TabPage1.Controls.Add(Me.txDescricao)
+        Me.SSTab1_TabPage1.Controls.Add(Me.txCodItem)
+        Me.SSTab1_TabPage1.Controls.Add(Me.Label4)
+        Me.SSTab1_TabPage1.Controls.Add(Me.lblGrupoConceitos)
+        Me.SSTab1_TabPage1.Controls.Add(Me.lblGrupoConceitosTit)
+        Me.SSTab1_TabPage1.Controls.Add(Me.Label2)
+        Me.SSTab1_TabPage1.Controls.Add(Me.Label1)
+        Me.SSTab1_TabPage1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.SSTab1_TabPage1.Location = New System.Drawing.Point(4, 24)
+        Me.SSTab1_TabPage1.Name = "SSTab1_TabPage1"
+        Me.SSTab1_TabPage1.Size = New System.Drawing.Size(416, 201)
+        Me.SSTab1_TabPage1.TabIndex = 1
+        Me.SSTab1_TabPage1.Text = "Edição"
+        '
+        'chkDesativada
+        '
+        Me.chkDesativada.BackColor = System.Drawing.SystemColors.Control
+        Me.chkDesativada.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkDesativada.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.chkDesativada.Location = New System.Drawing.Point(331, 5)
+        Me.chkDesativada.Name = "chkDesativada"
+        Me.chkDesativada.Size = New System.Drawing.Size(83, 19)
+        Me.chkDesativada.TabIndex = 20
+        Me.chkDesativada.Text = "Desativada"
+        Me.chkDesativada.UseVisualStyleBackColor = False
+        '
+        'txDenominacao
+        '
+        Me.txDenominacao.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txDenominacao.Location = New System.Drawing.Point(120, 25)
+        Me.txDenominacao.MaxLength = 70
+        Me.txDenominacao.Name = "txDenominacao"
+        Me.txDenominacao.Size = New System.Drawing.Size(283, 20)
+        Me.txDenominacao.TabIndex = 1
+        '
+        'txCodGrupoConceitos
+        '
+        Me.txCodGrupoConceitos.Enabled = False
+        Me.txCodGrupoConceitos.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txCodGrupoConceitos.Location = New System.Drawing.Point(11, 177)
+        Me.txCodGrupoConceitos.MaxLength = 8
+        Me.txCodGrupoConceitos.Name = "txCodGrupoConceitos"
+        Me.txCodGrupoConceitos.Size = New System.Drawing.Size(73, 20)
+        Me.txCodGrupoConceitos.TabIndex = 17
+        Me.txCodGrupoConceitos.TabStop = False
+        '
+        'cmdPL
+        '
+        Me.cmdPL.BackColor = System.Drawing.SystemColors.Control
+        Me.cmdPL.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdPL.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.cmdPL.Location = New System.Drawing.Point(88, 176)
+        Me.cmdPL.Name = "cmdPL"
+        Me.cmdPL.Size = New System.Drawing.Size(26, 22)
+        Me.cmdPL.TabIndex = 3
+        Me.cmdPL.Text = "..."
+        Me.cmdPL.UseVisualStyleBackColor = False
+        '
+        'txDescricao
+        '
+        Me.txDescricao.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txDescricao.Location = New System.Drawing.Point(10, 65)
+        Me.txDescricao.MaxLength = 1500
+        Me.txDescricao.Multiline = True
+        Me.txDescricao.Name = "txDescricao"
+        Me.txDescricao.ScrollBars = VBLibrary.VBRUN.ScrollBarConstants.vbVertical
+        Me.txDescricao.Size = New System.Drawing.Size(394, 91)
+        Me.txDescricao.TabIndex = 2
+        '
+        'txCodItem
+        '
+        Me.txCodItem.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txCodItem.Location = New System.Drawing.Point(10, 25)
+        Me.txCodItem.MaxLength = 8
+        Me.txCodItem.Name = "txCodItem"
+        Me.txCodItem.Size = New System.Drawing.Size(105, 20)
+        Me.txCodItem.TabIndex = 0
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.BackColor = System.Drawing.SystemColors.Control
+        Me.Label4.BackStyle = VBLibrary.VB6BackStyleConstants.Transparent
+        Me.Label4.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label4.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label4.Location = New System.Drawing.Point(117, 9)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(73, 13)
+        Me.Label4.TabIndex = 18
+        Me.Label4.Text = "Denominação"
+        '
+        'lblGrupoConceitos
+        '
+        Me.lblGrupoConceitos.BackColor = System.Drawing.SystemColors.Control
+        Me.lblGrupoConceitos.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblGrupoConceitos.ForeColor = System.Drawing.Color.Blue
+        Me.lblGrupoConceitos.Location = New System.Drawing.Point(117, 179)
+        Me.lblGrupoConceitos.Name = "lblGrupoConceitos"
+        Me.lblGrupoConceitos.Size = New System.Drawing.Size(292, 17)
+        Me.lblGrupoConceitos.TabIndex = 16
+        Me.lblGrupoConceitos.Text = "lblGrupoConceitos"
+        '
+        'lblGrupoConceitosTit
+        '
+        Me.lblGrupoConceitosTit.AutoSize = True
+        Me.lblGrupoConceitosTit.BackColor = System.Drawing.SystemColors.Control
+        Me.lblGrupoConceitosTit.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblGrupoConceitosTit.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblGrupoConceitosTit.Location = New System.Drawing.Point(9, 161)
+        Me.lblGrupoConceitosTit.Name = "lblGrupoConceitosTit"
+        Me.lblGrupoConceitosTit.Size = New System.Drawing.Size(101, 13)
+        Me.lblGrupoConceitosTit.TabIndex = 15
+        Me.lblGrupoConceitosTit.Text = "Grupo de Conceitos"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.BackColor = System.Drawing.SystemColors.Control
+        Me.Label2.BackStyle = VBLibrary.VB6BackStyleConstants.Transparent
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label2.Location = New System.Drawing.Point(7, 49)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(55, 13)
+        Me.Label2.TabIndex = 11
+        Me.Label2.Text = "Descrição"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.BackColor = System.Drawing.SystemColors.Control
+        Me.Label1.BackStyle = VBLibrary.VB6BackStyleConstants.Transparent
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label1.Location = New System.Drawing.Point(7, 9)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(67, 13)
+        Me.Label1.TabIndex = 10
+        Me.Label1.Text = "Cód. do Item"
+        '
+        'lblCompetencia
+        '
+        Me.lblCompetencia.BackColor = System.Drawing.SystemColors.Control
+        Me.lblCompetencia.BorderStyle = VBLibrary.VB6BorderStyleConstants.FixedSingle
+        Me.lblCompetencia.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblCompetencia.ForeColor = System.Drawing.SystemColors.Highlight
+        Me.lblCompetencia.Location = New System.Drawing.Point(147, 94)
+        Me.lblCompetencia.Name = "lblCompetencia"
+        Me.lblCompetencia.Size = New System.Drawing.Size(272, 17)
+        Me.lblCompetencia.TabIndex = 14
+        Me.lblCompetencia.Text = "Descrição"
+        '
+        'Label0
+        '
+        Me.Label0.AutoSize = True
+        Me.Label0.BackColor = System.Drawing.SystemColors.Control
+        Me.Label0.BackStyle = VBLibrary.VB6BackStyleConstants.Transparent
+        Me.Label0.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label0.Location = New System.Drawing.Point(3, 95)
+        Me.Label0.Name = "Label0"
+        Me.Label0.Size = New System.Drawing.Size(66, 13)
+        Me.Label0.TabIndex = 12
+        Me.Label0.Text = "Selecionado"
+        '
+        'f77CadItemCompet
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.AutoSize = True
+        Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.BorderStyle = VBLibrary.VBRUN.FormBorderStyleConstants.FixedSingle
+        Me.ClientSize = New System.Drawing.Size(438, 353)
+        Me.Controls.Add(Me.CRTBAR1)
+        Me.Controls.Add(Me.picTitulo)
+        Me.Controls.Add(Me.txCodCompetencia)
+        Me.Controls.Add(Me.SSTab1)
+        Me.Controls.Add(Me.lblCompetencia)
+        Me.Controls.Add(Me.Label0)
+        Me.HelpContextID = 180101010
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Location = New System.Drawing.Point(0, 4)
+        Me.MaxButton = False
+        Me.MinButton = False
+        Me.MinimizeBox = False
+        Me.Name = "f77CadItemCompet"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Cadastros"
+        CType(Me.picTitulo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.picTitulo.ResumeLayout(False)
+        Me.picTitulo.PerformLayout()
+        CType(Me.CRTBAR1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.SSTab1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SSTab1.ResumeLayout(False)
+        Me.SSTab1_TabPage0.ResumeLayout(False)
+        CType(Me.grGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SSTab1_TabPage1.ResumeLayout(False)
+        Me.SSTab1_TabPage1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+#End Region
+End Class

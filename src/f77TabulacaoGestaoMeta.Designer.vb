@@ -1,0 +1,429 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class f77TabulacaoGestaoMeta
+    Inherits VBLibrary.VB6Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(f77TabulacaoGestaoMeta))
+        Me.chkSupervisor = New VBLibrary.VB6CheckBox
+        Me.fraAvaliador = New VBLibrary.VB6Frame
+        Me.txtCodAvaliador = New VBLibrary.VB6TextBox
+        Me.cmdCadastroAvaliador = New VBLibrary.VB6CommandButton
+        Me.lblAvaliador = New VBLibrary.VB6Label
+        Me.lblNomAvaliador = New VBLibrary.VB6Label
+        Me.chkExcluiTabulacao = New VBLibrary.VB6CheckBox
+        Me.fraNotas = New VBLibrary.VB6Frame
+        Me.txtNotaSemestral = New VBLibrary.VB6TextBox
+        Me.txtNotaAnual = New VBLibrary.VB6TextBox
+        Me.Label5 = New VBLibrary.VB6Label
+        Me.Label6 = New VBLibrary.VB6Label
+        Me.txtNroMatrExterno = New VBLibrary.VB6TextBox
+        Me.txtEdicao = New VBLibrary.VB6TextBox
+        Me.picTitulo = New VBLibrary.VB6PictureBox
+        Me.lblTitulo = New VBLibrary.VB6Label
+        Me.lblTituloSub = New VBLibrary.VB6Label
+        Me.CRTBAR1 = New CRToolBar80.CRTBAR
+        Me.PL1 = New CRPLst80.PL
+        Me.grGrid = New VBLibrary.VB6MSFlexGrid
+        Me.lblNome = New VBLibrary.VB6Label
+        Me.Label1 = New VBLibrary.VB6Label
+        Me.Label4 = New VBLibrary.VB6Label
+        Me.fraAvaliador.SuspendLayout()
+        Me.fraNotas.SuspendLayout()
+        CType(Me.picTitulo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.picTitulo.SuspendLayout()
+        CType(Me.CRTBAR1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PL1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.grGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'chkSupervisor
+        '
+        Me.chkSupervisor.BackColor = System.Drawing.SystemColors.Control
+        Me.chkSupervisor.Enabled = False
+        Me.chkSupervisor.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkSupervisor.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.chkSupervisor.Location = New System.Drawing.Point(5, 96)
+        Me.chkSupervisor.Name = "chkSupervisor"
+        Me.chkSupervisor.Size = New System.Drawing.Size(270, 17)
+        Me.chkSupervisor.TabIndex = 1
+        Me.chkSupervisor.Text = "Avaliador (Supervisor Imediato)"
+        Me.ToolTip1.SetToolTip(Me.chkSupervisor, "Supervisor Imediato")
+        Me.chkSupervisor.UseVisualStyleBackColor = False
+        '
+        'fraAvaliador
+        '
+        Me.fraAvaliador.BackColor = System.Drawing.SystemColors.Control
+        Me.fraAvaliador.Controls.Add(Me.txtCodAvaliador)
+        Me.fraAvaliador.Controls.Add(Me.cmdCadastroAvaliador)
+        Me.fraAvaliador.Controls.Add(Me.lblAvaliador)
+        Me.fraAvaliador.Controls.Add(Me.lblNomAvaliador)
+        Me.fraAvaliador.Enabled = False
+        Me.fraAvaliador.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.fraAvaliador.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.fraAvaliador.Location = New System.Drawing.Point(5, 121)
+        Me.fraAvaliador.Name = "fraAvaliador"
+        Me.fraAvaliador.Size = New System.Drawing.Size(417, 53)
+        Me.fraAvaliador.TabIndex = 19
+        Me.fraAvaliador.TabStop = False
+        Me.fraAvaliador.Text = "Avaliador"
+        '
+        'txtCodAvaliador
+        '
+        Me.txtCodAvaliador.Enabled = False
+        Me.txtCodAvaliador.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCodAvaliador.Location = New System.Drawing.Point(69, 20)
+        Me.txtCodAvaliador.MaxLength = 10
+        Me.txtCodAvaliador.Name = "txtCodAvaliador"
+        Me.txtCodAvaliador.Size = New System.Drawing.Size(80, 20)
+        Me.txtCodAvaliador.TabIndex = 2
+        '
+        'cmdCadastroAvaliador
+        '
+        Me.cmdCadastroAvaliador.BackColor = System.Drawing.SystemColors.Control
+        Me.cmdCadastroAvaliador.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdCadastroAvaliador.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.cmdCadastroAvaliador.Location = New System.Drawing.Point(153, 19)
+        Me.cmdCadastroAvaliador.Name = "cmdCadastroAvaliador"
+        Me.cmdCadastroAvaliador.Size = New System.Drawing.Size(24, 22)
+        Me.cmdCadastroAvaliador.TabIndex = 3
+        Me.cmdCadastroAvaliador.Text = "..."
+        Me.cmdCadastroAvaliador.UseVisualStyleBackColor = False
+        '
+        'lblAvaliador
+        '
+        Me.lblAvaliador.AutoSize = True
+        Me.lblAvaliador.BackColor = System.Drawing.SystemColors.Control
+        Me.lblAvaliador.BackStyle = VBLibrary.VB6BackStyleConstants.fmBackStyleTransparent
+        Me.lblAvaliador.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAvaliador.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblAvaliador.Location = New System.Drawing.Point(16, 24)
+        Me.lblAvaliador.Name = "lblAvaliador"
+        Me.lblAvaliador.Size = New System.Drawing.Size(51, 13)
+        Me.lblAvaliador.TabIndex = 21
+        Me.lblAvaliador.Text = "Avaliador"
+        Me.lblAvaliador.TextAlign = System.Drawing.ContentAlignment.TopRight
+        '
+        'lblNomAvaliador
+        '
+        Me.lblNomAvaliador.BackColor = System.Drawing.SystemColors.Control
+        Me.lblNomAvaliador.BackStyle = VBLibrary.VB6BackStyleConstants.fmBackStyleTransparent
+        Me.lblNomAvaliador.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblNomAvaliador.ForeColor = System.Drawing.SystemColors.Highlight
+        Me.lblNomAvaliador.Location = New System.Drawing.Point(177, 23)
+        Me.lblNomAvaliador.Name = "lblNomAvaliador"
+        Me.lblNomAvaliador.Size = New System.Drawing.Size(236, 15)
+        Me.lblNomAvaliador.TabIndex = 20
+        Me.lblNomAvaliador.Text = "Nome"
+        '
+        'chkExcluiTabulacao
+        '
+        Me.chkExcluiTabulacao.BackColor = System.Drawing.SystemColors.Control
+        Me.chkExcluiTabulacao.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkExcluiTabulacao.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.chkExcluiTabulacao.Location = New System.Drawing.Point(5, 256)
+        Me.chkExcluiTabulacao.Name = "chkExcluiTabulacao"
+        Me.chkExcluiTabulacao.Size = New System.Drawing.Size(415, 17)
+        Me.chkExcluiTabulacao.TabIndex = 6
+        Me.chkExcluiTabulacao.Text = "Habilita a exclusão da tabulação de toda a Ficha Modelo de Gestão"
+        Me.chkExcluiTabulacao.UseVisualStyleBackColor = False
+        '
+        'fraNotas
+        '
+        Me.fraNotas.BackColor = System.Drawing.SystemColors.Control
+        Me.fraNotas.Controls.Add(Me.txtNotaSemestral)
+        Me.fraNotas.Controls.Add(Me.txtNotaAnual)
+        Me.fraNotas.Controls.Add(Me.Label5)
+        Me.fraNotas.Controls.Add(Me.Label6)
+        Me.fraNotas.Enabled = False
+        Me.fraNotas.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.fraNotas.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.fraNotas.Location = New System.Drawing.Point(5, 520)
+        Me.fraNotas.Name = "fraNotas"
+        Me.fraNotas.Size = New System.Drawing.Size(417, 57)
+        Me.fraNotas.TabIndex = 16
+        Me.fraNotas.TabStop = False
+        Me.fraNotas.Text = "Edita Notas"
+        '
+        'txtNotaSemestral
+        '
+        Me.txtNotaSemestral.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtNotaSemestral.Location = New System.Drawing.Point(67, 20)
+        Me.txtNotaSemestral.Name = "txtNotaSemestral"
+        Me.txtNotaSemestral.Size = New System.Drawing.Size(133, 20)
+        Me.txtNotaSemestral.TabIndex = 8
+        '
+        'txtNotaAnual
+        '
+        Me.txtNotaAnual.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtNotaAnual.Location = New System.Drawing.Point(272, 20)
+        Me.txtNotaAnual.Name = "txtNotaAnual"
+        Me.txtNotaAnual.Size = New System.Drawing.Size(121, 20)
+        Me.txtNotaAnual.TabIndex = 9
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.BackColor = System.Drawing.SystemColors.Control
+        Me.Label5.BackStyle = VBLibrary.VB6BackStyleConstants.fmBackStyleTransparent
+        Me.Label5.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label5.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label5.Location = New System.Drawing.Point(11, 23)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(53, 13)
+        Me.Label5.TabIndex = 18
+        Me.Label5.Text = "Semestral"
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.BackColor = System.Drawing.SystemColors.Control
+        Me.Label6.BackStyle = VBLibrary.VB6BackStyleConstants.fmBackStyleTransparent
+        Me.Label6.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label6.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label6.Location = New System.Drawing.Point(235, 23)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(34, 13)
+        Me.Label6.TabIndex = 17
+        Me.Label6.Text = "Anual"
+        '
+        'txtNroMatrExterno
+        '
+        Me.txtNroMatrExterno.Enabled = False
+        Me.txtNroMatrExterno.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtNroMatrExterno.Location = New System.Drawing.Point(71, 218)
+        Me.txtNroMatrExterno.MaxLength = 10
+        Me.txtNroMatrExterno.Name = "txtNroMatrExterno"
+        Me.txtNroMatrExterno.Size = New System.Drawing.Size(80, 20)
+        Me.txtNroMatrExterno.TabIndex = 5
+        '
+        'txtEdicao
+        '
+        Me.txtEdicao.Enabled = False
+        Me.txtEdicao.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtEdicao.Location = New System.Drawing.Point(71, 188)
+        Me.txtEdicao.MaxLength = 10
+        Me.txtEdicao.Name = "txtEdicao"
+        Me.txtEdicao.Size = New System.Drawing.Size(80, 20)
+        Me.txtEdicao.TabIndex = 4
+        Me.txtEdicao.TabStop = False
+        '
+        'picTitulo
+        '
+        Me.picTitulo.BackColor = System.Drawing.SystemColors.HighlightText
+        Me.picTitulo.BorderStyle = VBLibrary.VB6BorderStyleConstants.fmBorderStyleSingle
+        Me.picTitulo.Controls.Add(Me.lblTitulo)
+        Me.picTitulo.Controls.Add(Me.lblTituloSub)
+        Me.picTitulo.Dock = System.Windows.Forms.DockStyle.Top
+        Me.picTitulo.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.picTitulo.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.picTitulo.Location = New System.Drawing.Point(0, 0)
+        Me.picTitulo.Name = "picTitulo"
+        Me.picTitulo.Size = New System.Drawing.Size(427, 49)
+        Me.picTitulo.TabIndex = 10
+        '
+        'lblTitulo
+        '
+        Me.lblTitulo.AutoSize = True
+        Me.lblTitulo.BackColor = System.Drawing.SystemColors.Control
+        Me.lblTitulo.BackStyle = VBLibrary.VB6BackStyleConstants.fmBackStyleTransparent
+        Me.lblTitulo.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblTitulo.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblTitulo.Location = New System.Drawing.Point(12, 8)
+        Me.lblTitulo.Name = "lblTitulo"
+        Me.lblTitulo.Size = New System.Drawing.Size(228, 13)
+        Me.lblTitulo.TabIndex = 12
+        Me.lblTitulo.Text = "Ficha de Tabulação de Gestão (Metas)"
+        '
+        'lblTituloSub
+        '
+        Me.lblTituloSub.AutoSize = True
+        Me.lblTituloSub.BackColor = System.Drawing.SystemColors.Control
+        Me.lblTituloSub.BackStyle = VBLibrary.VB6BackStyleConstants.fmBackStyleTransparent
+        Me.lblTituloSub.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblTituloSub.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblTituloSub.Location = New System.Drawing.Point(28, 28)
+        Me.lblTituloSub.Name = "lblTituloSub"
+        Me.lblTituloSub.Size = New System.Drawing.Size(224, 13)
+        Me.lblTituloSub.TabIndex = 11
+        Me.lblTituloSub.Text = "Notas das Metas da Ficha Modelo de Gestão."
+        '
+        'CRTBAR1
+        '
+        Me.CRTBAR1.Align = VBLibrary.VBRUN.AlignConstants.vbAlignTop
+        Me.CRTBAR1.AutoRedraw = True
+        Me.CRTBAR1.BackColor = System.Drawing.SystemColors.Control
+        Me.CRTBAR1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.CRTBAR1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CRTBAR1.Location = New System.Drawing.Point(0, 49)
+        Me.CRTBAR1.Name = "CRTBAR1"
+        Me.CRTBAR1.Size = New System.Drawing.Size(427, 39)
+        Me.CRTBAR1.TabIndex = 0
+        '
+        'PL1
+        '
+        Me.PL1.AutoRedraw = True
+        Me.PL1.BackColor = System.Drawing.SystemColors.Control
+        Me.PL1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.PL1.InvisibleAtRuntime = True
+        Me.PL1.KeyPreview = True
+        Me.PL1.Location = New System.Drawing.Point(5000, 88)
+        Me.PL1.Name = "PL1"
+        Me.PL1.Size = New System.Drawing.Size(22, 22)
+        Me.PL1.TabIndex = 20
+        '
+        'grGrid
+        '
+        Me.grGrid.AllowBigSelection = False
+        Me.grGrid.AllowUserResizing = VBLibrary.MSFlexGridLib.AllowUserResizeSettings.flexResizeColumns
+        Me.grGrid.Appearance = VBLibrary.MSFlexGridLib.AppearanceSettings.flexFlat
+        Me.grGrid.BackColorBkg = System.Drawing.Color.Empty
+        Me.grGrid.BackColorFixed = System.Drawing.Color.Empty
+        Me.grGrid.BackColorSel = System.Drawing.Color.Empty
+        Me.grGrid.BorderStyle = VBLibrary.MSFlexGridLib.BorderStyleSettings.flexBorderNone
+        Me.grGrid.FixedCols = 0
+        Me.grGrid.FocusRect = VBLibrary.MSFlexGridLib.FocusRectSettings.flexFocusNone
+        Me.grGrid.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.grGrid.ForeColorFixed = System.Drawing.Color.Empty
+        Me.grGrid.ForeColorSel = System.Drawing.Color.Empty
+        Me.grGrid.FormatString = Nothing
+        Me.grGrid.GridColor = System.Drawing.Color.Empty
+        Me.grGrid.GridColorFixed = System.Drawing.Color.Empty
+        Me.grGrid.GridLines = VBLibrary.MSFlexGridLib.GridLineSettings.flexGridNone
+        Me.grGrid.GridLinesFixed = VBLibrary.MSFlexGridLib.GridLineSettings.flexGridNone
+        Me.grGrid.GridLineWidth = CType(0, Short)
+        Me.grGrid.HighLight = VBLibrary.MSFlexGridLib.HighLightSettings.flexHighlightNever
+        Me.grGrid.Location = New System.Drawing.Point(5, 288)
+        Me.grGrid.Name = "grGrid"
+        Me.grGrid.Redraw = False
+        Me.grGrid.ScrollBars = VBLibrary.MSFlexGridLib.ScrollBarsSettings.flexScrollBarNone
+        Me.grGrid.SelectionMode = VBLibrary.MSFlexGridLib.SelectionModeSettings.flexSelectionByRow
+        Me.grGrid.Size = New System.Drawing.Size(417, 217)
+        Me.grGrid.TabIndex = 7
+        '
+        'lblNome
+        '
+        Me.lblNome.AutoSize = True
+        Me.lblNome.BackColor = System.Drawing.SystemColors.Control
+        Me.lblNome.BackStyle = VBLibrary.VB6BackStyleConstants.fmBackStyleTransparent
+        Me.lblNome.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblNome.ForeColor = System.Drawing.SystemColors.Highlight
+        Me.lblNome.Location = New System.Drawing.Point(155, 222)
+        Me.lblNome.Name = "lblNome"
+        Me.lblNome.Size = New System.Drawing.Size(35, 13)
+        Me.lblNome.TabIndex = 15
+        Me.lblNome.Text = "Nome"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.BackColor = System.Drawing.SystemColors.Control
+        Me.Label1.BackStyle = VBLibrary.VB6BackStyleConstants.fmBackStyleTransparent
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label1.Location = New System.Drawing.Point(28, 191)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(40, 13)
+        Me.Label1.TabIndex = 14
+        Me.Label1.Text = "Edição"
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.BackColor = System.Drawing.SystemColors.Control
+        Me.Label4.BackStyle = VBLibrary.VB6BackStyleConstants.fmBackStyleTransparent
+        Me.Label4.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label4.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label4.Location = New System.Drawing.Point(4, 221)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(64, 13)
+        Me.Label4.TabIndex = 13
+        Me.Label4.Text = "Colaborador"
+        '
+        'f77TabulacaoGestaoMeta
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.AutoSize = True
+        Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.BorderStyle = VBLibrary.VBRUN.FormBorderStyleConstants.FixedSingle
+        Me.ClientSize = New System.Drawing.Size(427, 586)
+        Me.Controls.Add(Me.CRTBAR1)
+        Me.Controls.Add(Me.picTitulo)
+        Me.Controls.Add(Me.chkSupervisor)
+        Me.Controls.Add(Me.fraAvaliador)
+        Me.Controls.Add(Me.chkExcluiTabulacao)
+        Me.Controls.Add(Me.fraNotas)
+        Me.Controls.Add(Me.txtNroMatrExterno)
+        Me.Controls.Add(Me.txtEdicao)
+        Me.Controls.Add(Me.PL1)
+        Me.Controls.Add(Me.grGrid)
+        Me.Controls.Add(Me.lblNome)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.Label4)
+        Me.HelpContextID = 180201010
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Location = New System.Drawing.Point(0, 4)
+        Me.MaxButton = False
+        Me.MDIChild = True
+        Me.MinButton = False
+        Me.MinimizeBox = False
+        Me.Name = "f77TabulacaoGestaoMeta"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "Avaliação"
+        Me.fraAvaliador.ResumeLayout(False)
+        Me.fraAvaliador.PerformLayout()
+        Me.fraNotas.ResumeLayout(False)
+        Me.fraNotas.PerformLayout()
+        CType(Me.picTitulo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.picTitulo.ResumeLayout(False)
+        Me.picTitulo.PerformLayout()
+        CType(Me.CRTBAR1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PL1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.grGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Public WithEvents chkSupervisor As VBLibrary.VB6CheckBox
+    Public WithEvents fraAvaliador As VBLibrary.VB6Frame
+    Public WithEvents txtCodAvaliador As VBLibrary.VB6TextBox
+    Public WithEvents cmdCadastroAvaliador As VBLibrary.VB6CommandButton
+    Public WithEvents lblAvaliador As VBLibrary.VB6Label
+    Public WithEvents lblNomAvaliador As VBLibrary.VB6Label
+    Public WithEvents chkExcluiTabulacao As VBLibrary.VB6CheckBox
+    Public WithEvents fraNotas As VBLibrary.VB6Frame
+    Public WithEvents txtNotaSemestral As VBLibrary.VB6TextBox
+    Public WithEvents txtNotaAnual As VBLibrary.VB6TextBox
+    Public WithEvents Label5 As VBLibrary.VB6Label
+    Public WithEvents Label6 As VBLibrary.VB6Label
+    Public WithEvents txtNroMatrExterno As VBLibrary.VB6TextBox
+    Public WithEvents txtEdicao As VBLibrary.VB6TextBox
+    Public WithEvents picTitulo As VBLibrary.VB6PictureBox
+    Public WithEvents lblTitulo As VBLibrary.VB6Label
+    Public WithEvents lblTituloSub As VBLibrary.VB6Label
+    Public WithEvents CRTBAR1 As CRToolBar80.CRTBAR
+    Public WithEvents PL1 As CRPLst80.PL
+    Public WithEvents grGrid As VBLibrary.VB6MSFlexGrid
+    Public WithEvents lblNome As VBLibrary.VB6Label
+    Public WithEvents Label1 As VBLibrary.VB6Label
+    Public WithEvents Label4 As VBLibrary.VB6Label
+End Class
