@@ -1,0 +1,1 @@
+CREATE TABLE T1 (a int);
