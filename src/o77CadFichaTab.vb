@@ -368,7 +368,7 @@ Friend Class o77CadFichaTab
         ' UsaConsensual = 1, another evaluator's row with CodConceitoSelConsensual = -1.
         ' cr1SomenteAvaliados keeps the keys outside that set, and every other non-zero search
         ' type keeps the keys inside it.
-        If Not pTipoBusca = TD_TipoBuscaAval.cr0Nenhum Then
+        If Not pTipoBusca = TD_TipoBuscaAval.cr0Todos Then
             lSql = lSql & " And ADC_FICHA_TAB.ChvIdentificacao " & If(pTipoBusca = TD_TipoBuscaAval.cr1SomenteAvaliados, "NOT ", "") & " IN ("
             lSql = lSql & "SELECT DISTINCT ADC_FICHA_TAB.ChvIdentificacao "
 

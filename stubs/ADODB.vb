@@ -75,14 +75,8 @@ Namespace ADODB
         Public Property ConnectionTimeout As Integer = 15
 
         Public Sub Open(Optional ByVal ConnectionString As String = "", Optional ByVal UserID As String = "", Optional ByVal Password As String = "", Optional ByVal Options As Integer = -1)
-            Dim oCsb As New MySqlConnectionStringBuilder()
-            ' An ADO string may name a provider; only the keys the server's driver knows are kept.
-            For Each sPar As String In ConnectionString.Split(";"c)
-                Dim i As Integer = sPar.IndexOf("="c)
-                If i > 0 AndAlso oCsb.ContainsKey(sPar.Substring(0, i).Trim()) Then
-                    oCsb(sPar.Substring(0, i).Trim()) = sPar.Substring(i + 1).Trim()
-                End If
-            Next
+            ' An ADO string may name a provider, which the server's driver doesn't know.
+            Dim oCsb As New MySqlConnectionStringBuilder(Regex.Replace(ConnectionString, "(^|;)\s*Provider\s*=[^;]*", "", RegexOptions.IgnoreCase))
             If UserID <> "" Then oCsb.UserID = UserID
             If Password <> "" Then oCsb.Password = Password
             oCsb.ConnectionTimeout = CUInt(Math.Max(1, ConnectionTimeout))

@@ -1,0 +1,24 @@
+''' <summary>Tests run one at a time: they share one database and the program's session (HSIS).</summary>
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Opens the session's connection on the database of this machine (tests/App.config),
+''' as the program's start does, and gives tests a way to clear tables and run SQL.</summary>
+Public Module Banco
+    Public Sub Conecta()
+        If HSIS.BDConexao IsNot Nothing Then Return
+        HSIS.BDConexao = New ADODB.Connection
+        HSIS.BDConexao.Open(CR_oRegConexao.FonteDados, CR_oRegConexao.UserID, CR_oRegConexao.UserPWD)
+    End Sub
+
+    Public Sub Limpa(ParamArray pTabelas() As String)
+        Conecta()
+        For Each sTabela As String In pTabelas
+            HSIS.BDConexao.Execute("DELETE FROM " & sTabela)
+        Next
+    End Sub
+
+    Public Function Valor(ByVal pSql As String) As Object
+        Dim oRs As ADODB.Recordset = HSIS.BDConexao.Execute(pSql)
+        Return If(oRs.EOF, Nothing, oRs.Fields(0).Value)
+    End Function
+End Module
