@@ -18,6 +18,8 @@ Namespace CRLib80
         Public oModObj As New CRModObj
         Public oLib As New CRLib
         Public oProgresso As New CRProg80.CRProgresso
+        Public oAudit As New CRAuditoria
+        Public oFAD As New CRFAD
         Public CR_oRegConexao As New CRCfgMgr80.CRRegConfig
 
         ' Company parameters, set when a company starts: the companies that hold its LOTACAO and
@@ -43,6 +45,13 @@ Namespace CRLib80
             If Not bPode And pDireito > 0 Then bPode = Mid(sPriv, pDireito, 1) = "1"
             If Not bPode And pSilencio = 0 Then MsgBox("Usuário sem privilégio para esta operação.", MsgBoxStyle.Exclamation, "Privilégio")
             Return bPode
+        End Function
+
+        ''' <summary>The full path of an outside file of the module: reports (pRelatorio True) sit in
+        ''' the folder Relatorios beside the program.</summary>
+        Public Function CR_f76MontaNomeExterno(ByVal pNome As String, ByVal pRelatorio As Boolean, ByVal pTipo As Integer) As String
+            Dim sPasta As String = AppDomain.CurrentDomain.BaseDirectory
+            Return IO.Path.Combine(If(pRelatorio, IO.Path.Combine(sPasta, "Relatorios"), sPasta), pNome)
         End Function
 
         Public Function f77ExisteColunaTabela(ByVal pTabela As String, ByVal pColuna As String) As Boolean
@@ -139,6 +148,152 @@ Namespace CRLib80
         ''' <summary>The person's last situation code ("01" and "02" are active).</summary>
         Public Function CR_fGetUltSitPessoa(ByVal pCodPessoa As Integer) As String
             Return Valor("SELECT mteUltSituacao FROM MATRICULA_EXTERNA WHERE mteCodPessoa = ?", pCodPessoa)
+        End Function
+
+        Public Function CR_fGetNomePessoa(ByVal pCodPessoa As Integer) As String
+            Return Valor("SELECT mteNomeExtenso FROM MATRICULA_EXTERNA WHERE mteCodPessoa = ?", pCodPessoa)
+        End Function
+
+        Public Function CR_fGetMatrExterna(ByVal pCodPessoa As Integer) As String
+            Return Valor("SELECT mteNroMatrExterno FROM MATRICULA_EXTERNA WHERE mteCodPessoa = ?", pCodPessoa)
+        End Function
+
+        Public Function CR_fGetFilialPessoa(ByVal pCodPessoa As Integer) As Short
+            Return CShort(Val(Valor("SELECT mteNroFilial FROM MATRICULA_EXTERNA WHERE mteCodPessoa = ?", pCodPessoa)))
+        End Function
+
+        Public Function CR_fGetCodLotPessoa(ByVal pCodPessoa As Integer) As String
+            Return Valor("SELECT pfuCodLotacao FROM PESSOA_FUNC WHERE pfuCodPessoa = ?", pCodPessoa)
+        End Function
+
+        Public Function CR_f76GetCodCargo(ByVal pCodPessoa As Integer) As String
+            Return Valor("SELECT pffCodCargo FROM PESSOA_FIS_FUNC WHERE pffCodPessoa = ?", pCodPessoa)
+        End Function
+
+        ''' <summary>The admission date as dd/mm/yyyy, "" when unknown.</summary>
+        Public Function CR_fGetDtAdm(ByVal pCodPessoa As Integer) As String
+            Return Valor("SELECT DATE_FORMAT(pfuDtInicioContrato, '%d/%m/%Y') FROM PESSOA_FUNC WHERE pfuCodPessoa = ?", pCodPessoa)
+        End Function
+
+        Public Sub CR_fGetDadosPessoa(ByVal pCodPessoa As Integer, ByRef pCodEmpresa As Object, ByRef pNome As String)
+            Dim oRs As ADODB.Recordset = Consulta("SELECT mteCodEmpresa, mteNomeExtenso FROM MATRICULA_EXTERNA WHERE mteCodPessoa = ?", pCodPessoa)
+            If oRs.EOF Then Return
+            pCodEmpresa = "" & oRs.Fields("mteCodEmpresa").Value
+            pNome = "" & oRs.Fields("mteNomeExtenso").Value
+        End Sub
+
+        ''' <summary>The person's lotação (code and name) in the LOTACAO of the company that holds the
+        ''' lotações of pCodEmpresa ("000": the current company).</summary>
+        Public Sub CR_fGetLotacaoPessoa(ByVal pCodPessoa As Integer, ByVal pCodEmpresa As String, ByRef pCodLotacao As String, ByRef pNomeLotacao As String)
+            If pCodEmpresa = "000" Then pCodEmpresa = CRSessao.CodEmpresa
+            Dim oRs As ADODB.Recordset = Consulta("SELECT pfuCodLotacao, lotDenominacao FROM PESSOA_FUNC LEFT JOIN EMPRESA_DESCRITOR ON dcrCodEmpresa = ? LEFT JOIN LOTACAO ON lotCodEmpresa = dcrCodEmpLotac AND lotCodLotacao = pfuCodLotacao WHERE pfuCodPessoa = ?", pCodEmpresa, pCodPessoa)
+            pCodLotacao = If(oRs.EOF, "", "" & oRs.Fields("pfuCodLotacao").Value)
+            pNomeLotacao = If(oRs.EOF, "", "" & oRs.Fields("lotDenominacao").Value)
+        End Sub
+
+        Public Function CR_fGetNomeFilial(ByVal pCodPessoa As Integer) As String
+            Return Valor("SELECT filNomeFilial FROM MATRICULA_EXTERNA JOIN FILIAL ON filCodEmpresa = mteCodEmpresa AND filNroFilial = mteNroFilial WHERE mteCodPessoa = ?", pCodPessoa)
+        End Function
+
+        Public Function CR_fBuscaEmpNome(ByVal pCodEmpresa As String) As String
+            Return Valor("SELECT empRazaoSocial FROM EMPRESA WHERE empCodEmpresa = ?", pCodEmpresa)
+        End Function
+
+        Public Function CR_fGetNomeGrupoAtividade(ByVal pCodGrupo As String) As String
+            Return Valor("SELECT Denominacao FROM CES_GRUPO_ATIVIDADE WHERE CodEmpresa = ? AND CodGrupo = ?", P_EmpCargo, pCodGrupo)
+        End Function
+
+        Public Function CR_f76GetNomeCargo(ByVal pEmpCargo As String, ByVal pCodCargo As String) As String
+            Return Valor("SELECT Denominacao FROM CES_CARGO WHERE CodEmpresa = ? AND CodCargo = ?", pEmpCargo, pCodCargo)
+        End Function
+
+        Public Function CR_f77BuscaEmail(ByVal pCodPessoa As Integer) As String
+            Return Valor("SELECT pesEmail FROM PESSOA_PESS WHERE pesCodPessoa = ?", pCodPessoa)
+        End Function
+
+        ''' <summary>The register a person type is kept in (TIPO_PESSOA.tppPesFisCadastro).</summary>
+        Public Function CR_fGetCadNorRed(ByVal pTipoPessoa As String) As Short
+            Return CShort(Val(Valor("SELECT tppPesFisCadastro FROM TIPO_PESSOA WHERE tppCodTipoPessoa = ?", pTipoPessoa)))
+        End Function
+
+        ''' <summary>The registration grouping of a person type.</summary>
+        Public Function CR_f77GetAgrupMatr(ByVal pTipoPessoa As String) As String
+            Return Valor("SELECT tppCodAgrupMatr FROM TIPO_PESSOA WHERE tppCodTipoPessoa = ?", pTipoPessoa)
+        End Function
+
+        ''' <summary>The person with this registration number in the company's grouping (any branch
+        ''' when pNroFilial is 0); 0 when there is none.</summary>
+        Public Function CR_fGetMatrOuPessoa(ByVal pCodEmpresa As String, ByVal pNroFilial As Integer, ByVal pCodAgrupMatr As String, ByVal pCodPessoa As Integer, ByVal pMatricula As Integer, ByVal pTipo1 As Integer, ByVal pTipo2 As Integer) As Integer
+            Return CInt(Val(Valor("SELECT mteCodPessoa FROM MATRICULA_EXTERNA WHERE mteCodEmpresa = ? AND (? = 0 OR mteNroFilial = ?) AND mteCodAgrupMatr = ? AND mteNroMatrExterno = ?", pCodEmpresa, pNroFilial, pNroFilial, pCodAgrupMatr, pMatricula)))
+        End Function
+
+        ''' <summary>The place of a legal transfer movement. This system keeps no movement register, so
+        ''' none is found and the place stays empty.</summary>
+        Public Function CR_fGetCodLegalTransf(ByVal pCodMov As String, ByRef pLocal As String, ByRef pEndereco As String, ByRef pBairro As String, ByRef pCidade As String) As Boolean
+            pLocal = "" : pEndereco = "" : pBairro = "" : pCidade = ""
+            Return False
+        End Function
+
+        ''' <summary>Fills a combo with the current company's branches: mode 0 their numbers, mode 1
+        ''' "Todas" then their numbers, mode 2 "number - name" with the number as ItemData, the first
+        ''' one chosen.</summary>
+        Public Sub CR_sCarregaFiliais(ByVal pCombo As Object, ByVal pModo As Short)
+            Dim oRs As ADODB.Recordset = Consulta("SELECT filNroFilial, filNomeFilial FROM FILIAL WHERE filCodEmpresa = ? ORDER BY filNroFilial", CRSessao.CodEmpresa)
+            pCombo.Clear()
+            If pModo = 1 Then pCombo.AddItem("Todas")
+            Do Until oRs.EOF
+                If pModo = 2 Then
+                    pCombo.AddItem(oRs.Fields("filNroFilial").Value & " - " & oRs.Fields("filNomeFilial").Value)
+                    pCombo.ItemData(pCombo.NewIndex) = CInt(oRs.Fields("filNroFilial").Value)
+                Else
+                    pCombo.AddItem(CStr(oRs.Fields("filNroFilial").Value))
+                End If
+                oRs.MoveNext()
+            Loop
+            If pModo = 2 And pCombo.ListCount > 0 Then pCombo.ListIndex = 0
+        End Sub
+
+        ''' <summary>Fills a combo with the person types as "code-name", the first one chosen.</summary>
+        Public Sub CR_sCarregaTpPess(ByVal pCombo As Object, ByVal pModo As Short)
+            Dim oRs As ADODB.Recordset = Consulta("SELECT tppCodTipoPessoa, tppDenominacao FROM TIPO_PESSOA ORDER BY tppCodTipoPessoa")
+            pCombo.Clear()
+            Do Until oRs.EOF
+                pCombo.AddItem(oRs.Fields("tppCodTipoPessoa").Value & "-" & oRs.Fields("tppDenominacao").Value)
+                oRs.MoveNext()
+            Loop
+            If pCombo.ListCount > 0 Then pCombo.ListIndex = 0
+        End Sub
+    End Class
+
+    ''' <summary>The audit trail: one row in AUD_REGISTRO per action registered.</summary>
+    Public Class CRAuditoria
+        Public CR_iConexao As ADODB.Connection
+        Public CR_iClasseBD As Short
+        Public CR_aUserID As String = ""
+        Public CR_aCodEmpresa As String = ""
+        Public CR_aNroModulo As Short
+
+        Public Sub CR_Registra(ByVal pTexto As String)
+            Consulta("INSERT INTO AUD_REGISTRO (DataHora, CodUsuario, CodEmpresa, NroModulo, Texto) VALUES (NOW(), ?, ?, ?, ?)",
+                     If(CR_aUserID = "", CRSessao.UsrNome, CR_aUserID), If(CR_aCodEmpresa = "", CRSessao.CodEmpresa, CR_aCodEmpresa),
+                     If(CR_aNroModulo = 0, CRSessao.NroModulo, CR_aNroModulo), pTexto)
+        End Sub
+    End Class
+
+    ''' <summary>Module options (SIS_OPCAO_MODULO) and registration groupings.</summary>
+    Public Class CRFAD
+        ''' <summary>Reads option pOpcao of module pModulo into pValor ("" when not set); returns 0
+        ''' when the option is set, 1 when not.</summary>
+        Public Function CR_fGetOpcaoModulo(ByVal pModulo As Short, ByVal pOpcao As Short, ByRef pValor As String) As Short
+            Dim oRs As ADODB.Recordset = Consulta("SELECT Conteudo FROM SIS_OPCAO_MODULO WHERE NroModulo = ? AND NroOpcao = ?", pModulo, pOpcao)
+            pValor = If(oRs.EOF, "", "" & oRs.Fields("Conteudo").Value)
+            Return If(oRs.EOF, 1S, 0S)
+        End Function
+
+        ''' <summary>The registration grouping of a person type into pCodAgrupMatr; returns its length.</summary>
+        Public Function CR_fGetAgrupMatricula(ByVal pTipoPessoa As String, ByRef pCodAgrupMatr As String) As Short
+            pCodAgrupMatr = oModObj.CR_f77GetAgrupMatr(pTipoPessoa)
+            Return CShort(Len(pCodAgrupMatr))
         End Function
     End Class
 
