@@ -2,9 +2,6 @@
 ' work on to MySqlConnector: a Connection runs SQL on the server, Execute and Command return
 ' the rows read into memory (so several recordsets can stay open on one connection), and a
 ' keyset Recordset writes AddNew/Update back with parameterised INSERT/UPDATE statements.
-Imports System.Runtime.InteropServices
-Imports System.Text.RegularExpressions
-Imports MySqlConnector
 
 Namespace ADODB
 

@@ -13,12 +13,6 @@ Namespace CR77Bd
         Salva_Auto_Modo_Inclusao = 1
     End Enum
 
-    Public Class [Option]
-        Public Enum CmdExecuteOption
-            adCmdText = 1
-        End Enum
-    End Class
-
     Public Module CR77BdGlobais
         Public Const NaoExiste As Short = RetFuncao.NaoExiste
         Public Const BANCO_NAO_INFORMADO As Short = -1

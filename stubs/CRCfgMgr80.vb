@@ -1,7 +1,6 @@
 ' Stand-in for CRCfgMgr80, the maker's configuration library, which can't be had here. The
 ' connection settings come from the program's configuration file (appSettings FonteDados,
 ' UserID and UserPWD), which points at the database server of this machine.
-Imports System.Configuration
 
 Namespace CRCfgMgr80
 

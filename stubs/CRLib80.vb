@@ -1,9 +1,6 @@
 ' Stand-in for CRLib80, the maker's shared library, which can't be had here. Module CR77Lib holds
 ' the session's service objects: the SQL translator (oSQL), messages and errors (oErr), company
 ' and person look-ups on the database (oModObj), text and value formatting (oLib) and progress.
-Imports System.Globalization
-Imports System.Text
-Imports CRLgnMgr80
 
 Namespace CRLib80
 

@@ -1,6 +1,5 @@
 ' Stand-in for CRProg80, the maker's progress window, which can't be had here: a small window
 ' with the process title and a progress bar, shown while a long process runs.
-Imports System.Windows.Forms
 
 Namespace CRProg80
 

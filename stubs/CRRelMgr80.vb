@@ -2,9 +2,6 @@
 ' here and is not rebuilt. It takes the program's request (report file, logon, selection formula,
 ' formulas) and on Action(1) writes it plainly to a text file in the session's temporary folder
 ' and shows it in a window. The data the program prepares for a report stays in the database.
-Imports System.IO
-Imports System.Windows.Forms
-Imports CRLgnMgr80
 
 Namespace CRRelMgr80
 

@@ -1,7 +1,5 @@
 ' Stand-in for CRResMgr80, the maker's summary ("resumo") manager, which can't be had here: the
 ' lines a process writes go to a text file in CR_DirTemp, and CR_ExibeResumo shows that file.
-Imports System.IO
-Imports System.Windows.Forms
 
 Namespace CRResMgr80
 

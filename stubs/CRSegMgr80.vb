@@ -1,7 +1,6 @@
 ' Stand-in for CRSegMgr80, the maker's security library, which can't be had here. A user's rights
 ' live in the database (src/db/sistema.sql): SEG_RECURSO_USUARIO gives a privilege string per
 ' module resource, one character a right ("1" granted): 1 read, 2 include/edit, 3 delete, 4 print.
-Imports CRLgnMgr80
 
 Namespace CRSegMgr80
 

@@ -3,8 +3,6 @@
 ' integer, #n a decimal (a decimal comma is accepted), @dd/mm/yyyy a date, "col IN LIST (a, b,)"
 ' an IN list, and the outer-join marker "a = b NULL" of a LEFT JOIN ... ON is dropped. Quoted
 ' literals the program wrote itself are copied as they are.
-Imports System.Text
-Imports System.Text.RegularExpressions
 
 Namespace CRSql80
 

@@ -1,8 +1,5 @@
 ' Stands in for the VBLibrary VB6 runtime: the VB6 common controls the program uses (SSTab, StatusBar,
 ' Toolbar and its buttons, TreeView and its nodes) on Windows Forms.
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Windows.Forms
 
 Namespace VBLibrary
 

@@ -1,10 +1,6 @@
 ' Stands in for the VBLibrary VB6 runtime: the VB6 intrinsic controls (label, text box, buttons,
 ' frames, combo and list boxes, picture box, masked edit, timer, image list) on Windows Forms, with
 ' the VB6 members and events the program uses.
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Runtime.CompilerServices
-Imports System.Windows.Forms
 
 Namespace VBLibrary
 

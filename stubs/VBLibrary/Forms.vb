@@ -1,7 +1,5 @@
 ' Stands in for the VBLibrary VB6 runtime: the VB6 form (VB6Form, VB6MdiForm) on Windows Forms, with
 ' VB6's life cycle (Load, QueryUnload, Unload), events and twips.
-Imports System.Reflection
-Imports System.Windows.Forms
 
 Namespace VBLibrary
 

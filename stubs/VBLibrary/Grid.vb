@@ -2,10 +2,6 @@
 ' Windows Forms control, with the VB6 members the program uses: Rows/Cols with fixed rows and columns,
 ' current cell (Row, Col, Text), TextMatrix, twips ColWidth/RowHeight, alignments, cell pictures and
 ' colours, merged columns, Redraw, AddItem/RemoveItem/Clear, Click and DblClick.
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Windows.Forms
-Imports VBLibrary.MSFlexGridLib
 
 Namespace VBLibrary
 

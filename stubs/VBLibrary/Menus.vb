@@ -1,8 +1,5 @@
 ' Stands in for the VBLibrary VB6 runtime: VB6 menus (VB6MainMenu, VB6Menu) and control arrays
 ' (VB6ControlArray), whose elements' events reach the form's <array>_<event>(Index) handlers.
-Imports System.Reflection
-Imports System.Runtime.ExceptionServices
-Imports System.Windows.Forms
 
 Namespace VBLibrary
 

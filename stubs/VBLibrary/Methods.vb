@@ -2,12 +2,6 @@
 ' VB6ArrayMethods, VB6FileMethods, VB6SpecialMethods, VB6Support; App6, Screen6, Forms6), with VB6's
 ' behaviour on .NET. Dates and numbers are read and written in the current culture, as VB6 used the
 ' system's locale.
-Imports System.Drawing
-Imports System.Globalization
-Imports System.IO
-Imports System.Runtime.InteropServices
-Imports System.Text
-Imports System.Windows.Forms
 
 Namespace VBLibrary
 
