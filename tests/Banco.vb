@@ -10,7 +10,7 @@ Public Module Banco
         HSIS.BDConexao.Open(CR_oRegConexao.FonteDados, CR_oRegConexao.UserID, CR_oRegConexao.UserPWD)
     End Sub
 
-    Public Sub Limpa(ParamArray pTabelas() As String)
+    Public Sub LimpaTabelas(ParamArray pTabelas() As String)
         Conecta()
         For Each sTabela As String In pTabelas
             HSIS.BDConexao.Execute("DELETE FROM " & sTabela)

@@ -1,7 +1,7 @@
 Public Class CadastrosTests
     <Fact>
     Public Sub CompetenciaDoPortal_IncluiEditaCarregaExclui()
-        Limpa("ADC_COMPETENCIA")
+        LimpaTabelas("ADC_COMPETENCIA")
         Dim oCad As New o77CadCompet With {.BDConexao = HSIS.BDConexao, .BDClasse = HSIS.BDClasse}
         Dim oComp As New o77Compet With {.CodCompetencia = "1", .Denominacao = "Liderança", .Descricao01 = "Conduz a equipe d'água"}
         oCad.Inclui(oComp)
