@@ -51,6 +51,29 @@ Namespace CRLib80
             Return IO.Path.Combine(If(pRelatorio, IO.Path.Combine(sPasta, "Relatorios"), sPasta), pNome)
         End Function
 
+        ' Where each child form was when it last closed, by form name.
+        Private ReadOnly mPosicoes As New Dictionary(Of String, Point)
+
+        ''' <summary>Puts a child form where it was when it last closed (pModo 0, on Load);
+        ''' pModo 1 (on Unload) keeps its place.</summary>
+        Public Sub CR_s77SetLeftPos(ByVal pForm As VBLibrary.VB6Form, ByVal pModo As Short)
+            If pModo = 1 Then
+                mPosicoes(pForm.Name) = New Point(CInt(pForm.Left), pForm.Top)
+            ElseIf mPosicoes.ContainsKey(pForm.Name) Then
+                pForm.Left = mPosicoes(pForm.Name).X
+                pForm.Top = mPosicoes(pForm.Name).Y
+            End If
+        End Sub
+
+        ''' <summary>The help viewer is not rebuilt: forms get no help context.</summary>
+        Public Sub setaHelpContextID(ByVal pForm As Object)
+        End Sub
+
+        ''' <summary>Closes the progress window of the session.</summary>
+        Public Sub CR_sResetProgresso()
+            oProgresso.CR_Termina()
+        End Sub
+
         Public Function f77ExisteColunaTabela(ByVal pTabela As String, ByVal pColuna As String) As Boolean
             Return oModObj.CR_f77ExisteColunaTabela(pTabela, pColuna)
         End Function
@@ -113,6 +136,11 @@ Namespace CRLib80
             Return CR_ExibeErros(pCodMsg, "", pEstilo, pTitulo, 1)
         End Function
 
+        ''' <summary>Hides the static "please wait" message; the program shows none, so there is
+        ''' none to hide.</summary>
+        Public Sub CR_HideStaticMsg(ByVal pTexto As String)
+        End Sub
+
         ''' <summary>Shows a run-time error and lets the user abort, retry or ignore it; returns
         ''' the button chosen (vbAbort, vbRetry, vbIgnore).</summary>
         Public Function CR_TrataErros(ByVal pCodErro As Integer, ByVal pDescricao As String, Optional ByVal pEstilo As Integer = 0, Optional ByVal pOnde As String = "") As Integer
@@ -125,6 +153,10 @@ Namespace CRLib80
         Public CR_NroWSAtual As Short
         Public CR_CodEmpresa As String = ""
         Public CR_TipoRestricao As Integer
+
+        Public Function GetTextBoxValue(ByVal pCaixa As Object) As String
+            Return CRBiblioteca.GetTextBoxValue(pCaixa)
+        End Function
 
         ''' <summary>True when the table exists ("*") or has the column, in any case.</summary>
         Public Function CR_f77ExisteColunaTabela(ByVal pTabela As String, ByVal pColuna As String) As Boolean
@@ -261,6 +293,28 @@ Namespace CRLib80
             If pCombo.ListCount > 0 Then pCombo.ListIndex = 0
         End Sub
     End Class
+
+    Public Module CRBiblioteca
+        ''' <summary>The characters typed in a masked box, without its literals and blanks.</summary>
+        Public Function GetTextBoxValue(ByVal pCaixa As Object) As String
+            Dim oCaixa As MaskedTextBox = TryCast(pCaixa, MaskedTextBox)
+            If oCaixa Is Nothing OrElse oCaixa.Mask = "" Then Return Trim("" & pCaixa.Text)
+            Return Trim(oCaixa.MaskedTextProvider.ToString(False, False))
+        End Function
+    End Module
+
+    Public Module CRObsoletas
+        ''' <summary>Empties a grid's rows below its fixed ones, keeping their number.</summary>
+        Public Sub CR_sLimpaGrid(ByVal pGrade As VBLibrary.VB6MSFlexGrid)
+            Dim iLinhas As Integer = pGrade.Rows
+            pGrade.Rows = pGrade.FixedRows
+            pGrade.Rows = iLinhas
+        End Sub
+
+        Public Sub CR_sLimpaMaskEdit(ByVal pCaixa As MaskedTextBox)
+            pCaixa.Text = ""
+        End Sub
+    End Module
 
     ''' <summary>The audit trail: one row in AUD_REGISTRO per action registered.</summary>
     Public Class CRAuditoria

@@ -73,11 +73,20 @@ Namespace CRRelMgr80
         End Function
     End Class
 
-    Public Module CR77LibRelats
+    ''' <summary>The report helpers, called bare or through the object CR77LibRelats.</summary>
+    Public Module CRRelats
+        Public ReadOnly CR77LibRelats As New CRLibRelats
+
         ''' <summary>Sets the title of the report's preview window.</summary>
         Public Sub CR_s77SetRPreviewDim(ByVal pRelatorio As CRGerenciadorRelatorios, ByVal pTitulo As String)
             pRelatorio.TituloJanela = pTitulo
         End Sub
     End Module
+
+    Public Class CRLibRelats
+        Public Sub CR_s77SetRPreviewDim(ByVal pRelatorio As CRGerenciadorRelatorios, ByVal pTitulo As String)
+            CRRelats.CR_s77SetRPreviewDim(pRelatorio, pTitulo)
+        End Sub
+    End Class
 
 End Namespace
