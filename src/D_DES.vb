@@ -258,7 +258,7 @@ Module D_DES
                             If podeCadastrar Then
                                 D_Priv.ESCALAAV = D_Rec(i).Privilegio
                                 If Not CR_f76ChecaUsrPriv(D_Rec(i).Privilegio, CRSegMgr80.crEnumPrivilegios.crPrivleitura, 1) Then
-                                    FMDI.mnuCadOpc(10).Enabled = False
+                                    FMDI.mnuCadOpc_010.Enabled = False
                                 End If
                             End If
 
@@ -271,7 +271,7 @@ Module D_DES
                                 If CR_f76ChecaUsrPriv(D_Rec(i).Privilegio, CRSegMgr80.crEnumPrivilegios.crPrivleitura, 1) Then
                                     podeCadastroExc = 0
                                 Else
-                                    FMDI.mnuCadOpc(12).Enabled = False
+                                    FMDI.mnuCadOpc_012.Enabled = False
                                     podeCadastroExc = 1
                                 End If
                             Else
@@ -391,13 +391,13 @@ Module D_DES
                         Case "RELPCLITAB"
                             If podeRelatorios Then
                                 If Not CR_f76ChecaUsrPriv(D_Rec(i).Privilegio, CRSegMgr80.crEnumPrivilegios.crPrivAcessoTotal, 1) Then
-                                    FMDI.mnuOpcRel(3).Enabled = False
+                                    FMDI.mnuOpcRel(4).Enabled = False
                                 End If
                             End If
                         Case "RELESP"
                             If podeRelatorios Then
                                 If Not CR_f76ChecaUsrPriv(D_Rec(i).Privilegio, CRSegMgr80.crEnumPrivilegios.crPrivAcessoTotal, 1) Then
-                                    FMDI.mnuOpcRel(5).Enabled = False
+                                    FMDI.mnuOpcRel(6).Enabled = False
                                 End If
                             End If
                     End Select

@@ -19,6 +19,19 @@ Partial Friend Class MDIAvalDesemp
     ''' True once startup has failed.
     ''' </summary>
     Private fErroCargaMDI As Boolean
+    ''' <summary>
+    ''' E-mails to send: the release notices and the reminders to the supervisors (filled by
+    ''' sEnviaEmail, sent by CR_s77EnviaEmail).
+    ''' </summary>
+    Public vEmailAvaliacaoLiberacao() As TD_CtlEmailAvaliacao
+    Public vEmailAvaliacaoAviso() As TD_CtlEmailAvaliacao
+    ''' <summary>
+    ''' The lock of Timer1 (inactivity or restricted hours), the idle seconds when it locked, and
+    ''' the date the toolbar calendar returned.
+    ''' </summary>
+    Private I_ModBloqInatRestAcesso As Boolean
+    Private I_TempoAnterior As Short
+    Private I_dArgRet As String
 
 	<System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
         MyBase.New()
@@ -229,7 +242,7 @@ Partial Friend Class MDIAvalDesemp
 
                     mnuAvalOpc(0).Visible = False 'FICHA AVALIAÇÃO
                     mnuAvalOpc(1).Visible = True 'FICHA GESTÃO
-                    mnuAvalOpc(2).Visible = False
+                    mnuAvalOpc_002.Visible = False
                     mnuAvalOpc(3).Visible = False 'EMISSÃO DE FICHAS
                     mnuAvalOpc(4).Visible = False 'LIBERAÇÃO PARA O PORTAL
                     mnuAvalOpc_005.Visible = True
@@ -239,7 +252,7 @@ Partial Friend Class MDIAvalDesemp
                     mnuOpcRel(0).Visible = False 'GERAL
                     mnuOpcRel(1).Visible = False 'CONTROLE DE METAS
                     mnuOpcRel(2).Visible = True 'GESTÃO DE DESEMPENHO
-                    mnuOpcRel(3).Visible = True
+                    mnuOpcRel_003.Visible = True
                     mnuOpcRel_003.Visible = True
                     mnuOpcRel(4).Visible = True
 
@@ -766,7 +779,7 @@ Private Sub mnuOpcRel_Click(ByRef Index As Short)
             f77RelGestao.Show()
         Case 4
             f77AvalClimaFichaTabulacao.Show()
-        Case 5
+        Case 6
             f77DlgRelatEspecial.Show()
     End Select
     MousePointer = vbDefault

@@ -2,7 +2,7 @@
 ' CR77LibView keeps the program's main window (FMDI), which the program reaches late-bound.
 Namespace CRCustom80
 
-    Public Module CR77LibView
+    Partial Public Module CR77LibView
         Public FMDI As Object
     End Module
 

@@ -9,7 +9,7 @@ Namespace CRLib80
         MensagemInterna = 1
     End Enum
 
-    Public Module CR77Lib
+    Partial Public Module CR77Lib
         Public oSQL As New CRSql80.CRSql
         Public oErr As New CRErros
         Public oModObj As New CRModObj
@@ -121,7 +121,7 @@ Namespace CRLib80
     End Class
 
     ''' <summary>Look-ups of the company, its people and the database's catalogue.</summary>
-    Public Class CRModObj
+    Partial Public Class CRModObj
         Public CR_NroWSAtual As Short
         Public CR_CodEmpresa As String = ""
         Public CR_TipoRestricao As Integer

@@ -45,7 +45,6 @@ Namespace VBLibrary
         Implements IVB6ControlArray
 
         Private ReadOnly mItems As New SortedDictionary(Of Integer, T)
-        Private ReadOnly mOthers As New Dictionary(Of Integer, T)
         Private mForm As Object, mName As String
 
         Public Sub New(items As T())
@@ -61,23 +60,11 @@ Namespace VBLibrary
             End Get
         End Property
 
-        ''' <summary>
-        ''' The element of that index. An index outside the array gives the form's own x_NNN when it is
-        ''' a T, or else a loose T whose Visible is passed on to a menu separator of that name.
-        ''' </summary>
+        ''' <summary>The element of that index; as in VB6, error 340 when the array has none.</summary>
         Default Public ReadOnly Property Item(Index As Integer) As T
             Get
                 Dim r As T = Nothing
-                If mItems.TryGetValue(Index, r) OrElse mOthers.TryGetValue(Index, r) Then Return r
-                Dim f As Object = Nothing
-                If mForm IsNot Nothing Then
-                    Dim p = mForm.GetType().GetProperty(mName & "_" & Index.ToString("000"), BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase)
-                    f = p?.GetValue(mForm)
-                End If
-                r = If(TryCast(f, T), New T)
-                Dim sep = TryCast(f, ToolStripItem), mine = TryCast(r, ToolStripItem)
-                If sep IsNot Nothing AndAlso mine IsNot Nothing AndAlso sep IsNot mine Then AddHandler mine.AvailableChanged, Sub() sep.Available = mine.Available
-                mOthers(Index) = r
+                If Not mItems.TryGetValue(Index, r) Then Err.Raise(340, mName, "Control array element '" & Index & "' doesn't exist")
                 Return r
             End Get
         End Property
