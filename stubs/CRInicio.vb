@@ -137,16 +137,15 @@ Namespace CRCustom80
             Return MsgBox("Confirma o encerramento do módulo?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Encerramento") = MsgBoxResult.No
         End Function
 
-        ''' <summary>True when a program whose window or process has this name is running.</summary>
+        ''' <summary>True when the program of this name is running: a stand-in program keeps its process
+        ''' number in (name).pid in the temporary folder while it runs.</summary>
         Public Function CR_f76Executando(ByVal pNome As String) As Boolean
-            Return Process.GetProcesses().Any(Function(p) String.Equals(p.ProcessName, pNome, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(Janela(p), pNome, StringComparison.OrdinalIgnoreCase))
-        End Function
-
-        Private Function Janela(ByVal pProcesso As Process) As String
+            Dim sMarca As String = IO.Path.Combine(IO.Path.GetTempPath(), pNome & ".pid")
+            If Not IO.File.Exists(sMarca) Then Return False
             Try
-                Return pProcesso.MainWindowTitle
-            Catch
-                Return ""
+                Return Not Process.GetProcessById(CInt(IO.File.ReadAllText(sMarca))).HasExited
+            Catch ex As ArgumentException
+                Return False
             End Try
         End Function
 
