@@ -3,7 +3,7 @@
 ' and drives the session's progress window.
 Namespace CRCustom80
 
-    Public Module CR77LibView
+    Partial Public Module CR77LibView
         Public FMDI As Object
 
         ''' <summary>Shows the session's progress window (pModo 2 opens it titled pTitulo, 1
