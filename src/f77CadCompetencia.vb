@@ -378,7 +378,7 @@ Erro_sCarregaGrade:
             .Carrega(txCodCompetencia.Text)
             ' Loading by code is expected to return at most one item, and only the first is used.
             If Not .Competencias Is Nothing Then
-                oComp = .Competencia(1)
+                oComp = .Item(1)
                 With oComp
                     txDenominacao.Text = .Denominacao
                     ' The six slices are rejoined in the same order they were split on save.

@@ -18,6 +18,7 @@ Namespace CRPLst80
 
     Public Class PL
         Inherits UserControl
+        Implements ISupportInitialize
 
         Public Event Change(ByVal Indice As Short, ByVal Status As Boolean)
         Public Event TrapError(ByVal Tipo As Short, ByVal CodErro As Integer, ByVal Descricao As String, ByVal OndeOcorreu As String)
@@ -76,6 +77,12 @@ Namespace CRPLst80
             End If
             Return If(DBConexao, CRSessao.BDConexao).Execute(sSql)
         End Function
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     ''' <summary>The modal list of the pick list and of the person selector: two columns, OK

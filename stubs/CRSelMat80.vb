@@ -68,6 +68,7 @@ Namespace CRSelMat80
 
     Public Class CRMATR
         Inherits UserControl
+        Implements ISupportInitialize
 
         Public Event Resposta(ByVal Status As Boolean)
         Public Event Erro(ByVal CodErro As Integer, ByVal Descricao As String, ByVal Onde As String, ByVal Tipo As Short)
@@ -205,6 +206,12 @@ Namespace CRSelMat80
             CR_oTpPessoaFisica = If(bTem, 1S, 0S)
             mNome.Text = CR_oNomePessoa
             mBuscado = ""
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 

@@ -1,0 +1,44 @@
+''' <summary>What a user does on a form, for the tests: clicks a toolbar button, a grid row or a
+''' button, types into a box and presses Enter, picks a row of the next pick list shown.</summary>
+Public Module Usuario
+    Private mEscolha As String
+    Private mTimer As Timer
+
+    ''' <summary>Clicks the toolbar button of that Key (INCLUI, SALVA, EXCLUI ...).</summary>
+    Public Sub ClicaBotao(ByVal pBarra As Control, ByVal pChave As String)
+        pBarra.Controls.OfType(Of ToolStrip)().First().Items(pChave).PerformClick()
+    End Sub
+
+    Public Sub ClicaLinha(ByVal pGrade As VBLibrary.VB6MSFlexGrid, ByVal pLinha As Integer)
+        pGrade.Row = pLinha
+        Evento(pGrade, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Types the text into the box of that name inside pControle and presses Enter.</summary>
+    Public Sub Digita(ByVal pControle As Control, ByVal pCaixa As String, ByVal pTexto As String)
+        Dim oCaixa As Control = pControle.Controls(pCaixa)
+        oCaixa.Text = pTexto
+        Evento(oCaixa, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    ''' <summary>The next pick list shown gets the row whose first column is pCodigo, and OK.</summary>
+    Public Sub Escolhera(ByVal pCodigo As String)
+        mEscolha = pCodigo
+        mTimer = New Timer With {.Interval = 50}
+        AddHandler mTimer.Tick, AddressOf Escolhe
+        mTimer.Start()
+    End Sub
+
+    Private Sub Escolhe(sender As Object, e As EventArgs)
+        Dim oLista As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = "CRLista" AndAlso f.Visible)
+        If oLista Is Nothing Then Return
+        mTimer.Dispose()
+        Dim oItem As ListViewItem = oLista.Controls.OfType(Of ListView)().First().Items.Cast(Of ListViewItem).First(Function(i) i.Text = mEscolha)
+        oItem.Selected = True
+        CType(oLista.AcceptButton, Button).PerformClick()
+    End Sub
+
+    Private Sub Evento(ByVal pControle As Control, ByVal pMetodo As String, ByVal pArgs As EventArgs)
+        GetType(Control).GetMethod(pMetodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pControle, {pArgs})
+    End Sub
+End Module
