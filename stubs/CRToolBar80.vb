@@ -168,9 +168,13 @@ Namespace CRToolBar80
         End Function
 
         ''' <summary>Clicks a button as the user does: a hidden or disabled one does nothing.</summary>
+        ''' <summary>Clicks the button from code: it reaches Clicado even when hidden, but not when
+        ''' disabled, nor SELECT when the form doesn't allow selection.</summary>
         Public Sub CR_ClicaBotao(ByVal pBotao As crEnumTBBotoes)
             Dim oBotao As ToolStripItem = Botao(pBotao)
-            If oBotao IsNot Nothing Then Clica(oBotao.Name)
+            If oBotao Is Nothing OrElse (oBotao.Name <> "SAI" AndAlso Mid(mEstados, pBotao - 2, 1) = "2") Then Return
+            If oBotao.Name = "SELECT" And Not mPermiteSelecao Then Return
+            Clica(oBotao.Name, True)
         End Sub
 
         Public Sub CR_MostraTitulo(ByVal pMostra As Boolean)
@@ -193,9 +197,9 @@ Namespace CRToolBar80
             Next
         End Sub
 
-        Private Sub Clica(ByVal pChave As String)
+        Private Sub Clica(ByVal pChave As String, Optional ByVal pCodigo As Boolean = False)
             Dim oBotao As ToolStripItem = mBarra.Items(pChave)
-            If Not oBotao.Available Or Not oBotao.Enabled Or mEmCurso.Contains(pChave) Then Return
+            If (Not pCodigo And (Not oBotao.Available Or Not oBotao.Enabled)) Or mEmCurso.Contains(pChave) Then Return
             mEmCurso.Add(pChave)
             Try
                 RaiseEvent Clicado(New VBLibrary.VB6Button With {.Key = pChave})

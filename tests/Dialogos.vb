@@ -3,12 +3,21 @@
 Public Module Dialogos
     Public ReadOnly Mensagens As New List(Of String)
     Private ReadOnly mRespostas As New Queue(Of DialogResult)
+    Private ReadOnly mLogins As New Queue(Of String())
     Private mTimer As Timer
 
     Public Sub Responde(ParamArray pRespostas() As DialogResult)
         Inicia()
         For Each r As DialogResult In pRespostas
             mRespostas.Enqueue(r)
+        Next
+    End Sub
+
+    ''' <summary>Answers the next sign-in windows with these users and passwords (then cancels).</summary>
+    Public Sub Entra(ParamArray pUsuarioSenha() As String)
+        Inicia()
+        For i As Integer = 0 To pUsuarioSenha.Length - 1 Step 2
+            mLogins.Enqueue({pUsuarioSenha(i), pUsuarioSenha(i + 1)})
         Next
     End Sub
 
@@ -24,11 +33,22 @@ Public Module Dialogos
     Public Sub Esquece()
         Inicia()
         mRespostas.Clear()
+        mLogins.Clear()
         Mensagens.Clear()
     End Sub
 
     Private Sub Verifica(sender As Object, e As EventArgs)
         For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If oForm.Name = "JanelaLogin" AndAlso oForm.Visible Then
+                If mLogins.Count = 0 Then
+                    oForm.CancelButton.PerformClick()
+                Else
+                    Dim vLogin() As String = mLogins.Dequeue()
+                    oForm.Controls("tx0").Text = vLogin(0)
+                    oForm.Controls("tx1").Text = vLogin(1)
+                    oForm.AcceptButton.PerformClick()
+                End If
+            End If
             If oForm.GetType().Name <> "MessageBoxForm" OrElse Not oForm.Visible Then Continue For
             Dim oTexto = oForm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Mensagens.Add(If(oTexto Is Nothing, oForm.Text, CStr(oTexto.GetValue(oForm))))
