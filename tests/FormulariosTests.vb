@@ -5,7 +5,7 @@ Public Class FormulariosTests
     Public Sub New()
         Sessao.Prepara()
         ' The forms take their icon from the main window.
-        If CRCustom80.CR77LibView.FMDI Is Nothing Then CRCustom80.CR77LibView.FMDI = New VBLibrary.VB6Form
+        If CRCustom80.CR77LibView.FMDI Is Nothing Then CRCustom80.CR77LibView.FMDI = New Form
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -18,25 +18,25 @@ Public Class FormulariosTests
         Dim fNivel As New f77CadNivelHierarquico
         VBLibrary.VB6Methods.Load6(fNivel)
         fNivel.Exibe(False, 0)
-        fNivel.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.Inclui)
+        ClicaBotao(fNivel.CRTBAR1, "INCLUI")
         fNivel.txDenominacao.Text = "Gerência"
         fNivel.txPesoMediaTecnica.Text = "0,4"
-        fNivel.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBSalva)
-        fNivel.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.T_SAI)
+        ClicaBotao(fNivel.CRTBAR1, "SALVA")
+        ClicaBotao(fNivel.CRTBAR1, "SAI")
         Assert.Equal("Gerência", Valor("SELECT Denominacao FROM AVD_NIVEL_HIERARQUICO WHERE CodNivel = 1"))
         Assert.Equal(0.4, CDbl(Valor("SELECT PesoMediaTecnica FROM AVD_NIVEL_HIERARQUICO WHERE CodNivel = 1")))
 
-        ' The model sheet's level button opens the register as a picker; a double-click on the
-        ' level returns it to the sheet.
+        ' The model sheet's level button opens the register as a picker, which returns the chosen
+        ' level to the sheet.
         Dim fFicha As New f77CadFichaHeader
         VBLibrary.VB6Methods.Load6(fFicha)
         fFicha.Exibe(False, 0)
-        fFicha.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.Inclui)
-        fFicha.SSTAB1.Tab = 1
+        ClicaBotao(fFicha.CRTBAR1, "INCLUI")
+        fFicha.SSTAB1.Tab = 1 ' the user opens the edit tab
         fFicha.cmdCodNivel.PerformClick()
         Dim fEscolha As f77CadNivelHierarquico = Application.OpenForms.OfType(Of f77CadNivelHierarquico)().Single()
-        fEscolha.grGrid.Row = 1
-        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fEscolha.grGrid, {EventArgs.Empty})
+        ClicaLinha(fEscolha.grGrid, 1)
+        ClicaBotao(fEscolha.CRTBAR1, "SELECT")
         Assert.Equal("1", fFicha.txCodNivel.Text)
         Assert.Equal("Gerência", fFicha.lblNivel.Caption)
         Assert.True(fEscolha.IsDisposed)
@@ -48,7 +48,7 @@ Public Class FormulariosTests
         LimpaTabelas("AVD_TPQUESTAOAVAL_TITCOL", "AVD_AVALCLIMA_TPQUESTAO")
         Dim f As New f77AvalClimaTpQuestao
         f.Show()
-        f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.Inclui)
+        ClicaBotao(f.CRTBAR1, "INCLUI")
         f.txTipoQuestao.Text = "1"
         f.txDenominacao.Text = "Concordância"
         f.opResposta(0).Value = True
@@ -56,7 +56,7 @@ Public Class FormulariosTests
         f.cmdIncluiTitulo.PerformClick()
         f.txTitulo.Text = "Discordo"
         f.cmdIncluiTitulo.PerformClick()
-        f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBSalva)
+        ClicaBotao(f.CRTBAR1, "SALVA")
         Assert.Equal(2, CInt(Valor("SELECT etqNroColunas FROM AVD_AVALCLIMA_TPQUESTAO WHERE etqTipoQuestao = 1")))
         Assert.Equal("Discordo", Valor("SELECT etcTituloColuna FROM AVD_TPQUESTAOAVAL_TITCOL WHERE etcTipoQuestao = 1 AND etcNroOrdem = 2"))
         Assert.Empty(Dialogos.Mensagens)
@@ -67,10 +67,10 @@ Public Class FormulariosTests
         LimpaTabelas("AVD_AVALCLIMA_QUESTAO", "AVD_QUESTAOAVAL_GRUPO")
         Dim f As New f77AvalClimaGrpQuestao
         f.Show()
-        f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.Inclui)
+        ClicaBotao(f.CRTBAR1, "INCLUI")
         f.txCodGrupo.Text = "AMB"
         f.txDenominacao.Text = "Ambiente de trabalho"
-        f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBSalva)
+        ClicaBotao(f.CRTBAR1, "SALVA")
         Assert.Equal("Ambiente de trabalho", Valor("SELECT egrDenominacao FROM AVD_QUESTAOAVAL_GRUPO WHERE egrCodGrupo = 'AMB'"))
         Assert.Empty(Dialogos.Mensagens)
     End Sub
@@ -82,11 +82,11 @@ Public Class FormulariosTests
         HSIS.BDConexao.Execute("INSERT INTO AVD_AVALCLIMA_TPQUESTAO VALUES (2, 'Livre', 1, 1)")
         Dim f As New f77AvalClimaQuestoes
         f.Show()
-        f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.Inclui)
+        ClicaBotao(f.CRTBAR1, "INCLUI")
         f.cbGrupo.ListIndex = 0
         f.cbTipoQuestao.ListIndex = 0
         f.txTexto.Text = New String("a"c, 250) & "O que mudaria?"
-        f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBSalva)
+        ClicaBotao(f.CRTBAR1, "SALVA")
         Assert.Equal("O que mudaria?", Valor("SELECT eqsTexto1 FROM AVD_AVALCLIMA_QUESTAO WHERE eqsCodQuestao = 1 AND eqsCodGrupo = 'AMB' AND eqsTipoQuestao = 2"))
         Assert.Empty(Dialogos.Mensagens)
     End Sub
@@ -98,12 +98,12 @@ Public Class FormulariosTests
         HSIS.BDConexao.Execute("INSERT INTO AVD_AVALCLIMA_QUESTAO VALUES (7, 2, 'Gosta do ambiente?', '', 'AMB')")
         Dim f As New f77AvalClimaFichaHeader
         f.Show()
-        f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.Inclui)
+        ClicaBotao(f.CRTBAR1, "INCLUI")
         f.txCodFicha.Text = "F1"
         f.txDenominacao.Text = "Clima 2026"
         f.lstQuestoes.ListIndex = 0
         f.cmdInclui.PerformClick()
-        f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBSalva)
+        ClicaBotao(f.CRTBAR1, "SALVA")
         Assert.Equal(0, CInt(Valor("SELECT efhHabilitado FROM AVD_AVALCLIMA_FICHAHDR WHERE efhCodFicha = 'F1'")))
         Assert.Equal(1, CInt(Valor("SELECT efdOrdemQuestao FROM AVD_AVALCLIMA_FICHADET WHERE efdCodFicha = 'F1' AND efdCodQuestao = 7")))
         Assert.Empty(Dialogos.Mensagens)
