@@ -36,7 +36,7 @@ Partial Friend Class f77AvalClimaQuestoes
             Case "EXCLUI"
                 If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExclui, 0) Then Exit Sub
                 ' A question on a survey sheet stays.
-                If oModObj.CR_fNaoPodeExcluir("SELECT efdCodQuestao FROM AVD_AVALCLIMA_FICHADET WHERE efdCodQuestao=" & CStr(Val(txCodQuestao.Text)), "Ficha de Pesquisa") Then Exit Sub
+                If oModObj.CR_fNaoPodeExcluir("SELECT efdCodQuestao FROM AVD_AVALCLIMA_FICHADET WHERE efdCodQuestao = ?", "Ficha de Pesquisa", Val(txCodQuestao.Text)) Then Exit Sub
                 If oErr.CR_ExibeErros(12, "", 36, "Confirmação", 1) = MsgBoxResult.Yes Then
                     oQst.CodQuestao = CShort(txCodQuestao.Text)
                     oQst.Exclui()

@@ -37,7 +37,7 @@ Partial Friend Class f77AvalClimaTpQuestao
             Case "EXCLUI"
                 If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExclui, 0) Then Exit Sub
                 ' A type that questions use stays.
-                If oModObj.CR_fNaoPodeExcluir("SELECT eqsCodQuestao FROM AVD_AVALCLIMA_QUESTAO WHERE eqsTipoQuestao=" & CStr(Val(txTipoQuestao.Text)), "Cadastro de Questões") Then Exit Sub
+                If oModObj.CR_fNaoPodeExcluir("SELECT eqsCodQuestao FROM AVD_AVALCLIMA_QUESTAO WHERE eqsTipoQuestao = ?", "Cadastro de Questões", Val(txTipoQuestao.Text)) Then Exit Sub
                 If oErr.CR_ExibeErros(12, "", 36, "Confirmação", 1) = MsgBoxResult.Yes Then
                     oTipo.TipoQuestao = CShort(txTipoQuestao.Text)
                     oTipo.Exclui()

@@ -62,7 +62,7 @@ Partial Friend Class f77CadNivelHierarquico
             Case "EXCLUI"
                 If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExclui, 0) Then Exit Sub
                 ' A level that a model evaluation sheet uses stays.
-                If oModObj.CR_fNaoPodeExcluir("SELECT CodNivel FROM AVD_FICHA_HEADER WHERE CodNivel=" & CStr(Val(txCodNivel.Text)), "Ficha de Avaliação Modelo") Then Exit Sub
+                If oModObj.CR_fNaoPodeExcluir("SELECT CodNivel FROM AVD_FICHA_HEADER WHERE CodNivel = ?", "Ficha de Avaliação Modelo", Val(txCodNivel.Text)) Then Exit Sub
                 If oErr.CR_ExibeErros(12, "", 36, "Confirmação", 1) = MsgBoxResult.No Then
                     CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
                     Exit Sub

@@ -166,10 +166,10 @@ Namespace CRLib80
             Return Valor("SELECT COUNT(*) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND UPPER(TABLE_NAME) = UPPER(?) AND UPPER(COLUMN_NAME) = UPPER(?)", pTabela, pColuna) <> "0"
         End Function
 
-        ''' <summary>Runs the program's check query; when it finds rows, tells the user that the
+        ''' <summary>Runs the program's check query (with its ? values); when it finds rows, tells the user that the
         ''' record is used by pDescricao and returns True, so the delete stops.</summary>
-        Public Function CR_fNaoPodeExcluir(ByVal pSql As String, ByVal pDescricao As String) As Boolean
-            If CRSessao.BDConexao.Execute(pSql).EOF Then Return False
+        Public Function CR_fNaoPodeExcluir(ByVal pSql As String, ByVal pDescricao As String, ByVal ParamArray pValores() As Object) As Boolean
+            If Consulta(pSql, pValores).EOF Then Return False
             MsgBox("O registro não pode ser excluído: está sendo utilizado em " & pDescricao & ".", MsgBoxStyle.Critical, "Exclusão")
             Return True
         End Function

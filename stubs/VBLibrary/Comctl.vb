@@ -3,7 +3,7 @@
 
 Namespace VBLibrary
 
-    ''' <summary>VB6 SSTab on a TabControl: Tab is the page index; disabled tabs can't be picked, hidden ones are taken out.</summary>
+    ''' <summary>VB6 SSTab on a TabControl: Tab is the page index; the user can't pick a disabled tab, hidden ones are taken out.</summary>
     Public Class VB6SSTab
         Inherits TabControl
         Implements ISupportInitialize
@@ -65,7 +65,8 @@ Namespace VBLibrary
         End Sub
 
         Protected Overrides Sub OnSelecting(e As TabControlCancelEventArgs)
-            If e.TabPage IsNot Nothing AndAlso mOff.Contains(e.TabPage) Then e.Cancel = True
+            ' Only the user is kept off a disabled tab; code may select it, as in VB6.
+            If Not mSetting AndAlso e.TabPage IsNot Nothing AndAlso mOff.Contains(e.TabPage) Then e.Cancel = True
             MyBase.OnSelecting(e)
         End Sub
 
