@@ -44,6 +44,108 @@ Dim objF77TendenciaAval As New F77CadTendenciaAval
     objF77TendenciaAval.Exibe()
 End Sub
 
+    ''' <summary>
+    ''' Toolbar of the register. New groups take the next code. The quadrant limits and chart type
+    ''' are saved only when the metrics are in use. Saving, deleting and cancelling end in Cancel,
+    ''' which clears the screen and reloads the grid.
+    ''' </summary>
+    Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button)
+        Dim sSQL As String
+
+        On Error GoTo TrataErro
+
+        Select Case Button.Key
+            Case "SAI"
+                VBLibrary.VB6Methods.Unload6(Me)
+                Exit Sub
+            Case "SELECT"
+                RaiseEvent Selecao(oGrupoTendenciaAval)
+                VBLibrary.VB6Methods.Unload6(Me)
+                Exit Sub
+            Case "EDITA"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crALTERAR, 0) Then Exit Sub
+                fInclusao = False
+                SSTab1.Tab = 1
+                SSTab1.TabCaption(1) = "Edição"
+                SSTab1.TabEnabled(1) = True
+                CRTBAR1.CR_SetBarra("222212000")
+            Case "INCLUI"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crALTERAR, 0) Then Exit Sub
+                Call sLimpaTela()
+                fInclusao = True
+                iCodigo = oCadGrupoTendenciaAval.Proximo()
+                txCodGrupo.Text = CStr(iCodigo)
+                fLoading = True
+                cbTipoGrafico.ListIndex = 0
+                txLimQ1.Text = ""
+                txLimQ2.Text = ""
+                fLoading = False
+                cmdTendencias.Enabled = False
+                CRTBAR1.CR_SetBarra("222212000")
+                SSTab1.Enabled = True
+                SSTab1.Tab = 1
+                SSTab1.TabEnabled(1) = True
+                SSTab1.TabCaption(1) = "Inclusão"
+            Case "EXCLUI"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crDELETAR, 0) Then Exit Sub
+                ' Editions, sheet types and the group's own trends refer to the group by its code.
+                sSQL = " = " & CStr(Val(txCodGrupo.Text))
+                If CR77Lib.oModObj.CR_fNaoPodeExcluir("SELECT Edicao FROM ADC_PARAM WHERE CodGrupoTendencias" & sSQL, "Edições de Avaliação") Then Exit Sub
+                If CR77Lib.oModObj.CR_fNaoPodeExcluir("SELECT Edicao FROM ADC_TIPO_FICHAS WHERE CodGrupoTendencias" & sSQL, "Tipos de Fichas") Then Exit Sub
+                If CR77Lib.oModObj.CR_fNaoPodeExcluir("SELECT Codigo FROM ADC_TENDENCIA_AVALIACAO WHERE CodGrupo" & sSQL, "Tendências do Grupo") Then Exit Sub
+                If CR77Lib.oErr.CR_ExibeErros(12, "", 36, "Confirmação", 1) = MsgBoxResult.No Then
+                    CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crbtnCancelar)
+                    Exit Sub
+                End If
+                oGrupoTendenciaAval.Codigo = CShort(txCodGrupo.Text)
+                oCadGrupoTendenciaAval.Exclui(oGrupoTendenciaAval)
+                CR77Lib.oAudit.CR_Registra("Cad. Grupo TendenciaAval/Exclui/Código: " & txCodGrupo.Text)
+                CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crbtnCancelar)
+            Case "SALVA"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crALTERAR, 0) Then Exit Sub
+                If Trim(txDescricao.Text) = "" Then
+                    VBLibrary.VB6Methods.MsgBox6("Falta descrição do Grupo de Tendências!", MsgBoxStyle.Critical, "Crítica")
+                    Exit Sub
+                End If
+                Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
+                With oGrupoTendenciaAval
+                    .Codigo = CShort(txCodGrupo.Text)
+                    .Descricao = txDescricao.Text
+                    .Desativado = chkDesativado.Value
+                    ' An empty limit is stored as 0, which sCarregaObjeto shows empty again.
+                    .TipoGrafico = cbTipoGrafico.ListIndex
+                    .MetricaQ1 = CDbl("0" & Trim(txLimQ1.Text))
+                    .MetricaQ2 = CDbl("0" & Trim(txLimQ2.Text))
+                    .MetricaQ3 = CDbl("0" & Trim(txLimQ3.Text))
+                    .MetricaQ4 = CDbl("0" & Trim(txLimQ4.Text))
+                End With
+                If fInclusao Then
+                    oCadGrupoTendenciaAval.Inclui(oGrupoTendenciaAval, bUsaMetricas)
+                Else
+                    oCadGrupoTendenciaAval.Edita(oGrupoTendenciaAval, bUsaMetricas)
+                End If
+                CR77Lib.oAudit.CR_Registra("Cad. Grupo TendenciaAval/" & If(fInclusao, "Inclui/", "Edita/") & "Código: " & txCodGrupo.Text)
+                CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crbtnCancelar)
+            Case "CANCELA"
+                Call sLimpaTela()
+                fInclusao = False
+                cmdTendencias.Enabled = False
+                CRTBAR1.CR_SetBarra("122222000")
+                SSTab1.Tab = 0
+                SSTab1.TabCaption(1) = "..."
+                SSTab1.TabEnabled(1) = False
+                Call sCarregaGrade()
+        End Select
+
+TrataFim:
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+
+TrataErro:
+        Call CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "CRTBAR1_Clicado", 0)
+        Resume TrataFim
+    End Sub
+
     Private Sub Form_Load() Handles MyBase.Load
 
         CR77Lib.setaHelpContextID(Me)

@@ -135,7 +135,7 @@ Partial Friend Class f77CadFichaParametro
                 Call sCarregaGrid()
 
                 ' Cancelling clears the fields, locks the Edição tab and returns to the list.
-                Call CRTBAR1.CR_ClicaBotao(crCancela)
+                Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crCancela)
 
             Case "EXCLUI"
                 If CR_f76ChecaUsrPriv(lsUsrPrivInd, 3, 0) = False Then Exit Sub
@@ -155,6 +155,38 @@ Partial Friend Class f77CadFichaParametro
                 Unload6(Me)
         End Select
 
+    End Sub
+
+    ''' <summary>
+    ''' Writes the edition on screen: a new one when fModo is 1 (the edition code is then typed),
+    ''' otherwise the one loaded by sCarregaCampos, whose goal type is kept. The scope is the combo
+    ''' position plus one, as sCarregaCampos reads it. An error is shown and nothing is written.
+    ''' </summary>
+    Private Sub sSalva()
+        On Error GoTo L1
+
+        If fModo = 1 Then oFP = New o77Param
+        With oFP
+            .CodEmpresa = HSIS.CodEmpresa
+            .Edicao = Trim(txEdicao.Text)
+            .Nome = txNome.Text
+            .Abrangencia = cbAbrangencia.ListIndex + 1
+            .PesoTotal = CDbl(txPesoTotal.Text)
+            .PermiteCadastroPDI = chkPermiteGerarPDI.Value
+            .Finalizada = chkFinalizada.Value
+            .UsaFichaMetas = chkUsaFichaMetas.Value
+            .CodGrupoTendencias = Val(txGrupoTendencias.Text)
+        End With
+        If fModo = 1 Then
+            oCadFP.Inclui(oFP)
+        Else
+            oCadFP.Edita(oFP)
+        End If
+        mAlterouPeso = False
+        Exit Sub
+
+L1:
+        D_DES.J_sExibeMsg(Err, "sSalva")
     End Sub
 
     Private Sub sCarregaCampos(ByVal pEdicao As String)
@@ -212,7 +244,7 @@ Partial Friend Class f77CadFichaParametro
         Me.Left = 15
 
         fLoad = True
-        lsUsrPrivInd = PARAM
+        lsUsrPrivInd = D_Priv.PARAM
         Me.lblGrupoTendencias.Caption = ""
         mNroEdicaoAtivas = 0
 
@@ -389,7 +421,7 @@ Partial Friend Class f77CadFichaParametro
             .ColSel = .Cols - 1
 
             sEdicao = grAval.Text
-            Call CRTBAR1.CR_ClicaBotao(crEdita)
+            Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crEdita)
         End With
     End Sub
 
@@ -430,7 +462,7 @@ Partial Friend Class f77CadFichaParametro
     Private Sub SSTab1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SSTab1.SelectedIndexChanged
         ' Switching back to the list tab cancels any insert or edit in progress.
         If SSTab1.SelectedIndex = 0 Then
-            CRTBAR1.CR_ClicaBotao(crCancela)
+            CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crCancela)
         End If
     End Sub
 

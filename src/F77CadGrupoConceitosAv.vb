@@ -42,6 +42,97 @@ Partial Friend Class F77CadGrupoConceitosAv
         frm.Exibe(False, sCodGrupo, sGrupoDesc)
     End Sub
 
+    ''' <summary>
+    ''' Toolbar of the register. A new code is typed, starting from the next number when every code
+    ''' is numeric, and stays fixed while editing. Saving, deleting and cancelling end in Cancel,
+    ''' which clears the screen and reloads the grid.
+    ''' </summary>
+    Private Sub CRTBAR1_Clicado(ByVal Button As VB6Button)
+        Dim sSQL As String
+
+        On Error GoTo TrataErro
+
+        Select Case Button.Key
+            Case "SAI", "SELECT"
+                ' Form_Unload hands the group last loaded to the caller.
+                VB6Methods.Unload6(Me)
+                Exit Sub
+            Case "EDITA"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                fInclusao = False
+                txtCodGrupo.Enabled = False
+                SSTab1.Tab = 1
+                SSTab1.set_TabCaption(1, "Edição")
+                SSTab1.set_TabEnabled(1, True)
+                Call CRTBAR1.CR_SetBarra("222212000")
+            Case "INCLUI"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                Call sLimpaTela()
+                fInclusao = True
+                txtCodGrupo.Text = oCadGrupoConceitoAv.fCodGrupoNumerico()
+                txtCodGrupo.Enabled = True
+                cmdConceitos.Enabled = False
+                Call CRTBAR1.CR_SetBarra("222212000")
+                SSTab1.Enabled = True
+                SSTab1.Tab = 1
+                SSTab1.set_TabEnabled(1, True)
+                SSTab1.set_TabCaption(1, "Inclusão")
+            Case "EXCLUI"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExclui, 0) Then Exit Sub
+                sSQL = " = '" & Replace(txtCodGrupo.Text, "'", "''") & "'"
+                If oModObj.CR_fNaoPodeExcluir("SELECT CodGrupo FROM ADC_CONCEITO_AVALIACAO WHERE CodGrupo" & sSQL, "Conceitos do Grupo") Then Exit Sub
+                If oModObj.CR_fNaoPodeExcluir("SELECT CodItem FROM ADC_COMPETENCIA_ITEM WHERE CodGrupoConceitos" & sSQL, "Itens de Avaliação") Then Exit Sub
+                If oErr.CR_ExibeErros(12, "", 36, "Confirmação", 1) = MsgBoxResult.No Then
+                    Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+                    Exit Sub
+                End If
+                oGrupoConceitoAv.CodGrupo = txtCodGrupo.Text
+                oCadGrupoConceitoAv.Exclui(oGrupoConceitoAv)
+                oAudit.CR_Registra("Cad. Grupo de Conceitos/Exclui/Código: " & txtCodGrupo.Text)
+                Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+            Case "SALVA"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                If Trim(txtCodGrupo.Text) = "" Then
+                    MsgBox6("Falta código do Grupo de Conceitos!", MsgBoxStyle.Critical, "Crítica")
+                    Exit Sub
+                End If
+                If Trim(txtDescricao.Text) = "" Then
+                    MsgBox6("Falta descrição do Grupo de Conceitos!", MsgBoxStyle.Critical, "Crítica")
+                    Exit Sub
+                End If
+                MousePointer = VBRUN.MousePointerConstants.vbHourglass
+                With oGrupoConceitoAv
+                    .CodGrupo = Trim(txtCodGrupo.Text)
+                    .Descricao = txtDescricao.Text
+                    .Desativado = chkDesativado.Value
+                End With
+                If fInclusao Then
+                    oCadGrupoConceitoAv.Inclui(oGrupoConceitoAv)
+                Else
+                    oCadGrupoConceitoAv.Edita(oGrupoConceitoAv)
+                End If
+                oAudit.CR_Registra("Cad. Grupo de Conceitos/" & If(fInclusao, "Inclui/", "Edita/") & "Código: " & oGrupoConceitoAv.CodGrupo)
+                Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+            Case "CANCELA"
+                Call sLimpaTela()
+                fInclusao = False
+                cmdConceitos.Enabled = False
+                Call CRTBAR1.CR_SetBarra("122222000")
+                SSTab1.Tab = 0
+                SSTab1.set_TabCaption(1, "...")
+                SSTab1.set_TabEnabled(1, False)
+                Call sCarregaGrade()
+        End Select
+
+ProxReg:
+        MousePointer = VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+
+TrataErro:
+        Call J_sExibeMsg(Err, "CRTBAR1_Clicado")
+        Resume ProxReg
+    End Sub
+
     Private Sub Form_Load() Handles MyBase.Load
         setaHelpContextID(Me)
         Icon = FMDI.Icon

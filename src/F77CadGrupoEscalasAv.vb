@@ -35,6 +35,100 @@ Friend Class F77CadGrupoEscalasAv
 
     End Sub
 
+    ''' <summary>
+    ''' Toolbar of the register. A new code is typed, starting from the next number when every code
+    ''' is numeric, and stays fixed while editing. Saving, deleting and cancelling end in Cancel,
+    ''' which clears the screen and reloads the grid.
+    ''' </summary>
+    Private Sub CRTBAR1_Clicado(ByVal Button As VB6Button)
+        Dim sSQL As String
+
+        On Error GoTo L1
+
+        Select Case Button.Key
+            Case "SAI"
+                VB6Methods.Unload6(Me)
+                Exit Sub
+            Case "SELECT"
+                RaiseEvent Selecao(oGrupoEscalasAv)
+                VB6Methods.Unload6(Me)
+                Exit Sub
+            Case "EDITA"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                fInclusao = False
+                txtCodGrupo.Enabled = False
+                SSTab1.Tab = 1
+                SSTab1.set_TabCaption(1, "Edição")
+                SSTab1.set_TabEnabled(1, True)
+                CRTBAR1.CR_SetBarra("222212000")
+            Case "INCLUI"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                Call sLimpaTela()
+                fInclusao = True
+                txtCodGrupo.Text = oCadGrupoEscalasAv.fCodGrupoNumerico()
+                txtCodGrupo.Enabled = True
+                cmdEscalas.Enabled = False
+                CRTBAR1.CR_SetBarra("222212000")
+                SSTab1.Enabled = True
+                SSTab1.Tab = 1
+                SSTab1.set_TabEnabled(1, True)
+                SSTab1.set_TabCaption(1, "Inclusão")
+            Case "EXCLUI"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExclui, 0) Then Exit Sub
+                sSQL = " WHERE CodGrupoEscala = '" & Replace(txtCodGrupo.Text, "'", "''") & "'"
+                If CR77Lib.oModObj.CR_fNaoPodeExcluir("SELECT CodEscala FROM ADC_ESCALA_NOTAS" & sSQL, "Escalas do Grupo") Then Exit Sub
+                If CR77Lib.oModObj.CR_fNaoPodeExcluir("SELECT CodCompetencia FROM ADC_COMPETENCIA" & sSQL, "Competências") Then Exit Sub
+                If CR77Lib.oErr.CR_ExibeErros(12, "", 36, "Confirmação", 1) = MsgBoxResult.No Then
+                    CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+                    Exit Sub
+                End If
+                oGrupoEscalasAv.CodGrupo = txtCodGrupo.Text
+                oCadGrupoEscalasAv.Exclui(oGrupoEscalasAv)
+                CR77Lib.oAudit.CR_Registra("Cad. Grupo de Escalas/Exclui/Código: " & txtCodGrupo.Text)
+                CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+            Case "SALVA"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                If Trim(txtCodGrupo.Text) = "" Then
+                    VB6Methods.MsgBox6("Falta código do Grupo de Escalas!", MsgBoxStyle.Critical, "Crítica")
+                    Exit Sub
+                End If
+                If Trim(txtDescricao.Text) = "" Then
+                    VB6Methods.MsgBox6("Falta descrição do Grupo de Escalas!", MsgBoxStyle.Critical, "Crítica")
+                    Exit Sub
+                End If
+                Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
+                With oGrupoEscalasAv
+                    .CodGrupo = Trim(txtCodGrupo.Text)
+                    .Descricao = txtDescricao.Text
+                    .Desativado = chkDesativado.Value
+                End With
+                If fInclusao Then
+                    oCadGrupoEscalasAv.Inclui(oGrupoEscalasAv)
+                Else
+                    oCadGrupoEscalasAv.Edita(oGrupoEscalasAv)
+                End If
+                CR77Lib.oAudit.CR_Registra("Cad. Grupo de Escalas/" & If(fInclusao, "Inclui/", "Edita/") & "Código: " & oGrupoEscalasAv.CodGrupo)
+                CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+            Case "CANCELA"
+                Call sLimpaTela()
+                fInclusao = False
+                cmdEscalas.Enabled = False
+                CRTBAR1.CR_SetBarra("122222000")
+                SSTab1.Tab = 0
+                SSTab1.set_TabCaption(1, "...")
+                SSTab1.set_TabEnabled(1, False)
+                Call sCarregaGrade()
+        End Select
+
+L0:
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+
+L1:
+        Call D_DES.J_sExibeMsg(Err, "CRTBAR1_Clicado")
+        Resume L0
+    End Sub
+
     Private Sub Form_Load() Handles MyBase.Load
         CR77Lib.setaHelpContextID(Me)
         Icon = CR77LibView.FMDI.Icon

@@ -136,6 +136,103 @@ L1:
 
     End Function
 
+    ''' <summary>
+    ''' Toolbar of the register. New evaluators take the next code. A password is written only when
+    ''' it was typed (or set for a linked employee), so editing keeps the stored one. Saving,
+    ''' deleting and cancelling end in Cancel, which clears the screen and reloads the grid.
+    ''' </summary>
+    Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button)
+        On Error GoTo L_Erro
+
+        Select Case Button.Key
+            Case "SAI"
+                VBLibrary.VB6Methods.Unload6(Me)
+                Exit Sub
+            Case "SELECT"
+                RaiseEvent Selecao(oAval)
+                VBLibrary.VB6Methods.Unload6(Me)
+                Exit Sub
+            Case "EDITA"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                fInclusao = False
+                SSTab1.Tab = 1
+                SSTab1.TabCaption(1) = "Edição"
+                SSTab1.TabEnabled(1) = True
+                CRTBAR1.CR_SetBarra("2112110")
+            Case "INCLUI"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                Call sLimpaTela()
+                fInclusao = True
+                fAlterouPwd = False
+                lCodPessoa = 0
+                lCodigo = oCadAval.Proximo()
+                txCodAvaliador.Text = CStr(lCodigo)
+                CRTBAR1.CR_SetBarra("2222120")
+                SSTab1.Enabled = True
+                SSTab1.Tab = 1
+                SSTab1.TabEnabled(1) = True
+                SSTab1.TabCaption(1) = "Inclusão"
+            Case "EXCLUI"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExclui, 0) Then Exit Sub
+                If oModObj.CR_fNaoPodeExcluir("SELECT CodAvaliador FROM ADC_FICHA_TAB WHERE CodAvaliador = " & CStr(Val(txCodAvaliador.Text)), "Fichas Tabuladas") Then Exit Sub
+                If oErr.CR_ExibeErros(12, "", 36, "Confirmação", 1) = MsgBoxResult.No Then
+                    CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+                    Exit Sub
+                End If
+                oAval.CodAvaliador = Val(txCodAvaliador.Text)
+                oCadAval.Exclui(oAval)
+                oAudit.CR_Registra("Cad. Avaliadores/Exclui/Código: " & txCodAvaliador.Text)
+                CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+            Case "SALVA"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                If Trim(txNomeAvaliador.Text) = "" Then
+                    VBLibrary.VB6Methods.MsgBox6("Falta nome do Avaliador!", MsgBoxStyle.Critical, "Crítica")
+                    Exit Sub
+                End If
+                ' The evaluator enters the portal with this login.
+                If Trim(txUsuario.Text) = "" Then
+                    VBLibrary.VB6Methods.MsgBox6("Falta usuário de acesso ao portal!", MsgBoxStyle.Critical, "Crítica")
+                    Exit Sub
+                End If
+                Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
+                With oAval
+                    .CodAvaliador = Val(txCodAvaliador.Text)
+                    .NomeAvaliador = txNomeAvaliador.Text
+                    .CodPessoa = If(lCodPessoa > 0, lCodPessoa, 0)
+                    .Usuario = txUsuario.Text
+                    .Pwd = If(fAlterouPwd, txSenha.Text, "")
+                    .PwdTemp = .Pwd
+                    .Email = txEmail.Text
+                    .TrocaSenhaProxAc = chkTrocaSenha.Value
+                    .Desativado = chkDesativado.Value
+                End With
+                If fInclusao Then
+                    oCadAval.Inclui(oAval)
+                Else
+                    oCadAval.Edita(oAval)
+                End If
+                oAudit.CR_Registra("Cad. Avaliadores/" & If(fInclusao, "Inclui/", "Edita/") & "Código: " & txCodAvaliador.Text)
+                CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+            Case "CANCELA"
+                Call sLimpaTela()
+                fInclusao = False
+                fAlterouPwd = False
+                lCodPessoa = 0
+                CRTBAR1.CR_SetBarra("1222220")
+                SSTab1.Tab = 0
+                SSTab1.TabCaption(1) = "..."
+                SSTab1.TabEnabled(1) = False
+                Call sCarregaGrade()
+        End Select
+
+L_Fim:
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+L_Erro:
+        D_DES.J_sExibeMsg(Err, "CRTBAR1_Clicado")
+        Resume L_Fim
+    End Sub
+
     Private Sub Form_Load() Handles MyBase.Load
 
         CR77Lib.setaHelpContextID(Me)

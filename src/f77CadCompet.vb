@@ -105,6 +105,140 @@ Friend Class f77CadCompet
         Me.lblGrupoEscalas.Caption = pCodGrupoEsc.Descricao
     End Sub
 
+    ''' <summary>
+    ''' Toolbar of the register. A new code is typed, starting from the next number when every code
+    ''' is numeric, and stays fixed while editing. Saving, deleting and cancelling all end in
+    ''' Cancel, which clears the screen and reloads the grid.
+    ''' </summary>
+    Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button)
+        Dim sSQL As String
+        Dim oReport As CRRelMgr80.CRGerenciadorRelatorios
+
+        On Error GoTo Erro_CRTBAR1_Clicado
+
+        Select Case Button.Key
+            Case "SAI"
+                VB6Methods.Unload6(Me)
+                Exit Sub
+            Case "SELECT"
+                RaiseEvent Selecao(Me.oComp)
+                VB6Methods.Unload6(Me)
+                Exit Sub
+            Case "EDITA"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(Me.sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                Me.fInclusao = False
+                Me.txCodCompetencia.Enabled = False
+                ' The employee link can be changed only while the goal is shown in the portal.
+                Me.CRMATR1.CR_iBloqueado = (Me.chkExibePortal.Value <> 1)
+                Me.SSTab1.Tab = 1
+                Me.SSTab1.TabCaption(1) = "Edição"
+                Me.SSTab1.TabEnabled(1) = True
+                Me.CRTBAR1.CR_SetBarra("2112111")
+            Case "INCLUI"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(Me.sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                Call sLimpaTela()
+                Me.fInclusao = True
+                Me.fLoading = True
+                Me.txCodCompetencia.Text = Me.oCadComp.fCodCompetNumerica()
+                Me.fLoading = False
+                Me.txCodCompetencia.Enabled = True
+                Me.CRMATR1.CR_iBloqueado = True
+                Me.CRTBAR1.CR_SetBarra("2222121")
+                Me.SSTab1.Enabled = True
+                Me.SSTab1.Tab = 1
+                Me.SSTab1.TabEnabled(1) = True
+                Me.SSTab1.TabCaption(1) = "Inclusão"
+                ' Items can be opened only once the competency is saved.
+                Me.cmdItens.Enabled = False
+            Case "EXCLUI"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(Me.sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExclui, 0) Then Exit Sub
+                sSQL = " WHERE CodCompetencia = '" & Replace(Me.txCodCompetencia.Text, "'", "''") & "'"
+                If CR77Lib.oModObj.CR_fNaoPodeExcluir("SELECT CodCompetencia FROM ADC_PARAM_DET" & sSQL, "Ficha de Avaliação Modelo") Then Exit Sub
+                If CR77Lib.oModObj.CR_fNaoPodeExcluir("SELECT CodCompetencia FROM ADC_COMPETENCIA_ITEM" & sSQL, "Itens de Avaliação") Then Exit Sub
+                If CR77Lib.oErr.CR_ExibeErros(12, "", 36, "Confirmação", 1) = MsgBoxResult.No Then
+                    Me.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+                    Exit Sub
+                End If
+                Me.oComp.CodCompetencia = Me.txCodCompetencia.Text
+                Me.oCadComp.Exclui(Me.oComp)
+                CR77Lib.oAudit.CR_Registra("Cad.Competencias/Exclui/Código: " & Me.txCodCompetencia.Text)
+                Me.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+            Case "SALVA"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(Me.sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                If Trim(Me.txCodCompetencia.Text) = "" Then
+                    VB6Methods.MsgBox6("Falta código da Competência!", vbCritical, "Crítica")
+                    Exit Sub
+                End If
+                If Trim(Me.txDenominacao.Text) = "" Then
+                    VB6Methods.MsgBox6("Falta nome da Competência!", vbCritical, "Crítica")
+                    Exit Sub
+                End If
+                If Trim(Me.txDescricao.Text) = "" Then
+                    VB6Methods.MsgBox6("Falta descrição da Competência!", vbCritical, "Crítica")
+                    Exit Sub
+                End If
+                ' A goal shown in the portal belongs to an edition, whose sheets list it.
+                If Me.txEdicao.Visible And Trim(Me.txEdicao.Text) = "" Then
+                    VB6Methods.MsgBox6("Falta edição da Meta!", vbCritical, "Crítica")
+                    Exit Sub
+                End If
+                Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
+                With Me.oComp
+                    .CodCompetencia = Trim(Me.txCodCompetencia.Text)
+                    .Denominacao = Me.txDenominacao.Text
+                    ' Six slices of 250 characters, as sCarregaObjeto joins them.
+                    .Descricao01 = Mid(Me.txDescricao.Text, 1, 250)
+                    .Descricao02 = Mid(Me.txDescricao.Text, 251, 250)
+                    .Descricao03 = Mid(Me.txDescricao.Text, 501, 250)
+                    .Descricao04 = Mid(Me.txDescricao.Text, 751, 250)
+                    .Descricao05 = Mid(Me.txDescricao.Text, 1001, 250)
+                    .Descricao06 = Mid(Me.txDescricao.Text, 1251, 250)
+                    .CodGrupoEscalas = Me.txCodGrupoEscalas.Text
+                    .ExibePortal = Me.chkExibePortal.Value
+                    .CodPessoaVinculada = If(.ExibePortal = 1 And Me.lCodPessoa > 0, Me.lCodPessoa, 0)
+                    .Edicao = Me.txEdicao.Text
+                End With
+                CR77Lib.oAudit.CR_Registra("Cad.Competencias/" & If(Me.fInclusao, "Inclui/", "Edita/") & "Código: " & Me.oComp.CodCompetencia)
+                If Me.fInclusao Then
+                    Me.oCadComp.Inclui(Me.oComp)
+                Else
+                    Me.oCadComp.Edita(Me.oComp)
+                End If
+                Me.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+            Case "CANCELA"
+                Call sLimpaTela()
+                Me.fInclusao = False
+                Me.cmdItens.Enabled = False
+                Me.CRTBAR1.CR_SetBarra("1222221")
+                ' fLoading keeps SSTab1_Click from pressing a button on leaving the edit tab.
+                Me.fLoading = True
+                Me.SSTab1.Tab = 0
+                Me.fLoading = False
+                Me.SSTab1.TabCaption(1) = "..."
+                Me.SSTab1.TabEnabled(1) = False
+                Call sCarregaGrade()
+            Case "IMPRIME"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(Me.sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivImprime, 0) Then Exit Sub
+                oReport = New CRRelMgr80.CRGerenciadorRelatorios
+                CRRelMgr80.CR77LibRelats.CR_s77SetRPreviewDim(oReport, Me.lblTitulo.Caption)
+                With oReport
+                    .LogOnServer(CR77Lib.CR_oRegConexao.FonteDados, CR77Lib.CR_oRegConexao.UserID, CR77Lib.CR_oRegConexao.UserPWD)
+                    .SetFormula("NomEmpr = '" & CR77LibLogin.HSIS.NomeEmpresa & "'", 0)
+                    .ReportFileName = CR77Lib.CR_f76MontaNomeExterno("adcCompet_o.rpt", True, 0)
+                    ' With a competency on screen only it is printed; otherwise the whole register.
+                    .SelectionFormula = If(Me.txCodCompetencia.Text <> "", "{ADC_COMPETENCIA.CodCompetencia} = '" & Me.txCodCompetencia.Text & "'", "")
+                    If Not .Action(1) Then CR77Lib.oErr.CR_ExibeErros(.CodErro, .MsgErro, 16, "Impressão", 0)
+                End With
+        End Select
+
+Saida_CRTBAR1_Clicado:
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+Erro_CRTBAR1_Clicado:
+        Call D_DES.J_sExibeMsg(Err, "CRTBAR1_Clicado")
+        Resume Saida_CRTBAR1_Clicado
+    End Sub
+
     Private Sub Form_Load() Handles MyBase.Load
         Call CR77Lib.setaHelpContextID(Me)
         Me.Icon = CR77LibView.FMDI.Icon

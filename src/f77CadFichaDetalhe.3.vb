@@ -91,6 +91,21 @@ Partial Friend Class f77CadFichaDetalhe
 
     End Sub
 
+    ''' <summary>
+    ''' After a move the arrows follow the selected question: up only while another question is
+    ''' above it and down only while one is below it, within its competency.
+    ''' </summary>
+    Private Sub VerifBotaoMoverSeq()
+        Dim oNode As VBLibrary.VB6Node = TWQuestionario.SelectedItem
+
+        cmdMoverCima.Enabled = False
+        cmdMoverBaixo.Enabled = False
+        If oNode Is Nothing Then Exit Sub
+        If InStr(oNode.Key, "*") <= 0 Then Exit Sub
+        cmdMoverCima.Enabled = Not oNode.Previous Is Nothing
+        cmdMoverBaixo.Enabled = Not oNode.Next Is Nothing
+    End Sub
+
     Private Sub RecarregaTW()
         Dim i As VBLibrary.VB6Node
         Dim iChaveAux As String

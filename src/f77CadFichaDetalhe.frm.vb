@@ -624,5 +624,93 @@ Partial Class f77CadFichaDetalhe
 
     End Sub
 
+    ''' <summary>
+    ''' Writes the sheet held in oFD for the job pCodCargo: a header row without competency, one row
+    ''' per question of the tree in tree order, and the evaluator types chosen in
+    ''' f77CadFichaDetalheAval. With employees chosen, one sheet is written per employee, whose code
+    ''' ends the key where the evaluators' key has "-1". Editing first removes the questions taken
+    ''' out of the tree, then rewrites the sheet's rows. Returns False when the evaluator choice is
+    ''' cancelled, a removed question cannot go, or an error occurs.
+    ''' </summary>
+    Private Function fSalva(ByRef pCodCargo As String) As Boolean
+        Dim oNode As VBLibrary.VB6Node
+        Dim oItem As o77ParamDet
+        Dim sChave As String
+        Dim iPessoa As Short
+        Dim iItem As Integer
+
+        On Error GoTo Erro_fSalva
+
+        If Not fListaAvaliadores() Then Exit Function
+
+        sChave = oFD.ChvIdentificacao
+        If mCodPessoas.Count > 0 Then sChave = VB.Left(sChave, InStrRev(sChave, "#")) & "-1"
+
+        If fModo = 0 Then
+            For Each oNode In mNodesExcluir
+                If InStr(oNode.Key, "*") > 0 Then
+                    oItem = New o77ParamDet
+                    oItem.CodEmpresa = oFD.CodEmpresa
+                    oItem.Edicao = oFD.Edicao
+                    oItem.ChvIdentificacao = oFD.ChvIdentificacao
+                    oItem.CodCompetencia = Replace(oNode.Parent.Tag, "&", "")
+                    oItem.CodItemCompet = oNode.Tag
+                    If Not oCadFD.ExcluiItem(oItem) Then Exit Function
+                End If
+            Next
+            mNodesExcluir.Clear()
+        End If
+
+        For iPessoa = 1 To Math.Max(1, mCodPessoas.Count)
+            With oFD
+                If mCodPessoas.Count > 0 Then
+                    .CodPessoaAvaliado = mCodPessoas(iPessoa)
+                    .ChvIdentificacao = Replace(sChave, "-1", CStr(mCodPessoas(iPessoa)))
+                End If
+                .CodCargo = pCodCargo
+                .Finalizada = chkFinalizada.Value
+                .CodCompetencia = ""
+                .CodItemCompet = ""
+                .NroItem = 0
+                .PesoItem = 0
+                If fModo = 0 Then oCadFD.Exclui(oFD, 1)
+                oCadFD.Inclui(oFD)
+            End With
+            iItem = 0
+            For Each oNode In TWQuestionario.Nodes
+                If InStr(oNode.Key, "*") > 0 Then
+                    iItem = iItem + 1
+                    oItem = New o77ParamDet
+                    With oItem
+                        .CodEmpresa = oFD.CodEmpresa
+                        .Edicao = oFD.Edicao
+                        .ChvIdentificacao = oFD.ChvIdentificacao
+                        .TipoAvaliacao = oFD.TipoAvaliacao
+                        .NroFilial = oFD.NroFilial
+                        .CodLotacao = oFD.CodLotacao
+                        .CodGrupoCargos = oFD.CodGrupoCargos
+                        .CodCargo = oFD.CodCargo
+                        .CodPessoaAvaliado = oFD.CodPessoaAvaliado
+                        .CodPessoaRespons = oFD.CodPessoaRespons
+                        .Finalizada = oFD.Finalizada
+                        .CodCompetencia = Replace(oNode.Parent.Tag, "&", "")
+                        .CodItemCompet = oNode.Tag
+                        .NroItem = iItem
+                        ' A manual weight is the text of "(Peso: n)" in the node; automatic ones stay 0.
+                        If mTipoPeso <> 1 Then .PesoItem = CDbl(Trim(Mid(oNode.Text, InStr(oNode.Text, "Peso: ") + 6, Len6(oNode.Text) - (InStr(oNode.Text, "Peso: ") + 6))))
+                    End With
+                    oCadFD.Inclui(oItem)
+                End If
+            Next
+        Next
+
+        oFD.ChvIdentificacao = sChave
+        Call sGravaAvaliadores(oFD)
+        fSalva = True
+        Exit Function
+
+Erro_fSalva:
+        Call oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "fSalva", 0)
+    End Function
 
 End Class

@@ -848,6 +848,48 @@ PROC_ERR:
     End Sub
 
 
+    ''' <summary>
+    ''' Fills the filters and the grid header, then starts the employee selector. A branch, lotação
+    ''' or job title given by the caller is chosen and locked in its list.
+    ''' </summary>
+    Private Sub Form_Load()
+        Dim i As Short
+
+        CR77Lib.setaHelpContextID(Me)
+        Me.Icon = CR77LibView.FMDI.Icon
+
+        With oMte
+            .BD = CR77LibLogin.HSIS.BDConexao
+            .TipoBanco = CR77LibLogin.HSIS.BDClasse
+        End With
+
+        ' The comparisons in the order ExecSelec reads them.
+        For Each sComp As String In New String() {"=", ">", "<", ">=", "<=", "<>"}
+            cbCond.AddItem(sComp, -1)
+            cbCondRS.AddItem(sComp, -1)
+        Next
+
+        Call cmdInicialFiltros_Click()
+        If mNroFilial > 0 Then
+            For i = 0 To cbFilial.ListCount - 1
+                If cbFilial.ItemData(i) = mNroFilial Then cbFilial.ListIndex = i
+            Next i
+            cbFilial.Enabled = False
+        End If
+        Call sListaLotacao()
+        Call sListaCargo()
+        Call MontaGrid()
+
+        ' Any kind of registration, person and situation; dismissed people are filtered on the grid.
+        With CRLibMatric.MATRIC
+            .Cadastro = 0
+            .Pessoa = 0
+            .Situacao = 0
+            .PermiteSelecao = True
+        End With
+        CRLibMatric.CR_fStartMATRIC(CRMATR1)
+    End Sub
+
     Private Sub Form_Unload(ByRef Cancel As Short) Handles MyBase.Unload
         On Error Resume Next
 

@@ -90,6 +90,115 @@ Friend Class f77CadItemCompet
 
     End Sub
 
+    ''' <summary>
+    ''' Toolbar of the items of one competency. A new code is typed, starting from the next number
+    ''' when every code of the competency is numeric. As a picker, Select hands the item on and Exit
+    ''' hands on an empty item marked as cancelled.
+    ''' </summary>
+    Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button)
+        Dim sSQL As String
+
+        On Error GoTo Trata_Erro
+
+        Select Case Button.Key
+            Case "SAI"
+                RaiseEvent Selecao(New o77ItemCompet, True)
+                Call Unload6(Me)
+                Exit Sub
+            Case "SELECT"
+                RaiseEvent Selecao(oIComp, False)
+                Call Unload6(Me)
+                Exit Sub
+            Case "EDITA"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                fInclusao = False
+                txCodItem.Enabled = False
+                SSTab1.Tab = 1
+                SSTab1.set_TabCaption(1, "Edição")
+                SSTab1.set_TabEnabled(1, True)
+                CRTBAR1.CR_SetBarra("2112110")
+            Case "INCLUI"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                Call sLimpaTela()
+                fInclusao = True
+                txCodItem.Text = oCadIComp.fCodItemNumerico(txCodCompetencia.Text)
+                txCodItem.Enabled = True
+                CRTBAR1.CR_SetBarra("2222120")
+                SSTab1.Enabled = True
+                SSTab1.Tab = 1
+                SSTab1.set_TabEnabled(1, True)
+                SSTab1.set_TabCaption(1, "Inclusão")
+            Case "EXCLUI"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExclui, 0) Then Exit Sub
+                sSQL = "SELECT CodItemCompet FROM ADC_PARAM_DET"
+                sSQL = sSQL & " WHERE CodCompetencia = '" & Replace(txCodCompetencia.Text, "'", "''") & "'"
+                sSQL = sSQL & " AND CodItemCompet = '" & Replace(txCodItem.Text, "'", "''") & "'"
+                If CR77Lib.oModObj.CR_fNaoPodeExcluir(sSQL, "Ficha de Avaliação Modelo") Then Exit Sub
+                If CR77Lib.oErr.CR_ExibeErros(12, "", 36, "Confirmação", 1) = MsgBoxResult.No Then
+                    CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+                    Exit Sub
+                End If
+                oCadIComp.Exclui(txCodCompetencia.Text, txCodItem.Text)
+                CR77Lib.oAudit.CR_Registra("Itens Avaliação/Exclui/Código: " & txCodCompetencia.Text & ":" & txCodItem.Text)
+                CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+            Case "SALVA"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                If Trim(txCodItem.Text) = "" Then
+                    Call MsgBox6("Falta código do Item de Avaliação!", MsgBoxStyle.Critical, "Crítica")
+                    Exit Sub
+                End If
+                If Trim(txDenominacao.Text) = "" Then
+                    Call MsgBox6("Falta denominação do Item de Avaliação!", MsgBoxStyle.Critical, "Crítica")
+                    Exit Sub
+                End If
+                If Trim(txDescricao.Text) = "" Then
+                    Call MsgBox6("Falta descrição do Item de Avaliação!", MsgBoxStyle.Critical, "Crítica")
+                    Exit Sub
+                End If
+                Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
+                With oIComp
+                    .CodCompetencia = txCodCompetencia.Text
+                    .CodItem = Trim(txCodItem.Text)
+                    .Denominacao = txDenominacao.Text
+                    ' Six slices of 250 characters, as sCarregaObjeto joins them.
+                    .Descricao01 = Mid(txDescricao.Text, 1, 250)
+                    .Descricao02 = Mid(txDescricao.Text, 251, 250)
+                    .Descricao03 = Mid(txDescricao.Text, 501, 250)
+                    .Descricao04 = Mid(txDescricao.Text, 751, 250)
+                    .Descricao05 = Mid(txDescricao.Text, 1001, 250)
+                    .Descricao06 = Mid(txDescricao.Text, 1251, 250)
+                    .CodGrupoConceitos = txCodGrupoConceitos.Text
+                    .Desativada = chkDesativada.Value
+                End With
+                If fInclusao Then
+                    oCadIComp.Inclui(oIComp)
+                Else
+                    oCadIComp.Edita(oIComp)
+                End If
+                CR77Lib.oAudit.CR_Registra("Itens Avaliação/" & If(fInclusao, "Inclui/", "Edita/") & "Código: " & txCodCompetencia.Text & ":" & oIComp.CodItem)
+                CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+            Case "CANCELA"
+                Call sLimpaTela()
+                fInclusao = False
+                CRTBAR1.CR_SetBarra("1222220")
+                ' fLoading keeps SSTab1_Click from pressing Cancel again on leaving the edit tab.
+                fLoading = True
+                SSTab1.Tab = 0
+                fLoading = False
+                SSTab1.set_TabCaption(1, "...")
+                SSTab1.set_TabEnabled(1, False)
+                Call sCarregaGrade()
+        End Select
+
+Trata_Fim:
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+
+Trata_Erro:
+        Call J_sExibeMsg(Err, "CRTBAR1_Clicado")
+        Resume Trata_Fim
+    End Sub
+
     Private Sub Form_Load() Handles MyBase.Load
 
         Dim oSubTipoFicha As o77SubParam

@@ -16,6 +16,11 @@ Partial Friend Class f77CadSubParametros
     Dim mUsaFichaMetas As Short
     Dim mAlterouPeso As Boolean ' social 195 - PESO DAS EDIÇÕES E SUBPARAMETROS 
     Dim fLoad As Boolean
+    ' Privileges checked by CR_f76ChecaUsrPriv and the toolbar buttons this form presses.
+    Private Const AC_EDITA As Short = 2
+    Private Const AC_EXCLUI As Short = 3
+    Private Const ACAO_EDIT As Short = 4
+    Private Const ACAO_CANCEL As Short = 7
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Public Sub New()
@@ -330,6 +335,60 @@ Partial Friend Class f77CadSubParametros
 				Unload6(Me)
 		End Select
     End Sub
+    ''' <summary>
+    ''' Writes the sheet type on screen for the edition: a new one when fModo is 1, otherwise the
+    ''' one being edited (mTipoFicha). Lists and dates are stored as sCarregaCampos reads them back.
+    ''' An error is shown and nothing is written.
+    ''' </summary>
+    Private Sub sSalva()
+        On Error GoTo L1
+
+        oSP = New o77SubParam
+        With oSP
+            .CodEmpresa = HSIS.CodEmpresa
+            .Edicao = mEdicao
+            .Nome = txNome.Text
+            .TipoFicha = mTipoFicha
+            .TipoAvaliacao = cbTipoAvaliacao.ListIndex + 1
+            .NroEixo = cbEixo.ListIndex + 1
+            .TipoPeso = cbTratativaPeso.ListIndex + 1
+            .PermiteIndividual = chkPermiteIndividual.Value
+            .UsaConsensual = chkUsaConsensual.Value
+            .PesoTotal = CDbl(txPesoTotal.Text)
+            .DataIniInclusao = txeDtIniInclusao.FormattedText
+            .DataFimInclusao = txeDtFimInclusao.FormattedText
+            .DataIniRevisao = txeDtIniRevisao.FormattedText
+            .DataFimRevisao = txeDtFimRevisao.FormattedText
+            .DataIniTabulacao = txeDtIniAvaliacao.FormattedText
+            .DataFimTabulacao = txeDtFimAvaliacao.FormattedText
+            .PermiteAlterarResposta = chkPermiteAlterarResposta.Value
+            .PermiteAvaliacaoExtra = chkPermiteAvalExterna.Value
+            .TextoAbertura = txTextoInicio.Text
+            .TextoFim = txTextoFim.Text
+            .Q1 = cbQ1.ListIndex
+            .Q2 = cbQ2.ListIndex
+            .Q3 = cbQ3.ListIndex
+            .Q4 = cbQ4.ListIndex
+            .Finalizada = chkFinalizada.Value
+            .QtdMinMetas = Val(txQtdMinMetas.Text)
+            .QtdMaxMetas = Val(txQtdMaxMetas.Text)
+            .CodGrupoTendencias = Val(txGrupoTendencias.Text)
+            .TempoMinAdmissao = Val(txTempoMinAdmissao.Text)
+            .UsaGrupoConceitos = chkUsaGrupoConceitos.Value
+            .NotificaAvaliador = chkNotificaAvaliador.Value
+        End With
+        If fModo = 1 Then
+            oCadSP.Inclui(oSP)
+        Else
+            oCadSP.Edita(oSP)
+        End If
+        mAlterouPeso = False
+        Exit Sub
+
+L1:
+        D_DES.J_sExibeMsg(Err, "sSalva")
+    End Sub
+
 	''' <summary>
 	''' Only the first record returned for the edition and type is used. Nothing is filled when none
 	''' exists.

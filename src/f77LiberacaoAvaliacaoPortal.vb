@@ -23,6 +23,96 @@ Friend Class f77LiberacaoAvaliacaoPortal
         MyBase.ObjectIsInitializing = False
     End Sub
 
+    ''' <summary>
+    ''' Toolbar of the releases. Edition, level and period are the key: they are typed only when
+    ''' including, and a grid click loads a release for editing. Saving writes the release whether
+    ''' it exists or not. Saving, deleting and cancelling end in Cancel, which clears the fields and
+    ''' reloads the grid.
+    ''' </summary>
+    Private Sub CRTBAR1_Clicado(ByVal Button As VB6.VB6Button)
+        On Error GoTo L1
+
+        Select Case Button.Key
+            Case "INCLUI"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                Call sLimpaTela()
+                frEdicao.Enabled = True
+                txEdicao.Enabled = True
+                txCodNivel.Enabled = True
+                cmdCodNivel.Enabled = True
+                cbPeriodo.Enabled = True
+                CRTBAR1.CR_SetBarra("2222100")
+                txEdicao.SetFocus()
+            Case "EDITA"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                Call sCarregaObjeto()
+                frEdicao.Enabled = True
+                CRTBAR1.CR_SetBarra("2212100")
+            Case "EXCLUI"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExclui, 0) Then Exit Sub
+                If CR77Lib.oErr.CR_ExibeErros(12, "", 36, "Confirmação", 1) = MsgBoxResult.No Then
+                    CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.MONTA_CONSULTA)
+                    Exit Sub
+                End If
+                oCadWPar.Exclui(txEdicao.Text, Val(txCodNivel.Text), cbPeriodo.ListIndex)
+                CR77Lib.oAudit.CR_Registra("Liberação Portal/Exclui/Edição: " & txEdicao.Text & " Nível: " & txCodNivel.Text & " Período: " & cbPeriodo.ListIndex)
+                CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.MONTA_CONSULTA)
+            Case "SALVA"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                If Trim(txEdicao.Text) = "" Then
+                    VB6.VB6Methods.MsgBox6("Informe a Edição da Avaliação!", MsgBoxStyle.Critical, "Crítica")
+                    Exit Sub
+                End If
+                If Val(txCodNivel.Text) = 0 Then
+                    VB6.VB6Methods.MsgBox6("Informe o Nível Hierárquico!", MsgBoxStyle.Critical, "Crítica")
+                    Exit Sub
+                End If
+                If Not VB6.VB6Methods.IsDate6(mskDataInicio.FormattedText) Then
+                    CR77Lib.oErr.CR_Msg(22, 16, "Crítica")
+                    mskDataInicio.SetFocus()
+                    Exit Sub
+                End If
+                If Not VB6.VB6Methods.IsDate6(mskDataFim.FormattedText) Then
+                    CR77Lib.oErr.CR_Msg(22, 16, "Crítica")
+                    mskDataFim.SetFocus()
+                    Exit Sub
+                End If
+                If CDate(mskDataInicio.FormattedText) > CDate(mskDataFim.FormattedText) Then
+                    CR77Lib.oErr.CR_Msg(238, 16, "Crítica")
+                    mskDataFim.SetFocus()
+                    Exit Sub
+                End If
+                oWebPar = New o77WebAvdParametros
+                With oWebPar
+                    .Edicao = Trim(txEdicao.Text)
+                    .CodNivel = Val(txCodNivel.Text)
+                    .Periodo = cbPeriodo.ListIndex
+                    .DataInicio = mskDataInicio.FormattedText
+                    .DataFim = mskDataFim.FormattedText
+                    ' optStatus(0) is "Encerrado" (0) and optStatus(1) "Aberto" (1), as sCarregaObjeto reads them.
+                    .Status = If(optStatus(0).Value, 0, 1)
+                    ' A blank or incomplete warning date is left out, which keeps the stored one.
+                    .DataAntecedencia = If(VB6.VB6Methods.IsDate6(mskDataAntecedencia.FormattedText), mskDataAntecedencia.FormattedText, "")
+                    .TempoIndeterminado = chkTempoIndeterminado.Value
+                End With
+                oCadWPar.Salva(oWebPar)
+                CR77Lib.oAudit.CR_Registra("Liberação Portal/Salva/Edição: " & oWebPar.Edicao & " Nível: " & oWebPar.CodNivel & " Período: " & oWebPar.Periodo)
+                CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.MONTA_CONSULTA)
+            Case "CANCELA"
+                Call sLimpaTela()
+                frEdicao.Enabled = False
+                cmdCodNivel.Enabled = False
+                CRTBAR1.CR_SetBarra("1222200")
+                Call sCarregaGrade()
+            Case "SAI"
+                VB6.VB6Methods.Unload6(Me)
+        End Select
+        Exit Sub
+
+L1:
+        D_DES.J_sExibeMsg(Err, "CRTBAR1_Clicado")
+    End Sub
+
     Private Sub cbPeriodo_Click() Handles cbPeriodo.Click
         ' Any user edit moves the toolbar to the "2221100" state; programmatic loads are skipped
         ' through fLoading.

@@ -252,6 +252,61 @@ Partial Friend Class f77RelatorioGeralAdc
                 lstItemAvaliacao.ListIndex = 0
         End Select
     End Sub
+    ''' <summary>
+    ''' Print builds this station's summary of the chosen edition and sheet type with the filters on
+    ''' screen (fGeraResumoRelats, ADC_RESUMO_* tables) and prints it, filtered by the station, with
+    ''' the options chosen as formulas. Exit closes the form.
+    ''' </summary>
+    Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button) Handles CRTBAR1.Clicado
+        Dim iTipoFicha As Short
+        Dim iQuebra As Short
+        Dim sEixoX As String = ""
+        Dim sEixoY As String = ""
+
+        On Error GoTo Trata_Erro
+
+        Select Case Button.Key
+            Case "IMPRIME"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivImprime, 0) Then Exit Sub
+                If mEdicao = "" Then
+                    VBLibrary.VB6Methods.MsgBox6("Selecione uma Edição!", MsgBoxStyle.Critical, "Crítica")
+                    Exit Sub
+                End If
+                ' Index 0, "TODAS", takes every sheet type; the others read "code - name".
+                If cbSelTipoAvaliacao.ListIndex > 0 Then iTipoFicha = Val(cbSelTipoAvaliacao.List(cbSelTipoAvaliacao.ListIndex))
+                ' The break is the checked option: 0 company up to 5 individual.
+                For iQuebra = 0 To 4
+                    If optQbr(iQuebra).Value Then Exit For
+                Next
+                Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
+                If Not fGeraResumoRelats(mEdicao, iTipoFicha, iQuebra, If(chkGrafBox.Value = VBLibrary.VBRUN.CheckBoxConstants.vbChecked, 1, 0), sEixoX, sEixoY) Then
+                    CR77Lib.oErr.CR_Msg(289, 16, "Crítica")
+                    GoTo Trata_Fim
+                End If
+                CRRelMgr80.CR77LibRelats.CR_s77SetRPreviewDim(Report1, "Relatório de Fichas")
+                With Report1
+                    .LogOnServer(CR77Lib.CR_oRegConexao.FonteDados, CR77Lib.CR_oRegConexao.UserID, CR77Lib.CR_oRegConexao.UserPWD)
+                    .SelectionFormula = "{ADC_RESUMO_HEADER.NroEstacao} = " & CR77LibLogin.HSIS.NroEstacao
+                    .SetFormula("NomEmpr = '" & CR77LibLogin.HSIS.NomeEmpresa & "'", 0)
+                    .SetFormula("TipoQuebra = " & iQuebra, 1)
+                    .SetFormula("Sintetica = " & chkSintetica.Value, 2)
+                    .SetFormula("EvidComentPlanoAc = " & chkEvidComentPlanoAc.Value, 3)
+                    .SetFormula("GraficoBox = " & If(chkGrafBox.Value = VBLibrary.VBRUN.CheckBoxConstants.vbChecked, mTipoGraficoBOX, 0), 4)
+                    .ReportFileName = CR77Lib.CR_f76MontaNomeExterno("adcResumoFichas_o.rpt", True, 0)
+                    If Not .Action(1) Then CR77Lib.oErr.CR_ExibeErros(.CodErro, .MsgErro, 16, "Impressão", 0)
+                End With
+            Case "SAI"
+                VBLibrary.VB6Methods.Unload6(Me)
+                Exit Sub
+        End Select
+
+Trata_Fim:
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+Trata_Erro:
+        CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "CRTBAR1_Clicado", 0)
+        Resume Trata_Fim
+    End Sub
     Private Sub CRMATR1_Erro(ByVal CodErro As Integer, ByVal Descricao As String, ByVal Onde As String, ByVal Tipo As Short) Handles CRMATR1.Erro
         Dim iResp As Short
         iResp = CR77Lib.oErr.CR_ExibeErros(CodErro, Descricao, 16, "Seleção de Matrícula", Tipo)

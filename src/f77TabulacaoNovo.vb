@@ -122,6 +122,76 @@ Partial Friend Class f77TabulacaoNovo
 
     End Sub
 
+    ''' <summary>
+    ''' Toolbar of the grading. Edit opens the item loaded by a grid click; Save writes the
+    ''' evaluator, the date, the item's grade and texts and the sheet's completion flag for the
+    ''' evaluation type chosen, then reloads the sheet; Cancel closes the item.
+    ''' </summary>
+    Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button)
+        Dim iTipo As Short
+
+        On Error GoTo PROC_ERR
+
+        Select Case Button.Key
+            Case "EDITA"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                If Not bEditaItem Then Exit Sub
+                fraEdicao.Visible = True
+                fraEdicao.Enabled = True
+                CRTBAR1.CR_SetBarra("020210000")
+            Case "SALVA"
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivEdita, 0) Then Exit Sub
+                If Val(txtCodAvaliador.Text) = 0 Then
+                    VBLibrary.VB6Methods.MsgBox6("Informe o Código do Avaliador", vbCritical + vbOKOnly, "Crítica")
+                    Exit Sub
+                End If
+                If Not VBLibrary.VB6Methods.IsDate6(mskDataAvaliacao.FormattedText) Then
+                    CR77Lib.oErr.CR_Msg(22, 16, "Crítica")
+                    Exit Sub
+                End If
+                If bEditaItem And cmbNota.ListIndex = -1 Then
+                    VBLibrary.VB6Methods.MsgBox6("Informe a Nota!", vbCritical + vbOKOnly, "Crítica")
+                    Exit Sub
+                End If
+                Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
+                iTipo = cmbTipoAvaliacao.ListIndex
+                With oTab
+                    .CodPessoa = lCodPessoa
+                    .Edicao = txtEdicao.Text
+                    .CodNivel = CShort(txtCodNivel.Text)
+                    .Periodo = cmbPeriodo.ListIndex
+                    Call .EditaAvaliador(Val(txtCodAvaliador.Text))
+                    Call .EditaDataAvalicao(mskDataAvaliacao.FormattedText)
+                    Call .EditaFimFicha(iTipo, chkTipoAvalicaoFinalizado.Value)
+                    ' The texts go under complement types 1 evidence, 2 comments, 3 action, as sCarregaObjeto reads them.
+                    If bEditaItem Then
+                        Call .EditaTabulacao(CShort(Val(txtCodCompetencia.Text)), CShort(Val(txtCodItem.Text)), CShort(Val(cmbNota.Text)), iTipo)
+                        Call .EditaTabulacaoComplementar(CShort(Val(txtCodCompetencia.Text)), CShort(Val(txtCodItem.Text)), iTipo, 1, txtEvidencias.Text)
+                        Call .EditaTabulacaoComplementar(CShort(Val(txtCodCompetencia.Text)), CShort(Val(txtCodItem.Text)), iTipo, 2, txtComentarios.Text)
+                        Call .EditaTabulacaoComplementar(CShort(Val(txtCodCompetencia.Text)), CShort(Val(txtCodItem.Text)), iTipo, 3, txtAcaoDesempenho.Text)
+                    End If
+                End With
+                Call sBuscaFichaTabulada()
+                CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+            Case "CANCELA"
+                Call sLimpaEdicao()
+                bEditaItem = False
+                fraEdicao.Visible = False
+                CRTBAR1.CR_SetBarra(If(lCodPessoa > 0, "010220000", "000000000"))
+            Case "SAI"
+                VBLibrary.VB6Methods.Unload6(Me)
+                Exit Sub
+        End Select
+
+PROC_EXIT:
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+
+PROC_ERR:
+        Call CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "CRTBAR1_Clicado", 0)
+        Resume PROC_EXIT
+    End Sub
+
     Private Sub Form_Load() Handles MyBase.Load
 
         Call CR77Lib.setaHelpContextID(Me)
