@@ -113,10 +113,12 @@ Friend Class F77CadGrupoEscalasAv
                 Call sLimpaTela()
                 fInclusao = False
                 cmdEscalas.Enabled = False
-                CRTBAR1.CR_SetBarra("122222000")
+                ' The edit tab is left before the bar is reset, so the button SSTab1_Click presses
+                ' is still disabled.
                 SSTab1.Tab = 0
                 SSTab1.set_TabCaption(1, "...")
                 SSTab1.set_TabEnabled(1, False)
+                CRTBAR1.CR_SetBarra("122222000")
                 Call sCarregaGrade()
         End Select
 

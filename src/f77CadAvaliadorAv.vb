@@ -218,10 +218,12 @@ L1:
                 fInclusao = False
                 fAlterouPwd = False
                 lCodPessoa = 0
-                CRTBAR1.CR_SetBarra("1222220")
+                ' The edit tab is left before the bar is reset, so the button SSTab1_Click presses
+                ' is still disabled.
                 SSTab1.Tab = 0
                 SSTab1.TabCaption(1) = "..."
                 SSTab1.TabEnabled(1) = False
+                CRTBAR1.CR_SetBarra("1222220")
                 Call sCarregaGrade()
         End Select
 
