@@ -334,7 +334,7 @@ TrataErro:
 
             If Not .ConceitoAvaliacoes Is Nothing Then
                 ' Only the first item of the loaded collection is shown.
-                oConceitoAvaliacao = .Item(CShort(1))
+                oConceitoAvaliacao = .Conceitoavaliacao(CShort(1))
                 With oConceitoAvaliacao
                     Me.iCodigo = .CodConceito
                     txtDescricao.Text = .Descricao

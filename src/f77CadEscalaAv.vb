@@ -473,7 +473,7 @@ Controle_Erro1:
 			If Not .EscalasNotas Is Nothing Then 
 				' Only the first entry of the loaded set is read. The load above is filtered by
 				' the code in txtCodEscala.
-				oEscalaAv = oCadEscalaAv(1)
+				oEscalaAv = oCadEscalaAv.Item(1)
 				
 				With oEscalaAv
 	                iCodigo = .CodEscala
