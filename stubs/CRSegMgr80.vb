@@ -35,12 +35,6 @@ Namespace CRSegMgr80
         crPrivExecutar = 4
     End Enum
 
-    ''' <summary>Rights the program names outside the enum.</summary>
-    Public Module CRPrivilegios
-        Public Const AC_EDITA As crEnumPrivilegios = crEnumPrivilegios.crPrivEdita
-        Public Const AC_EXCLUI As crEnumPrivilegios = crEnumPrivilegios.crPrivExclui
-    End Module
-
     Public Enum crEnumModoBusca
         crBuscaFull = 0
     End Enum

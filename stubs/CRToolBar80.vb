@@ -89,10 +89,6 @@ Namespace CRToolBar80
     Public Module CRToolBarBotoes
         Public Const CR_Clicar As crEnumTBBotoes = crEnumTBBotoes.Cancela
         Public Const CR_Alterar As crEnumTBBotoes = crEnumTBBotoes.Edita
-        Public Const crCancela As crEnumTBBotoes = crEnumTBBotoes.Cancela
-        Public Const crEdita As crEnumTBBotoes = crEnumTBBotoes.Edita
-        Public Const ACAO_CANCEL As crEnumTBBotoes = crEnumTBBotoes.Cancela
-        Public Const ACAO_EDIT As crEnumTBBotoes = crEnumTBBotoes.Edita
     End Module
 
     Public Class CRTBAR
@@ -104,7 +100,8 @@ Namespace CRToolBar80
         ' The keys of the places of CR_SetBarra, in order, then Sai.
         Private Shared ReadOnly mChaves() As String = {"INCLUI", "EDITA", "EXCLUI", "SALVA", "CANCELA", "SELECT", "IMPRIME", "SAI"}
         Private Shared ReadOnly mTitulos() As String = {"Inclui", "Edita", "Exclui", "Salva", "Cancela", "Seleciona", "Imprime", "Sai"}
-        Private Shared ReadOnly mImagem As New Bitmap(16, 16)
+        ' No art: each button shows a blank frame.
+        Private Shared ReadOnly mImagem As Bitmap = Moldura()
         Private ReadOnly mBarra As New ToolStrip With {.Dock = DockStyle.Fill, .GripStyle = ToolStripGripStyle.Hidden}
         Private mEstados As String = "0000000"
         Private mPermiteSelecao As Boolean
@@ -168,12 +165,11 @@ Namespace CRToolBar80
         End Function
 
         ''' <summary>Clicks a button as the user does: a hidden or disabled one does nothing.</summary>
-        ''' <summary>Clicks the button from code: it reaches Clicado even when hidden, but not when
-        ''' disabled, nor SELECT when the form doesn't allow selection.</summary>
+        ''' <summary>Clicks the button from code: it reaches Clicado even when hidden or disabled,
+        ''' but SELECT only when the form allows selection.</summary>
         Public Sub CR_ClicaBotao(ByVal pBotao As crEnumTBBotoes)
             Dim oBotao As ToolStripItem = Botao(pBotao)
-            If oBotao Is Nothing OrElse (oBotao.Name <> "SAI" AndAlso Mid(mEstados, pBotao - 2, 1) = "2") Then Return
-            If oBotao.Name = "SELECT" And Not mPermiteSelecao Then Return
+            If oBotao Is Nothing OrElse (oBotao.Name = "SELECT" And Not mPermiteSelecao) Then Return
             Clica(oBotao.Name, True)
         End Sub
 
@@ -207,6 +203,14 @@ Namespace CRToolBar80
                 mEmCurso.Remove(pChave)
             End Try
         End Sub
+
+        Private Shared Function Moldura() As Bitmap
+            Dim oImagem As New Bitmap(16, 16)
+            Using g As Graphics = Graphics.FromImage(oImagem)
+                g.DrawRectangle(Pens.Gray, 0, 0, 15, 15)
+            End Using
+            Return oImagem
+        End Function
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub

@@ -17,6 +17,15 @@ Public Module Banco
         Next
     End Sub
 
+    ''' <summary>Runs SQL with ? values, as the program's own new SQL does.</summary>
+    Public Function Executa(ByVal pSql As String, ParamArray pValores() As Object) As ADODB.Recordset
+        Dim oCmd As New ADODB.Command With {.ActiveConnection = HSIS.BDConexao, .CommandText = pSql}
+        For Each vValor As Object In pValores
+            oCmd.Parameters.Append(oCmd.CreateParameter("", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 0, vValor))
+        Next
+        Return oCmd.Execute()
+    End Function
+
     Public Function Valor(ByVal pSql As String) As Object
         Dim oRs As ADODB.Recordset = HSIS.BDConexao.Execute(pSql)
         Return If(oRs.EOF, Nothing, oRs.Fields(0).Value)
