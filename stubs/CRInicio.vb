@@ -38,6 +38,8 @@ Namespace CRCustom80
             CRSessao.CustomID = Parametro("CustomID")
             CRLib80.I_TempoMaxInatividade = CInt(Val(Parametro("TempoMaxInatividade")))
             CRLib80.I_RestricaoHorario = CInt(Val(Parametro("RestricaoHorario")))
+            ' The main window's Timer1 watches inactivity and the allowed hours once a second.
+            If CRLib80.I_TempoMaxInatividade > 0 Or CRLib80.I_RestricaoHorario = 1 Then FMDI.Timer1.Interval = 1000
 
             Dim oPerfil As CRPerfil = oLogin.CR_LoginInternoFlexivel("")
             If oPerfil.CR_UserID = "" Then Return 0
@@ -99,13 +101,13 @@ Namespace CRCustom80
         End Function
 
         Public Sub CR_s77ExecutaCustomizacao(ByVal pNroModulo As Short, ByVal pPrograma As String)
-            If Trim(pPrograma) <> "" Then mCustomizacoes.Add(Process.Start(pPrograma))
+            If Trim(pPrograma) <> "" Then mCustomizacoes.Add(Process.Start(New ProcessStartInfo(pPrograma) With {.UseShellExecute = False}))
         End Sub
 
         ''' <summary>Closes the customisations that are still running.</summary>
         Public Sub CR_s77FechaCustomizacoes()
             For Each oProcesso As Process In mCustomizacoes
-                If Not oProcesso.HasExited Then oProcesso.Kill()
+                If Not oProcesso.HasExited Then oProcesso.Kill() : oProcesso.WaitForExit(5000)
             Next
             mCustomizacoes.Clear()
         End Sub

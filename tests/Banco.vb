@@ -19,6 +19,7 @@ Public Module Banco
 
     ''' <summary>Runs SQL with ? values, as the program's own new SQL does.</summary>
     Public Function Executa(ByVal pSql As String, ParamArray pValores() As Object) As ADODB.Recordset
+        Conecta()
         Dim oCmd As New ADODB.Command With {.ActiveConnection = HSIS.BDConexao, .CommandText = pSql}
         For Each vValor As Object In pValores
             oCmd.Parameters.Append(oCmd.CreateParameter("", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 0, vValor))
@@ -27,6 +28,7 @@ Public Module Banco
     End Function
 
     Public Function Valor(ByVal pSql As String) As Object
+        Conecta()
         Dim oRs As ADODB.Recordset = HSIS.BDConexao.Execute(pSql)
         Return If(oRs.EOF, Nothing, oRs.Fields(0).Value)
     End Function

@@ -21,6 +21,12 @@ Public Module Dialogos
         Next
     End Sub
 
+    ''' <summary>Answers the next password change with the current password and the new one.</summary>
+    Public Sub TrocaSenha(ByVal pAtual As String, ByVal pNova As String)
+        Inicia()
+        mLogins.Enqueue({Nothing, pAtual, pNova, pNova})
+    End Sub
+
     ''' <summary>Forgets the answers and messages of the test before.</summary>
     Public Sub Inicia()
         If mTimer Is Nothing Then
@@ -39,13 +45,15 @@ Public Module Dialogos
 
     Private Sub Verifica(sender As Object, e As EventArgs)
         For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If oForm.Name = "JanelaCalendario" AndAlso oForm.Visible Then oForm.AcceptButton.PerformClick()
             If oForm.Name = "JanelaLogin" AndAlso oForm.Visible Then
                 If mLogins.Count = 0 Then
                     oForm.CancelButton.PerformClick()
                 Else
-                    Dim vLogin() As String = mLogins.Dequeue()
-                    oForm.Controls("tx0").Text = vLogin(0)
-                    oForm.Controls("tx1").Text = vLogin(1)
+                    Dim vCampos() As String = mLogins.Dequeue()
+                    For i As Integer = 0 To vCampos.Length - 1
+                        If vCampos(i) IsNot Nothing Then oForm.Controls("tx" & i).Text = vCampos(i)
+                    Next
                     oForm.AcceptButton.PerformClick()
                 End If
             End If

@@ -1,22 +1,45 @@
-''' <summary>The program as a user starts it: the main window signs ADMIN in, company 001 is
-''' chosen, and its menus open the forms. One main window serves the tests of a run.</summary>
+''' <summary>The program as a user starts it: the main window signs the user in, company 001 is
+''' chosen, and its menus open the forms. One main window serves the tests of a run; it starts
+''' again when a test asks for another mode (module option 9/24), customer or user.</summary>
 Friend Module Programa
     Private mMDI As MDIAvalDesemp
+    Private mConfig As String
 
-    Public Function Inicia() As MDIAvalDesemp
+    Public Function Inicia(Optional ByVal pPortal As Boolean = False, Optional ByVal pCliente As String = "",
+                           Optional ByVal pUsuario As String = "ADMIN", Optional ByVal pSenha As String = "admin") As MDIAvalDesemp
         Dialogos.Esquece()
-        If mMDI Is Nothing OrElse mMDI.IsDisposed Then
-            Conecta()
-            HSIS.BDConexao.Execute("DELETE FROM SIS_OPCAO_MODULO")
-            Dialogos.Entra("ADMIN", "admin")
-            mMDI = New MDIAvalDesemp
-            mMDI.Show()
-            Application.DoEvents()
-            EscolheEmpresa("001")
+        Dim sConfig As String = pPortal & "/" & pCliente & "/" & pUsuario
+        If mMDI IsNot Nothing AndAlso Not mMDI.IsDisposed AndAlso sConfig = mConfig Then
+            FechaFilhas()
+            Return mMDI
         End If
-        FechaFilhas()
+        Encerra()
+        Conecta()
+        Executa("DELETE FROM SIS_OPCAO_MODULO")
+        If pPortal Then Opcao(24, "1")
+        Executa("REPLACE INTO FLUXO_APROVACAO_ROTINA (TipoRotina) VALUES (18)")
+        Executa("DELETE FROM PARAMETRO_INSTALACAO WHERE parInsNomeParametro = 'CustomID'")
+        If pCliente <> "" Then Executa("INSERT INTO PARAMETRO_INSTALACAO (parInsNroSequencial, parInsNomeParametro, parInsConteudoParam) VALUES (1, 'CustomID', ?)", pCliente)
+        Dialogos.Entra(pUsuario, pSenha)
+        HSIS.NroModulo = 77     ' as the program's start sets it
+        mMDI = New MDIAvalDesemp
+        mMDI.Show()
+        Application.DoEvents()
+        mConfig = sConfig
+        EscolheEmpresa("001")
         Return mMDI
     End Function
+
+    ''' <summary>Closes the main window (confirming), which closes the session's connection.</summary>
+    Public Sub Encerra()
+        If mMDI Is Nothing OrElse mMDI.IsDisposed Then Return
+        FechaFilhas()
+        Dialogos.Responde(DialogResult.Yes)
+        VBLibrary.Unload6(mMDI)
+        Application.DoEvents()
+        mMDI = Nothing
+        Dialogos.Esquece()
+    End Sub
 
     ''' <summary>Chooses the company of that code in the company picker.</summary>
     Public Sub EscolheEmpresa(ByVal pCodigo As String)
