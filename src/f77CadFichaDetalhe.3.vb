@@ -36,10 +36,10 @@ Partial Friend Class f77CadFichaDetalhe
                             ' characters from "&" are its code. The selected node and the one
                             ' above it trade both parts, so key order follows the new display
                             ' order.
-                            sSeqCorrig = Left(node1.Previous.Key, InStr(node1.Previous.Key, "%"))
+                            sSeqCorrig = Strings.Left(node1.Previous.Key, InStr(node1.Previous.Key, "%"))
                             sKeyCorrig = Mid(node1.Previous.Key, InStr(node1.Previous.Key, "&"), 4)
 
-                            sSeqAux = Left(node1.Key, InStr(node1.Key, "%"))
+                            sSeqAux = Strings.Left(node1.Key, InStr(node1.Key, "%"))
                             sKeyAux = Mid(node1.Key, InStr(node1.Key, "&"), 4)
 
                             ' Passing through the "90%" and "&90*" placeholders leaves the node
@@ -157,7 +157,7 @@ Partial Friend Class f77CadFichaDetalhe
 
                 ' The evaluation type is the text before the first "-" in the combo entry, so
                 ' every entry must hold a "-". Without one, Left gets a negative length and fails.
-                If IsDBNullToDouble((Trim(Left(cbTipoAvaliacao.List(cbTipoAvaliacao.ListIndex), InStr(cbTipoAvaliacao.List(cbTipoAvaliacao.ListIndex), "-") - 1)))) = 2 Then
+                If IsDBNullToDouble((Trim(Strings.Left(cbTipoAvaliacao.List(cbTipoAvaliacao.ListIndex), InStr(cbTipoAvaliacao.List(cbTipoAvaliacao.ListIndex), "-") - 1)))) = 2 Then
                     sNomTabela = sNomTabela & " AND ADC_COMPETENCIA.Edicao = '" & Replace(mEdicao, "'", "''") & "'"
                     If lstColabSelecionados.Items.Count = 1 Then
                         ' With one chosen collaborator, competences linked to that person count,
@@ -211,7 +211,7 @@ Partial Friend Class f77CadFichaDetalhe
                     If InStr(node1.Key, "*") <= 0 Then
                         mNodesAux.Add(node1)
                     Else
-                        iTpAvaliacao = Trim(Left(cbTipoAvaliacao.List(cbTipoAvaliacao.ListIndex), InStr(cbTipoAvaliacao.List(cbTipoAvaliacao.ListIndex), "-") - 1))
+                        iTpAvaliacao = Trim(Strings.Left(cbTipoAvaliacao.List(cbTipoAvaliacao.ListIndex), InStr(cbTipoAvaliacao.List(cbTipoAvaliacao.ListIndex), "-") - 1))
                         ' With type 2 and exactly one chosen collaborator, the removed question is
                         ' also kept in mNodesExcluir.
                         If IsDBNullToDouble(iTpAvaliacao) = 2 Then
@@ -246,7 +246,7 @@ Partial Friend Class f77CadFichaDetalhe
         InicializaTW()
         bApenasFinalizou = False
         mNodeCompet = ""
-        iTpAvaliacao = Trim(Left(cbTipoAvaliacao.List(cbTipoAvaliacao.ListIndex), InStr(cbTipoAvaliacao.List(cbTipoAvaliacao.ListIndex), "-") - 1))
+        iTpAvaliacao = Trim(Strings.Left(cbTipoAvaliacao.List(cbTipoAvaliacao.ListIndex), InStr(cbTipoAvaliacao.List(cbTipoAvaliacao.ListIndex), "-") - 1))
         If IsDBNullToDouble(iTpAvaliacao) = 2 Then
             If lstColabSelecionados.ListCount = 1 Then
                 ' mNodes is pointed at a new collection below rather than cleared, so
@@ -410,7 +410,7 @@ Partial Friend Class f77CadFichaDetalhe
                 ' The code is padded or cut to 17 characters and the name to 70, so the code sits
                 ' at a fixed width at the head of each entry. "0101" becomes "0101" plus 13
                 ' spaces, then " - ".
-                .AddItem(Left(Left(Trim(rs.Fields("lotCodlotacao").Value), 17) & Space(17), 17) & " - " & Left(Left(Trim(rs.Fields("lotDenominacao").Value), 70) & Space(70), 70), -1)
+                .AddItem(Strings.Left(Strings.Left(Trim(rs.Fields("lotCodlotacao").Value), 17) & Space(17), 17) & " - " & Strings.Left(Strings.Left(Trim(rs.Fields("lotDenominacao").Value), 70) & Space(70), 70), -1)
 
                 rs.MoveNext()
             Loop
@@ -489,7 +489,7 @@ L1:
             .AddItem("TODOS", -1)
 
             Do While Not rs.EOF
-                .AddItem(Left((rs.Fields("CodGrupo").Value & Space(8)), 8) & " - " & rs.Fields("Denominacao").Value, -1)
+                .AddItem(Strings.Left((rs.Fields("CodGrupo").Value & Space(8)), 8) & " - " & rs.Fields("Denominacao").Value, -1)
                 rs.MoveNext()
             Loop
 

@@ -65,7 +65,7 @@ Partial Friend Class f77RelatorioGeral
         While Not mRs.EOF
             ' Each item is the code given width 4, then " - ", then the name trimmed and padded or
             ' cut to exactly 70 characters.
-            pLst.AddItem(oLib.CR_fAjustaDireita(CStr(mRs.Fields("CodTendencia").Value), 4, "") & " - " & Left(Trim(CStr(mRs.Fields("Denominacao").Value)) & Space(70), 70), True)
+            pLst.AddItem(oLib.CR_fAjustaDireita(CStr(mRs.Fields("CodTendencia").Value), 4, "") & " - " & Strings.Left(Trim(CStr(mRs.Fields("Denominacao").Value)) & Space(70), 70), True)
             mRs.MoveNext()
         End While
 Trata_Saida:
@@ -103,7 +103,7 @@ Trata_Erro:
         While Not mRs.EOF
             ' The code is padded or cut to 2 characters, so "7" becomes "7 " and "123" becomes
             ' "12"; the name takes exactly 30.
-            pLst.AddItem(Left(Trim(CStr(mRs.Fields("tppCodTipoPessoa").Value)) & Space(2), 2) & " - " & Left(Trim(CStr(mRs.Fields("tppDenominacao").Value)) & Space(30), 30), True)
+            pLst.AddItem(Strings.Left(Trim(CStr(mRs.Fields("tppCodTipoPessoa").Value)) & Space(2), 2) & " - " & Strings.Left(Trim(CStr(mRs.Fields("tppDenominacao").Value)) & Space(30), 30), True)
             mRs.MoveNext()
         End While
 Trata_Saida:

@@ -94,12 +94,12 @@ Namespace VBLibrary
         End Property
 
         ' Position and size in twips, as VB6 gave them.
-        Public Shadows Property Left As VB6Twips
+        Public Shadows Property Left As Integer
             Get
                 Return MyBase.Left * 15
             End Get
-            Set(value As VB6Twips)
-                MyBase.Left = value.Value \ 15
+            Set(value As Integer)
+                MyBase.Left = value \ 15
             End Set
         End Property
 
@@ -226,28 +226,6 @@ Namespace VBLibrary
     ''' Twips value of VB6Form.Left. It converts to and from Integer; its default member is the string
     ''' Left(s, n), which is what an unqualified Left(s, n) inside a form means.
     ''' </summary>
-    Public Structure VB6Twips
-        Public ReadOnly Value As Integer
-
-        Public Sub New(v As Integer)
-            Value = v
-        End Sub
-
-        Public Shared Widening Operator CType(t As VB6Twips) As Integer
-            Return t.Value
-        End Operator
-
-        Public Shared Widening Operator CType(v As Integer) As VB6Twips
-            Return New VB6Twips(v)
-        End Operator
-
-        Default Public ReadOnly Property Item(s As String, Length As Integer) As String
-            Get
-                Return Strings.Left(s, Length)
-            End Get
-        End Property
-    End Structure
-
     ''' <summary>A VB6 control's twips Width and Height.</summary>
     Public Interface VB6Control
         Property Width As Integer
