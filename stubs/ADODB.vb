@@ -6,43 +6,30 @@
 Namespace ADODB
 
     Public Enum CursorTypeEnum
-        adOpenUnspecified = -1
         adOpenForwardOnly = 0
         adOpenKeyset = 1
-        adOpenDynamic = 2
-        adOpenStatic = 3
     End Enum
 
     Public Enum LockTypeEnum
-        adLockUnspecified = -1
-        adLockReadOnly = 1
-        adLockPessimistic = 2
         adLockOptimistic = 3
-        adLockBatchOptimistic = 4
     End Enum
 
     Public Enum CommandTypeEnum
         adCmdUnspecified = -1
         adCmdText = 1
-        adCmdTable = 2
-        adCmdStoredProc = 4
-        adCmdUnknown = 8
     End Enum
 
     Public Enum ExecuteOptionEnum
         adOptionUnspecified = -1
-        adExecuteNoRecords = 128
     End Enum
 
     Public Enum CursorLocationEnum
-        adUseServer = 2
         adUseClient = 3
     End Enum
 
     Public Enum DataTypeEnum
         adInteger = 3
         adDouble = 5
-        adDate = 7
         adVarChar = 200
     End Enum
 
@@ -68,7 +55,7 @@ Namespace ADODB
     Public Class Connection
         Private mCnx As MySqlConnection
 
-        Public Property CursorLocation As CursorLocationEnum = CursorLocationEnum.adUseServer
+        Public Property CursorLocation As CursorLocationEnum
         Public Property ConnectionTimeout As Integer = 15
 
         Public Sub Open(Optional ByVal ConnectionString As String = "", Optional ByVal UserID As String = "", Optional ByVal Password As String = "", Optional ByVal Options As Integer = -1)
@@ -94,12 +81,6 @@ Namespace ADODB
             mCnx.Close()
             mCnx = Nothing
         End Sub
-
-        Public ReadOnly Property State As Integer
-            Get
-                Return If(mCnx Is Nothing, 0, 1)
-            End Get
-        End Property
 
         Public Function Execute(ByVal CommandText As String, Optional ByRef RecordsAffected As Object = Nothing, Optional ByVal Options As Integer = -1) As Recordset
             Dim iAfetados As Integer
@@ -140,12 +121,6 @@ Namespace ADODB
             mIndice = pIndice
         End Sub
 
-        Public ReadOnly Property Name As String
-            Get
-                Return mRs.Nomes(mIndice)
-            End Get
-        End Property
-
         Public Property Value As Object
             Get
                 Return mRs.LinhaAtual()(mIndice)
@@ -155,26 +130,14 @@ Namespace ADODB
                 mRs.Alterados.Add(mIndice)
             End Set
         End Property
-
-        Public Overrides Function ToString() As String
-            Return Convert.ToString(Value)
-        End Function
     End Class
 
     Public Class Fields
-        Implements IEnumerable
-
         Private ReadOnly mRs As Recordset
 
         Friend Sub New(ByVal pRs As Recordset)
             mRs = pRs
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return mRs.Nomes.Count
-            End Get
-        End Property
 
         ''' <summary>A field by its name, in any case, or by its position from 0.</summary>
         Default Public ReadOnly Property Item(ByVal Index As Object) As Field
@@ -189,10 +152,6 @@ Namespace ADODB
                 Return New Field(mRs, i)
             End Get
         End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Enumerable.Range(0, Count).Select(Function(i) New Field(mRs, i)).GetEnumerator()
-        End Function
     End Class
 
     Public Class Recordset
@@ -218,23 +177,10 @@ Namespace ADODB
             End Get
         End Property
 
-        Public ReadOnly Property State As Integer
-            Get
-                Return If(mAberto, 1, 0)
-            End Get
-        End Property
-
         Public ReadOnly Property EOF As Boolean
             Get
                 Fechado()
                 Return mPos >= mLinhas.Count
-            End Get
-        End Property
-
-        Public ReadOnly Property BOF As Boolean
-            Get
-                Fechado()
-                Return mLinhas.Count = 0
             End Get
         End Property
 
@@ -255,7 +201,7 @@ Namespace ADODB
             Guarda()
         End Sub
 
-        Public Sub Open(ByVal Source As Object, ByVal ActiveConnection As Connection, Optional ByVal CursorType As CursorTypeEnum = CursorTypeEnum.adOpenForwardOnly, Optional ByVal LockType As LockTypeEnum = LockTypeEnum.adLockReadOnly, Optional ByVal Options As Integer = -1)
+        Public Sub Open(ByVal Source As Object, ByVal ActiveConnection As Connection, Optional ByVal CursorType As CursorTypeEnum = CursorTypeEnum.adOpenForwardOnly, Optional ByVal LockType As LockTypeEnum = 0, Optional ByVal Options As Integer = -1)
             Dim oRs As Recordset = ActiveConnection.Executa(CStr(Source), Nothing, 0)
             Nomes = oRs.Nomes
             mLinhas = oRs.mLinhas
@@ -332,11 +278,8 @@ Namespace ADODB
         End Sub
     End Class
 
+    ''' <summary>A ? value; the driver takes its type from the value itself.</summary>
     Public Class Parameter
-        Public Property Name As String = ""
-        Public Property Type As DataTypeEnum
-        Public Property Direction As ParameterDirectionEnum = ParameterDirectionEnum.adParamInput
-        Public Property Size As Integer
         Public Property Value As Object
     End Class
 
@@ -355,7 +298,7 @@ Namespace ADODB
         Public ReadOnly Property Parameters As New Parameters
 
         Public Function CreateParameter(Optional ByVal Name As String = "", Optional ByVal Type As DataTypeEnum = DataTypeEnum.adVarChar, Optional ByVal Direction As ParameterDirectionEnum = ParameterDirectionEnum.adParamInput, Optional ByVal Size As Integer = 0, Optional ByVal Value As Object = Nothing) As Parameter
-            Return New Parameter With {.Name = Name, .Type = Type, .Direction = Direction, .Size = Size, .Value = Value}
+            Return New Parameter With {.Value = Value}
         End Function
 
         Public Function Execute(Optional ByRef RecordsAffected As Object = Nothing, Optional ByVal Parameters As Object = Nothing, Optional ByVal Options As Integer = -1) As Recordset
