@@ -157,11 +157,13 @@ Namespace VBLibrary
         Private mLock As FileStream, mPrev As Boolean?
         Public Property HelpFile As String = ""
 
-        ''' <summary>True when another copy of the program holds its lock file (taken on first read).</summary>
+        ''' <summary>True when another copy of the program, from the same folder, holds its lock file
+        ''' (taken on first read).</summary>
         Public ReadOnly Property PrevInstance As Boolean
             Get
                 If mPrev Is Nothing Then
-                    mLock = New FileStream(Path.Combine(Path.GetTempPath(), Application.ProductName & ".lock"), FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite)
+                    Dim sNome As String = Application.ProductName & "_" & AppDomain.CurrentDomain.BaseDirectory.GetHashCode().ToString("X8")
+                    mLock = New FileStream(Path.Combine(Path.GetTempPath(), sNome & ".lock"), FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite)
                     Try
                         mLock.Lock(0, 1)
                         mPrev = False
