@@ -214,8 +214,6 @@ Private Sub Form_Unload(ByRef Cancel As Short) Handles MyBase.Unload
 
     o77CadFichaGestaoParametro = Nothing
     o77FichaGestaoParametro = Nothing
-    
-    f77CadMeta = Nothing
 
 End Sub
 

@@ -84,10 +84,10 @@ Friend Class f77CadRecomendacao
                 ' If Inclui or Edita raises, execution jumps to TrataErro, so no audit record is
                 ' written for a failed save.
                 oAudit.CR_Registra("Tend/Recomendação/" & If(fInclusao, "Inclui/", "Edita/") & "Periodo: " & CStr(GetPeriodo()))
-                ' A new instance replaces the one held in My.Forms before it is loaded and shown.
-                My.Forms.f77CadTendencia = New f77CadTendencia
-                VBLibrary.VB6Methods.Load6(My.Forms.f77CadTendencia)
-                My.Forms.f77CadTendencia.Exibe(False, CShort(txCodTendencia.Text))
+                ' A new instance is loaded and shown on the same code; My.Forms takes no new instance.
+                Dim fTend As New f77CadTendencia
+                VBLibrary.VB6Methods.Load6(fTend)
+                fTend.Exibe(False, CShort(txCodTendencia.Text))
                 CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.tbRefresh)
             Case "CANCELA"
                 frEdicao.Enabled = True
