@@ -83,7 +83,7 @@ Partial Friend Class f77AvalClimaCtrlPesquisa
                 ' literals.
                 lsSql = "SELECT * FROM AVD_AVALCLIMA_INDIV"
                 lsSql = lsSql & " WHERE einCodEmpresa='" & Replace(CR77LibLogin.HSIS.CodEmpresa, "'", "''") & "'"
-                lsSql = lsSql & " AND einPesquisa='" & Replace(Me.txCodPesquisa.Text, "'", "''") & "'"
+                lsSql = lsSql & " AND einCodAvalClima='" & Replace(Me.txCodPesquisa.Text, "'", "''") & "'"
 
                 If oModObj.CR_fNaoPodeExcluir(lsSql, "Tabulação Individual") <> 0 Then
                     Exit Sub

@@ -58,7 +58,6 @@ Friend Class o77AvalClimaFichaIndiv
         ssql = ssql & " FROM AVD_AVALCLIMA_INDIV "
         ssql = ssql & " WHERE "
         ssql = ssql & " einCodEmpresa ='" & fTextoSql(meinCodEmpresa) & "'"
-        ssql = ssql & " AND einPesquisa ='" & fTextoSql(meinPesquisa) & "'"
         ssql = ssql & " AND einCodAvalClima ='" & fTextoSql(meinCodAvalClima) & "'"
         ssql = ssql & " AND einCodFicha ='" & fTextoSql(meinCodFicha) & "'"
 

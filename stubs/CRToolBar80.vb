@@ -38,15 +38,16 @@ Namespace CRToolBar80
         tbSelect = 4
         ' Salva; also what a change of a field enables with Cancela
         crTBSalva = 6
-        crTBBOTAOSALVA = 6
         btTBSalva = 6
         vbTBSalva = 6
         tbbSALVA = 6
         vbXTBAtualiza = 6
         crTBBotCancelar = 6
-        ' Cancela; also the reset after a save or a delete, a "No", or leaving the edit tab
+        ' Cancela; also the reset after a save or a delete (crTBBOTAOSALVA in the survey control),
+        ' a "No", or leaving the edit tab
         crCancela = 7
         crTBCancela = 7
+        crTBBOTAOSALVA = 7
         crCANCEL = 7
         Cancela = 7
         CR_CANCELA = 7

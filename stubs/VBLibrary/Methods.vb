@@ -230,12 +230,14 @@ Namespace VBLibrary
             Arr = New T(Upper) {}
             Dim init = GetType(T).GetMethod("InitializeUDT", Type.EmptyTypes)
             If init Is Nothing Then Return
+            ' Called on each element in place (a boxed copy would be set up and thrown away).
+            Dim d = CType([Delegate].CreateDelegate(GetType(IniciaUDT(Of T)), init), IniciaUDT(Of T))
             For i = 0 To Upper
-                Dim o As Object = Arr(i)
-                init.Invoke(o, Nothing)
-                Arr(i) = CType(o, T)
+                d(Arr(i))
             Next
         End Sub
+
+        Private Delegate Sub IniciaUDT(Of T)(ByRef pItem As T)
 
         Public Sub Erase6(Of T)(ByRef Arr As T)
             Arr = Nothing
