@@ -382,6 +382,7 @@ Module D_DES
 
                         Case "RELGERAL"
                             If podeRelatorios Then
+                                D_Priv.RELGERAL = D_Rec(i).Privilegio
                                 ' Report entries need crPrivAcessoTotal, while every other entry
                                 ' only needs crPrivleitura.
                                 If Not CR_f76ChecaUsrPriv(D_Rec(i).Privilegio, CRSegMgr80.crEnumPrivilegios.crPrivAcessoTotal, 1) Then

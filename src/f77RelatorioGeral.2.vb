@@ -170,7 +170,7 @@ Partial Friend Class f77RelatorioGeral
 							If lstCargo.Selected(nItem) Then
 								' The role code is read from the seventh character of the entry,
 								' not the first.
-								sCgs = sCgs & "'" & Replace(Trim(Mid(lstCargo.List(nItem), 7, InStr(1, lstCargo.List(nItem), "-", 0) - 1)), "'", "''") & "',"
+								sCgs = sCgs & "'" & Replace(Trim(Mid(lstCargo.List(nItem), 7, InStr(7, lstCargo.List(nItem), "-", 0) - 7)), "'", "''") & "',"
 							End If
 						Next 
 						sCgs = Strings.Left(sCgs, Len6(sCgs) - 1)

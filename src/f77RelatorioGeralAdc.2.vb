@@ -315,12 +315,12 @@ Partial Friend Class f77RelatorioGeralAdc
 
             If FiltroFilCtaCustoAux1 <> "" Then
                 FiltroFilCtaCustoAux1 = Replace(FiltroFilCtaCustoAux1, "'", "")
-                FiltroCodCta = FiltroCodCta & " And PESSOA_PESS.pesTipoPessoa in  ('" & Replace(FiltroFilCtaCustoAux1, ",", "','") & "')"
+                FiltroCodCta = FiltroCodCta & " And ME.mteCodPessoa IN (SELECT pesCodPessoa FROM PESSOA_PESS WHERE pesTipoPessoa in  ('" & Replace(FiltroFilCtaCustoAux1, ",", "','") & "'))"
             End If
 
             If VB6Methods.IsDate6(mskDtAdmI.FormattedText) And VB6Methods.IsDate6(mskDtAdmF.FormattedText) Then
-                FiltroCodCta = FiltroCodCta & " And (PESSOA_FUNC.pfuDtInicioContrato >= " & CR77Lib.oLib.CR_fFormatData(VB6Methods.Format6(mskDtAdmI.FormattedText, "dd/mm/yyyy", 0, 0), CR77LibLogin.HSIS.BDClasse)
-                FiltroCodCta = FiltroCodCta & " and PESSOA_FUNC.pfuDtInicioContrato <= " & CR77Lib.oLib.CR_fFormatData(VB6Methods.Format6(mskDtAdmF.FormattedText, "dd/mm/yyyy", 0, 0), CR77LibLogin.HSIS.BDClasse)
+                FiltroCodCta = FiltroCodCta & " And (PFU.pfuDtInicioContrato >= " & CR77Lib.oLib.CR_fFormatData(VB6Methods.Format6(mskDtAdmI.FormattedText, "dd/mm/yyyy", 0, 0), CR77LibLogin.HSIS.BDClasse)
+                FiltroCodCta = FiltroCodCta & " and PFU.pfuDtInicioContrato <= " & CR77Lib.oLib.CR_fFormatData(VB6Methods.Format6(mskDtAdmF.FormattedText, "dd/mm/yyyy", 0, 0), CR77LibLogin.HSIS.BDClasse)
                 FiltroCodCta = FiltroCodCta & ") "
             End If
         End If
@@ -780,7 +780,7 @@ Partial Friend Class f77RelatorioGeralAdc
                                         End If
                                     ElseIf RsSelAvaliadores.Fields("Nota").Value > -1 Then
                                         TotNotaFinalItem = TotNotaFinalItem + ((TotPesoItem * RsSelAvaliadores.Fields("Nota").Value) / 100)
-                                        TotPercentNotaFinalItem = TotPercentNotaFinalItem + ((TotPesoItem * RsSelAvaliadores.Fields("PercentAtingConsensual").Value) / 100)
+                                        TotPercentNotaFinalItem = TotPercentNotaFinalItem + ((TotPesoItem * RsSelAvaliadores.Fields("PercentAting").Value) / 100)
                                     End If
 
                                     'end nota item
