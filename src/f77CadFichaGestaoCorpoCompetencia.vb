@@ -286,6 +286,8 @@ Erro_Cmd:
             If .Text = "" Then
                 CRTBAR1.CR_SetBarra("120220000")
             Else
+                ' The lists of an edition looked at before go back first.
+                Call sLimpaTela()
                 txtEdicao.Text = .Text
                 sCarregaObjeto()
                 CRTBAR1.CR_SetBarra("210210000")
@@ -303,6 +305,7 @@ Erro_Cmd:
             If .Text = "" Then
                 CRTBAR1.CR_SetBarra("120220000")
             Else
+                Call sLimpaTela()
                 txtEdicao.Text = .Text
                 sCarregaObjeto()
                 CRTBAR1.CR_ClicaBotao(crEnumTBBotoes.CR_TB_Edita)

@@ -69,19 +69,24 @@ Partial Class f77TabulacaoGestao
             Exit Sub
         End If
 
-        ' Index picks the sheet: 0 goals, 1 competencies, 2 development plan.
+        ' Index picks the sheet: 0 goals, 1 competencies, 2 development plan. The sheet is
+        ' handed over before Load6, because each form's Form_Load reads it. The competencies
+        ' form is the default instance, which f77TabulacaoGestaoCompCom updates.
         Select Case Index
             Case 0  ' Ficha Meta
-                VB6Methods.Load6(fTabulacaoGestaoMeta)
+                fTabulacaoGestaoMeta = New f77TabulacaoGestaoMeta
                 fTabulacaoGestaoMeta.FichaGestao = o77FichaGestao
+                VB6Methods.Load6(fTabulacaoGestaoMeta)
                 fTabulacaoGestaoMeta.Exibe(False)
             Case 1  ' Ficha Competência
-                VB6Methods.Load6(fTabulacaoGestaoCompetencia)
+                fTabulacaoGestaoCompetencia = f77TabulacaoGestaoCompetencia
                 fTabulacaoGestaoCompetencia.FichaGestao = o77FichaGestao
+                VB6Methods.Load6(fTabulacaoGestaoCompetencia)
                 fTabulacaoGestaoCompetencia.Exibe(False)
             Case 2  ' Ficha PDI
-                VB6Methods.Load6(fTabulacaoGestaoPDIDet)
+                fTabulacaoGestaoPDIDet = New f77TabulacaoGestaoPDIDet
                 fTabulacaoGestaoPDIDet.FichaGestao = o77FichaGestao
+                VB6Methods.Load6(fTabulacaoGestaoPDIDet)
                 fTabulacaoGestaoPDIDet.Exibe(False)
         End Select
 

@@ -66,7 +66,7 @@ Partial Friend Class f77TabulacaoGestaoCompetencia
                         ' These key fields repeat the values set in Form_Load and in SALVA; all
                         ' three places must stay in step.
                         .NroFilial = 0
-                        .P_EmpLotac = "000"
+                        .P_EmpLotac = CR77Lib.P_EmpLotac
                         .CodLotacao = VBLibrary.VB6Methods.String6(17, "X")
                         .CodCompetencia = iCodCompetencia
                         ' Ticking the checkbox zeroes the competency code, so Exclui is asked to
@@ -102,7 +102,7 @@ Partial Friend Class f77TabulacaoGestaoCompetencia
                     .Edicao = o77FichaGestao.Edicao
                     .CodEmpresa = o77FichaGestao.CodEmpresa
                     .NroFilial = 0
-                    .P_EmpLotac = "000"
+                    .P_EmpLotac = CR77Lib.P_EmpLotac
                     .CodLotacao = VBLibrary.VB6Methods.String6(17, "X")
                     .CodCompetencia = iCodCompetencia
                     ' A failed conversion here jumps to the error handler before Exclui runs, so
@@ -150,7 +150,6 @@ Erro_CRTBAR1_Clicado:
     Private Sub Form_Load() Handles MyBase.Load
         Call setaHelpContextID(Me)
         Me.Icon = CR77LibView.FMDI.Icon
-        Me.o77FichaGestao = New o77FichaGestao
         With o77FichaGestao
             txtEdicao.Text = .Edicao
             txtNroMatrExterno.Text = .NroMatrExterno
@@ -179,7 +178,7 @@ Erro_CRTBAR1_Clicado:
             .Edicao = o77FichaGestao.Edicao
             .CodEmpresa = o77FichaGestao.CodEmpresa
             .NroFilial = 0
-            .P_EmpLotac = "000"
+            .P_EmpLotac = CR77Lib.P_EmpLotac
             .CodLotacao = VBLibrary.VB6Methods.String6(17, "X")
         End With
         CRTBAR1.CR_SetBarra("002220000")

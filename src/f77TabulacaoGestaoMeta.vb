@@ -195,9 +195,7 @@ trata_erro:
 
         Me.Icon = CR77LibView.FMDI.Icon
 
-        ' Any sheet assigned through FichaGestao before this point is replaced by this new
-        ' instance.
-        Me.o77FichaGestao = New o77FichaGestao
+        ' The sheet comes from FichaGestao, which the caller sets before loading the form.
         With Me.o77FichaGestao
             txtEdicao.Text = .Edicao
             txtNroMatrExterno.Text = .NroMatrExterno

@@ -283,7 +283,6 @@ TrataErro:
         SSTab1.TabCaption(1) = "..."
         SSTab1.TabEnabled(1) = False
 
-        Me.o77FichaGestao = New o77FichaGestao
         With Me.o77FichaGestao
             ' Cabeçalho
             Me.txtEdicao.Text = .Edicao

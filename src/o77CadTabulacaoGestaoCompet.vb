@@ -96,6 +96,7 @@ Friend Class o77CadTabulacaoGestaoCompet
         xSQL = xSQL & "AVD_FICHA_GESTAO_CORPO_COMP.CodLotacao = AVD_FICHA_GESTAO_TAB_COMP.Codlotacao"
         xSQL = xSQL & " AND "
         xSQL = xSQL & "AVD_FICHA_GESTAO_CORPO_COMP.CodCompetencia = AVD_FICHA_GESTAO_TAB_COMP.CodCompetencia"
+        xSQL = xSQL & " AND AVD_FICHA_GESTAO_TAB_COMP.CodPessoa = %" & pCodPessoa
         xSQL = xSQL & ") "
         xSQL = xSQL & "INNER JOIN AVD_COMPETENCIA ON AVD_FICHA_GESTAO_CORPO_COMP.CodCompetencia = AVD_COMPETENCIA.CodCompetencia"
         xSQL = xSQL & ") "

@@ -97,6 +97,7 @@ Friend Class o77CadTabulacaoGestaoMeta
         wSQL = wSQL & "AVD_FICHA_GESTAO_CORPO_META.CodLotacao = AVD_FICHA_GESTAO_TAB_META.CodLotacao"
         wSQL = wSQL & " AND "
         wSQL = wSQL & "AVD_FICHA_GESTAO_CORPO_META.CodMeta = AVD_FICHA_GESTAO_TAB_META.CodMeta"
+        wSQL = wSQL & " AND AVD_FICHA_GESTAO_TAB_META.CodPessoa = %" & pCodPessoa
         wSQL = wSQL & ") "
         wSQL = wSQL & "LEFT JOIN AVD_AVALIADOR ON AVD_FICHA_GESTAO_TAB_META.CODAVALIADOR = AVD_AVALIADOR.CodAvaliador"
         wSQL = wSQL & ") "

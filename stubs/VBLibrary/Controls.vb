@@ -638,6 +638,18 @@ Namespace VBLibrary
         Public Event Change()
         Public Property ClipMode As MSMask.ClipModeConstants
 
+        ''' <summary>As in VB6, the text stays when the mask changes (cleared, text set, mask put back).</summary>
+        Public Shadows Property Mask As String
+            Get
+                Return MyBase.Mask
+            End Get
+            Set(value As String)
+                Dim sTexto As String = Text
+                MyBase.Mask = value
+                If value <> "" AndAlso sTexto <> "" Then Text = sTexto
+            End Set
+        End Property
+
         ''' <summary>The text as shown, with literals and prompt characters.</summary>
         Public ReadOnly Property FormattedText As String
             Get
