@@ -316,7 +316,7 @@ error_Renamed:
 
         Call CRTBAR1.CR_ClicaBotao(crEnumTBBotoes.CR_botao_ANT) 'para habilitar inclui e alteração da ficha (inclusao-editação - salvar-cancela)
         ' Overrides whatever bar state the ANT click left.
-        CRTBAR1.CR_SetBarra("2222120")
+        CRTBAR1.CR_SetBarra("2221120")
         frItens.Enabled = True
 
         Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass

@@ -2317,11 +2317,11 @@ Friend Class o77Tabulacao
     vWhere = vWhere & " AND "
     vWhere = vWhere & "AVD_FICHA_PESSOA_HEADER.DataAvaliacao IS NULL"
 
-    ' The DELETE syntax depends on mTipoBanco: 0 uses "DELETE table.*", 2 omits ".*", and 1
+    ' The DELETE syntax depends on mTipoBanco: 0 uses "DELETE table.*", 2 and 3 omit ".*", and 1
     ' deletes from a subquery. Items are deleted before headers because the item delete finds its
     ' rows by joining to the headers with a NULL date.
     Select Case mTipoBanco
-      Case 0, 2
+      Case 0, 2, 3
 
         vSQL = "DELETE AVD_FICHA_PESSOA" & If(mTipoBanco = 0, ".*", "")
         vSQL = vSQL & vWhere

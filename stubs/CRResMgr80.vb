@@ -5,7 +5,7 @@ Namespace CRResMgr80
 
     ''' <summary>How the file is named after CR_NomeArquivo.</summary>
     Public Enum crEnumRESNomeArquivo
-        crResNomeNumerico = 0           ' name and the workstation number
+        crResNomeNumerico = 0           ' name and the workstation number in four digits
         crResNArqCodigoData = 1         ' name, date and time
         CR_RES_Retorna_Codigo_Ent = 2   ' name and the company code
     End Enum
@@ -25,7 +25,7 @@ Namespace CRResMgr80
                 Select Case CR_Formato
                     Case crEnumRESNomeArquivo.crResNArqCodigoData : sNome &= "_" & Now.ToString("yyyyMMdd_HHmmss")
                     Case crEnumRESNomeArquivo.CR_RES_Retorna_Codigo_Ent : sNome &= "_" & CRLgnMgr80.CRSessao.CodEmpresa
-                    Case Else : sNome &= CR_NroEstacao
+                    Case Else : sNome &= CR_NroEstacao.ToString("0000")
                 End Select
                 Dim sPasta As String = If(CR_DirTemp <> "", CR_DirTemp, Path.GetTempPath())
                 Directory.CreateDirectory(sPasta)

@@ -1,8 +1,8 @@
 ' Stand-in for CRSql80, the maker's SQL translator, which can't be had here. CR_Traduz turns the
 ' portable SQL that the program writes into MariaDB's dialect: $[text] is a quoted string, %n an
-' integer, #n a decimal (a decimal comma is accepted), @dd/mm/yyyy a date, "col IN LIST (a, b,)"
-' an IN list, and the outer-join marker "a = b NULL" of a LEFT JOIN ... ON is dropped. Quoted
-' literals the program wrote itself are copied as they are.
+' integer, #n a decimal (a decimal comma is accepted), @dd/mm/yyyy a date (NULL when no date
+' follows), "col IN LIST (a, b,)" an IN list, and the outer-join marker "a = b NULL" of a LEFT
+' JOIN ... ON is dropped. Quoted literals the program wrote itself are copied as they are.
 
 Namespace CRSql80
 
@@ -62,13 +62,14 @@ Namespace CRSql80
                         oSaida.Append(oMarca.Value.Replace(" ", "").Replace(",", "."))
                         i += 1 + oMarca.Length
                     Case "@"c
-                        oMarca = Regex.Match(pSql.Substring(i + 1), "^(\d{1,2})/(\d{1,2})/(\d{4})")
-                        Dim dData As Date
-                        If Not oMarca.Success OrElse Not Date.TryParseExact(oMarca.Value, "d/M/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dData) Then
+                        ' Blanks may come before the date; an empty date (none follows) is NULL.
+                        oMarca = Regex.Match(pSql.Substring(i + 1), "^\s*(\d{1,2}/\d{1,2}/\d{4})?")
+                        Dim dData As Date, bData As Boolean = oMarca.Groups(1).Success
+                        If If(bData, Not Date.TryParseExact(oMarca.Groups(1).Value, "d/M/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dData), Regex.IsMatch(pSql.Substring(i + 1), "^\s*\d")) Then
                             Return Falha("Marcador de data @ sem data dd/mm/aaaa válida na posição " & i + 1 & ".")
                         End If
-                        oSaida.Append("'").Append(dData.ToString("yyyy-MM-dd")).Append("'")
-                        i += 1 + oMarca.Length
+                        oSaida.Append(If(bData, "'" & dData.ToString("yyyy-MM-dd") & "'", "NULL"))
+                        i += 1 + If(bData, oMarca.Length, 0)
                     Case "("c
                         iNivel += 1
                         If bLista Then oListas.Push(iNivel) : bLista = False

@@ -22,7 +22,7 @@ Friend Module Programa
         If pCliente <> "" Then Executa("INSERT INTO PARAMETRO_INSTALACAO (parInsNroSequencial, parInsNomeParametro, parInsConteudoParam) VALUES (1, 'CustomID', ?)", pCliente)
         Dialogos.Entra(pUsuario, pSenha)
         HSIS.NroModulo = 77     ' as the program's start sets it
-        mMDI = New MDIAvalDesemp
+        mMDI = Global.AvlDsp.My.MyProject.Forms.MDIAvalDesemp   ' the default instance, as the program's start makes it
         mMDI.Show()
         Application.DoEvents()
         mConfig = sConfig
