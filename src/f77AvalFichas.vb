@@ -488,6 +488,7 @@ ErrorHandler:
         sSQL = sSQL & " FROM CES_CLASSE_CARGO CA, EMPRESA_DESCRITOR ED"
         sSQL = sSQL & " WHERE CA.CodEmpresa = ED.dcrCodEmpCargo"
         sSQL = sSQL & " AND ED.dcrCodEmpresa='" & Replace(HSIS.CodEmpresa, "'", "''") & "'"
+        sSQL = sSQL & " AND CA.CodCargo='" & Replace(pCodcargo, "'", "''") & "'"
         '
         oRs = HSIS.BDConexao.Execute(sSQL)
         If Not oRs.EOF Then

@@ -136,7 +136,7 @@ Partial Class f77CadAvaliadorAv
         Me.SSTab1.ShowToolTips = True
         Me.SSTab1.Size = New System.Drawing.Size(484, 322)
         Me.SSTab1.SizeMode = System.Windows.Forms.TabSizeMode.FillToRight
-        Me.SSTab1.Tab = 1
+        Me.SSTab1.Tab = 0
         Me.SSTab1.TabCaptionAlignment = System.Drawing.StringAlignment.Center
         Me.SSTab1.TabIndex = 10
         Me.SSTab1.TabMaxWidth = 0.0!

@@ -72,7 +72,7 @@ Partial Class f77CadFichaDetalhe
                 If cbTipoAvaliacao.ListIndex <> 1 Then fraInformacao.Visible = False
 
                 ' Pre-fills the data-entry filters from the screen's selection filters. For scopes
-                ' 2, 3 and 7, cbSelFilial has one more leading entry than cbFilial, hence the -1.
+                ' 2, 3, 5 and 7, cbSelFilial has one more leading entry than cbFilial, hence the -1.
                 ' If nothing was chosen (-1), the first branch is used. cbSelFiltro2 shares its
                 ' index with the target combo, and is copied only when a real entry (above 0) is
                 ' selected.
@@ -91,7 +91,7 @@ Partial Class f77CadFichaDetalhe
                         If cbSelFiltro2.ListIndex > 0 Then cbGrupoAtividades.ListIndex = cbSelFiltro2.ListIndex
 
                     Case 5
-                        cbFilial.ListIndex = cbSelFilial.ListIndex
+                        cbFilial.ListIndex = cbSelFilial.ListIndex - 1
                         If cbFilial.ListIndex = -1 Then cbFilial.ListIndex = 0
                         If cbSelFiltro2.ListIndex > 0 Then cbGrupoAtividades.ListIndex = cbSelFiltro2.ListIndex
 
@@ -629,8 +629,9 @@ Partial Class f77CadFichaDetalhe
     ''' per question of the tree in tree order, and the evaluator types chosen in
     ''' f77CadFichaDetalheAval. With employees chosen, one sheet is written per employee, whose code
     ''' ends the key where the evaluators' key has "-1". Editing first removes the questions taken
-    ''' out of the tree, then rewrites the sheet's rows. Returns False when the evaluator choice is
-    ''' cancelled, a removed question cannot go, or an error occurs.
+    ''' out of the tree, then rewrites the sheet's rows. When only Finalizada changed since EDITA,
+    ''' only that flag is written. Returns False when the evaluator choice is cancelled, a removed
+    ''' question cannot go, or an error occurs.
     ''' </summary>
     Private Function fSalva(ByRef pCodCargo As String) As Boolean
         Dim oNode As VBLibrary.VB6Node
@@ -640,6 +641,12 @@ Partial Class f77CadFichaDetalhe
         Dim iItem As Integer
 
         On Error GoTo Erro_fSalva
+
+        If bApenasFinalizou Then
+            oFD.Finalizada = chkFinalizada.Value
+            fSalva = oCadFD.SetFinalizada(oFD)
+            Exit Function
+        End If
 
         If Not fListaAvaliadores() Then Exit Function
 
@@ -697,7 +704,7 @@ Partial Class f77CadFichaDetalhe
                         .CodItemCompet = oNode.Tag
                         .NroItem = iItem
                         ' A manual weight is the text of "(Peso: n)" in the node; automatic ones stay 0.
-                        If mTipoPeso <> 1 Then .PesoItem = CDbl(Trim(Mid(oNode.Text, InStr(oNode.Text, "Peso: ") + 6, Len6(oNode.Text) - (InStr(oNode.Text, "Peso: ") + 6))))
+                        If oSP.TipoPeso <> 1 Then .PesoItem = CDbl(Trim(Mid(oNode.Text, InStr(oNode.Text, "Peso: ") + 6, Len6(oNode.Text) - (InStr(oNode.Text, "Peso: ") + 6))))
                     End With
                     oCadFD.Inclui(oItem)
                 End If

@@ -649,6 +649,7 @@ TrataErro:
         lSQL = lSQL & " FROM CES_CLASSE_CARGO CA, EMPRESA_DESCRITOR ED"
         lSQL = lSQL & " WHERE CA.CodEmpresa = ED.dcrCodEmpCargo"
         lSQL = lSQL & " AND ED.dcrCodEmpresa='" & Replace(CR77LibLogin.HSIS.CodEmpresa, "'", "''") & "'"
+        lSQL = lSQL & " AND CA.CodCargo='" & Replace(pCodcargo, "'", "''") & "'"
         rRec = CR77LibLogin.HSIS.BDConexao.Execute(lSQL, , 0)
 
         If Not rRec.EOF Then

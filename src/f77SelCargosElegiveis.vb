@@ -154,6 +154,7 @@ MyErrorHandler:
         ' The collection is rebuilt on every call, so rows unticked since the last call drop out.
         mColecao = New Collection
         With grGrid
+            .Col = 0
             For i = 0 To .Rows - 1
                 .Row = i
                 If (.CellPicture Is picOk.Picture) Then

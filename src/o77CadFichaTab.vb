@@ -573,6 +573,7 @@ Friend Class o77CadFichaTab
                 mRegistro = New o77ParamDet
                 mRegistro = lRegistro
                 mCodPessoaAvalAnt = CInt(lConjunto.Fields("CodAvaliado").Value)
+                mTipoAvalAnt = CShort(lConjunto.Fields("TipoAvaliacao").Value)
             End If
 
             If mCodPessoaAvalAnt = lConjunto.Fields("CodAvaliado").Value And _
@@ -674,9 +675,8 @@ Friend Class o77CadFichaTab
     End Sub
 
     ''' <summary>
-    ''' True when this person already has this exact slot with this evaluator in the edition and
-    ''' key. Slots starting with 1 to 3 and all other slots are filtered as two families before the
-    ''' exact match.
+    ''' True when this evaluator already holds another slot of this person in the edition and key.
+    ''' Slots starting with 1 to 3 and all other slots are compared as two families.
     ''' </summary>
     Public Function AvaliadorRepetido(ByVal pObj As o77FichaTab) As Boolean
         Dim lSql As String
@@ -711,7 +711,7 @@ Friend Class o77CadFichaTab
                             lSql = lSql & " AND substr(TipoAvaliador,1,1) NOT IN (1,2,3)"
                     End Select
             End Select
-            lSql = lSql & " AND TipoAvaliador = " & .TipoAvaliador
+            lSql = lSql & " AND TipoAvaliador <> " & .TipoAvaliador
             lSql = lSql & " AND CodAvaliador = " & .CodAvaliador
         End With
 

@@ -264,8 +264,8 @@ Namespace CRLib80
         End Function
 
         ''' <summary>Fills a combo with the current company's branches: mode 0 their numbers, mode 1
-        ''' "Todas" then their numbers, mode 2 "number - name" with the number as ItemData, the first
-        ''' one chosen.</summary>
+        ''' "Todas" then their numbers, mode 2 "number - name" with the number as ItemData; in modes 1
+        ''' and 2 the first entry is chosen.</summary>
         Public Sub CR_sCarregaFiliais(ByVal pCombo As Object, ByVal pModo As Short)
             Dim oRs As ADODB.Recordset = Consulta("SELECT filNroFilial, filNomeFilial FROM FILIAL WHERE filCodEmpresa = ? ORDER BY filNroFilial", CRSessao.CodEmpresa)
             pCombo.Clear()
@@ -279,7 +279,7 @@ Namespace CRLib80
                 End If
                 oRs.MoveNext()
             Loop
-            If pModo = 2 And pCombo.ListCount > 0 Then pCombo.ListIndex = 0
+            If pModo > 0 And pCombo.ListCount > 0 Then pCombo.ListIndex = 0
         End Sub
 
         ''' <summary>Fills a combo with the person types as "code-name", the first one chosen.</summary>

@@ -176,6 +176,12 @@ Namespace VBLibrary
             MyBase.OnLoad(e)
         End Sub
 
+        ''' <summary>Mono's ShowDialog disables every open form, this one too when Load6 opened it first.</summary>
+        Protected Overrides Sub OnShown(e As EventArgs)
+            If Modal Then Enabled = True
+            MyBase.OnShown(e)
+        End Sub
+
         Protected Overrides Sub OnFormClosing(e As FormClosingEventArgs)
             MyBase.OnFormClosing(e)
             If Not e.Cancel AndAlso Not mUnloading AndAlso mLoaded Then
