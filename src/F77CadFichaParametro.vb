@@ -56,6 +56,7 @@ Partial Friend Class f77CadFichaParametro
 
     Private Sub cmdTipoFichas_Click() Handles cmdTipoFichas.Click
         f77CadSubParametros.Edicao = Me.sEdicao
+        Load6(f77CadSubParametros)
         f77CadSubParametros.Exibe()
     End Sub
 

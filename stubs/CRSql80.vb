@@ -1,8 +1,8 @@
 ' Stand-in for CRSql80, the maker's SQL translator, which can't be had here. CR_Traduz turns the
 ' portable SQL that the program writes into MariaDB's dialect: $[text] is a quoted string, %n an
 ' integer, #n a decimal (a decimal comma is accepted), @dd/mm/yyyy a date, "col IN LIST (a, b,)"
-' an IN list, and the outer-join marker "a = b NULL" of a LEFT JOIN ... ON is dropped. Quoted
-' literals the program wrote itself are copied as they are.
+' an IN list, and the outer-join marker "a = b NULL" or "a NULL = b" of a LEFT JOIN ... ON is
+' dropped. Quoted literals the program wrote itself are copied as they are.
 
 Namespace CRSql80
 
@@ -90,8 +90,9 @@ Namespace CRSql80
                             Dim sPalavra As String = oMarca.Value
                             If sPalavra.Equals("LIST", StringComparison.OrdinalIgnoreCase) AndAlso Regex.IsMatch(oSaida.ToString(), "\bIN\s*$", RegexOptions.IgnoreCase) Then
                                 bLista = True
-                            ElseIf sPalavra.Equals("NULL", StringComparison.OrdinalIgnoreCase) AndAlso Regex.IsMatch(oSaida.ToString(), "=\s*[A-Za-z_][A-Za-z0-9_.]*\s*$") Then
-                                ' "a = b NULL": the outer-join marker; the LEFT JOIN already says it.
+                            ElseIf sPalavra.Equals("NULL", StringComparison.OrdinalIgnoreCase) AndAlso (Regex.IsMatch(oSaida.ToString(), "=\s*[A-Za-z_][A-Za-z0-9_.]*\s*$") OrElse
+                                    Regex.IsMatch(oSaida.ToString(), "[A-Za-z0-9_]\s*$") AndAlso Regex.IsMatch(pSql.Substring(i + 4), "^\s*=")) Then
+                                ' "a = b NULL" or "a NULL = b": the outer-join marker; the LEFT JOIN already says it.
                             Else
                                 oSaida.Append(sPalavra)
                             End If

@@ -8,7 +8,7 @@ Namespace VBLibrary
         Implements IVB6ComponentContainer
 
         Friend Shared ReadOnly Loaded As New List(Of VB6Form)
-        Private mInit, mLoaded, mUnloading, mUnloaded As Boolean
+        Private mInit, mLoaded, mUnloading, mUnloaded, mAsking, mRecusou As Boolean
         Private mPointer As VBRUN.MousePointerConstants
 
         Public ReadOnly ToolTip1 As New ToolTip()
@@ -151,21 +151,29 @@ Namespace VBLibrary
             OnLoad(EventArgs.Empty)
         End Sub
 
-        ''' <summary>Unload6: QueryUnload, then Unload, then closes unless either cancelled.</summary>
+        ''' <summary>Unload6: QueryUnload, then Unload, then closes unless either cancelled; from those
+        ''' events themselves (Unload Me in Form_Unload) it does nothing, as in VB6.</summary>
         Friend Sub UnloadForm()
             If Not mLoaded Then
                 Dispose()
-            ElseIf Not AskUnload(1) Then
+            ElseIf Not mAsking AndAlso Not AskUnload(1) Then
                 mUnloading = True
+                mRecusou = False
                 Close()
-                If Not IsDisposed AndAlso Not Modal Then Dispose()
+                ' A close the form's Closing refused keeps it open.
+                If Not mRecusou AndAlso Not IsDisposed AndAlso Not Modal Then Dispose()
             End If
         End Sub
 
         Private Function AskUnload(mode As Short) As Boolean
             Dim c As Short = 0
-            RaiseEvent QueryUnload(c, mode)
-            If c = 0 Then RaiseEvent Unload(c)
+            mAsking = True
+            Try
+                RaiseEvent QueryUnload(c, mode)
+                If c = 0 Then RaiseEvent Unload(c)
+            Finally
+                mAsking = False
+            End Try
             Return c <> 0
         End Function
 
@@ -176,12 +184,19 @@ Namespace VBLibrary
             MyBase.OnLoad(e)
         End Sub
 
+        ''' <summary>Mono's ShowDialog disables every open form, this one too once Load6 has loaded it.</summary>
+        Protected Overrides Sub OnShown(e As EventArgs)
+            If Modal Then Enabled = True
+            MyBase.OnShown(e)
+        End Sub
+
         Protected Overrides Sub OnFormClosing(e As FormClosingEventArgs)
             MyBase.OnFormClosing(e)
             If Not e.Cancel AndAlso Not mUnloading AndAlso mLoaded Then
                 ' VB6 UnloadMode for each CloseReason (the X button is 0, code 1, the MDI form closing 4).
                 e.Cancel = AskUnload(CShort({1, 2, 4, 0, 3, 5, 2}(e.CloseReason)))
             End If
+            mRecusou = e.Cancel
             mUnloading = False
         End Sub
 
