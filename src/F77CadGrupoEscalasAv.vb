@@ -113,8 +113,8 @@ Friend Class F77CadGrupoEscalasAv
                 Call sLimpaTela()
                 fInclusao = False
                 cmdEscalas.Enabled = False
-                ' The edit tab is left before the bar is reset, so the button SSTab1_Click presses
-                ' is still disabled.
+                ' Leaving the edit tab makes SSTab1_Click press Cancela again, which the toolbar
+                ' ignores while this click runs.
                 SSTab1.Tab = 0
                 SSTab1.set_TabCaption(1, "...")
                 SSTab1.set_TabEnabled(1, False)

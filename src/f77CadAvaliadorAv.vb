@@ -218,8 +218,8 @@ L1:
                 fInclusao = False
                 fAlterouPwd = False
                 lCodPessoa = 0
-                ' The edit tab is left before the bar is reset, so the button SSTab1_Click presses
-                ' is still disabled.
+                ' Leaving the edit tab makes SSTab1_Click press Cancela again, which the toolbar
+                ' ignores while this click runs.
                 SSTab1.Tab = 0
                 SSTab1.TabCaption(1) = "..."
                 SSTab1.TabEnabled(1) = False

@@ -12,9 +12,6 @@ Namespace CRToolBar80
         T_SAI = 1
         ' Inclui
         Inclui = 3
-        TBIncluir = 3
-        crTBINCLUIR = 3
-        crEnumTBBotaoNovo = 3
         tbInsert = 3
         ' Edita; also where a loaded row is opened for editing (a grid double click, a chosen period)
         crEdita = 4
@@ -44,7 +41,11 @@ Namespace CRToolBar80
         vbXTBAtualiza = 6
         crTBBotCancelar = 6
         ' Cancela; also the reset after a save or a delete (crTBBOTAOSALVA in the survey control),
-        ' a "No", or leaving the edit tab
+        ' a "No", a blank grid row clicked or leaving the edit tab (TBIncluir, crTBINCLUIR and
+        ' crEnumTBBotaoNovo where the sibling forms name their cancel button)
+        TBIncluir = 7
+        crTBINCLUIR = 7
+        crEnumTBBotaoNovo = 7
         crCancela = 7
         crTBCancela = 7
         crTBBOTAOSALVA = 7
