@@ -4,8 +4,6 @@ Public Class FormulariosTests
 
     Public Sub New()
         Sessao.Prepara()
-        ' The forms take their icon from the main window.
-        If CRCustom80.CR77LibView.FMDI Is Nothing Then CRCustom80.CR77LibView.FMDI = New Form
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -12,6 +12,8 @@ Public Module Sessao
         HSIS.DiretorioTemp = IO.Path.Combine(IO.Path.GetTempPath(), "avldsp-testes")
         P_EmpLotac = "001"
         P_EmpCargo = "001"
+        ' The forms take their icon from the main window.
+        If CRCustom80.CR77LibView.FMDI Is Nothing Then CRCustom80.CR77LibView.FMDI = New Form
         Dialogos.Esquece()
     End Sub
 
