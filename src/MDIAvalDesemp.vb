@@ -842,6 +842,8 @@ End Sub
                     Else
                         Exit Sub
                     End If
+                Else
+                    Exit Sub
                 End If
             End If
 

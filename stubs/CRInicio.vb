@@ -30,6 +30,8 @@ Namespace CRCustom80
                 MsgBox("Não foi possível conectar ao banco de dados: " & ex.Message, MsgBoxStyle.Critical, "Início")
                 Return 0
             End Try
+            ' Panel 1 of the status bar: the data source in use.
+            FMDI.stBar.Panels.Item(1).Text = New MySqlConnectionStringBuilder(CRLib80.CR_oRegConexao.FonteDados).Database
             CRSessao.NroModulo = pNroModulo
             CRSessao.VERSAO = "7770"
             CRSessao.NroEstacao = CShort(Val(ConfigurationManager.AppSettings("NroEstacao")))
@@ -38,8 +40,6 @@ Namespace CRCustom80
             CRSessao.CustomID = Parametro("CustomID")
             CRLib80.I_TempoMaxInatividade = CInt(Val(Parametro("TempoMaxInatividade")))
             CRLib80.I_RestricaoHorario = CInt(Val(Parametro("RestricaoHorario")))
-            ' The main window's Timer1 watches inactivity and the allowed hours once a second.
-            If CRLib80.I_TempoMaxInatividade > 0 Or CRLib80.I_RestricaoHorario = 1 Then FMDI.Timer1.Interval = 1000
 
             Dim oPerfil As CRPerfil = oLogin.CR_LoginInternoFlexivel("")
             If oPerfil.CR_UserID = "" Then Return 0
@@ -76,7 +76,7 @@ Namespace CRCustom80
         End Function
 
         ''' <summary>Starts the company in HSIS.CodEmpresa: the companies that hold its lotações and
-        ''' cargos. False when the company is not in EMPRESA_DESCRITOR.</summary>
+        ''' cargos, and the watch of Timer1. False when the company is not in EMPRESA_DESCRITOR.</summary>
         Public Function CR_f77IniciaEmpresa() As Boolean
             Dim oRs As ADODB.Recordset = CRLib80.Consulta("SELECT dcrCodEmpLotac, dcrCodEmpCargo FROM EMPRESA_DESCRITOR WHERE dcrCodEmpresa = ?", CRSessao.CodEmpresa)
             If oRs.EOF Then
@@ -86,22 +86,35 @@ Namespace CRCustom80
             CRLib80.P_EmpLotac = "" & oRs.Fields("dcrCodEmpLotac").Value
             CRLib80.P_EmpCargo = "" & oRs.Fields("dcrCodEmpCargo").Value
             CRLib80.P_InsNumMatr = CInt(Val(Parametro("InsNumMatr")))
+            ' The main window's Timer1 watches inactivity and the allowed hours once a second from
+            ' then on: the module runs once its company is started.
+            If CRLib80.I_TempoMaxInatividade > 0 Or CRLib80.I_RestricaoHorario = 1 Then FMDI.Timer1.Interval = 1000
             Return True
         End Function
 
-        ''' <summary>Shows the module's customisation (SIS_CUSTOMIZACAO) in the Customização menu, its
-        ''' program in the item's Tag; hides the menu when there is none. Returns their number.</summary>
+        ''' <summary>Shows the module's customisations (SIS_CUSTOMIZACAO) in the Customização menu, one
+        ''' item each with its program in the Tag; hides the menu when there is none. Returns their number.</summary>
         Public Function CR_f77CarregaCustomizacoes() As Integer
             Dim oRs As ADODB.Recordset = CRLib80.Consulta("SELECT Titulo, Programa FROM SIS_CUSTOMIZACAO WHERE NroModulo = ? ORDER BY Titulo", CRSessao.NroModulo)
+            Dim i As Integer = 0
             FMDI.mnuCustom.Visible = Not oRs.EOF
-            If oRs.EOF Then Return 0
-            FMDI.mnuCustomOpc(0).Caption = "" & oRs.Fields("Titulo").Value
-            FMDI.mnuCustomOpc(0).Tag = "" & oRs.Fields("Programa").Value
-            Return 1
+            Do Until oRs.EOF
+                If i > 0 Then FMDI.mnuCustomOpc.Load(i)
+                FMDI.mnuCustomOpc(i).Caption = "" & oRs.Fields("Titulo").Value
+                FMDI.mnuCustomOpc(i).Tag = "" & oRs.Fields("Programa").Value
+                i += 1
+                oRs.MoveNext()
+            Loop
+            Return i
         End Function
 
         Public Sub CR_s77ExecutaCustomizacao(ByVal pNroModulo As Short, ByVal pPrograma As String)
-            If Trim(pPrograma) <> "" Then mCustomizacoes.Add(Process.Start(New ProcessStartInfo(pPrograma) With {.UseShellExecute = False}))
+            If Trim(pPrograma) = "" Then Return
+            Try
+                mCustomizacoes.Add(Process.Start(New ProcessStartInfo(pPrograma) With {.UseShellExecute = False}))
+            Catch ex As Win32Exception
+                MsgBox("Não foi possível executar o programa da customização: " & pPrograma, MsgBoxStyle.Critical, "Customização")
+            End Try
         End Sub
 
         ''' <summary>Closes the customisations that are still running.</summary>

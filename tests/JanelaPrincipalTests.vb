@@ -17,10 +17,22 @@ Public Class JanelaPrincipalTests
         Assert.True(oMDI.mnuCadOpc(1).Visible)       ' Níveis Hierárquicos
         Assert.False(oMDI.mnuOpcRel(1).Visible)      ' Controle de Metas (portal)
         Assert.True(oMDI.mnuCadastros.Enabled)
+        Assert.Equal("avldsp", oMDI.stBar.Panels.Item(1).Text)
         Assert.Equal("001-Empresa 001", oMDI.stBar.Panels.Item(2).Text)
         Assert.Equal("001", P_EmpLotac)
         Assert.False(oMDI.picSelEmp.Visible)
         Assert.Contains("A chave de licença do cliente não foi obtida do servidor de licenças.", Dialogos.Mensagens)
+    End Sub
+
+    <Fact>
+    Public Sub Inicio_AcessoCancelado_EncerraSemErro()
+        Programa.Encerra()
+        Dialogos.Esquece()      ' no user to sign in: the sign-in is cancelled
+        HSIS.NroModulo = 77
+        Dim oMDI = AvlDsp.My.MyProject.Forms.MDIAvalDesemp
+        oMDI.Show()
+        Application.DoEvents()
+        Assert.True(oMDI.IsDisposed)
     End Sub
 
     <Fact>
@@ -129,11 +141,15 @@ Public Class JanelaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub Customizacao_ExecutaOProgramaDoCliente()
-        Executa("REPLACE INTO SIS_CUSTOMIZACAO (NroModulo, Titulo, Programa) VALUES (77, 'Customização do cliente', 'calc.exe')")
+    Public Sub Customizacao_UmItemCada_ExecutaOProgramaEscolhido()
+        Executa("DELETE FROM SIS_CUSTOMIZACAO")
+        Executa("INSERT INTO SIS_CUSTOMIZACAO (NroModulo, Titulo, Programa) VALUES (77, 'Customização do cliente', 'calc.exe'), (77, 'Outra customização', 'inexistente.exe')")
         Dim oMDI = Programa.Inicia(False, "CST0002")
         Executa("DELETE FROM SIS_CUSTOMIZACAO")
-        Assert.Equal("Customização do cliente", oMDI.mnuCustomOpc(0).Caption)
+        Assert.Equal("Outra customização", oMDI.mnuCustomOpc(1).Caption)
+        oMDI.mnuCustomOpc(1).PerformClick()
+        Assert.Contains("Não foi possível executar o programa da customização: inexistente.exe", Dialogos.Mensagens)
+        Assert.False(oMDI.IsDisposed)
         oMDI.mnuCustomOpc(0).PerformClick()
         Dim dFim As Date = Now.AddSeconds(10)
         Do Until CR_f76Executando("Calculadora") Or Now > dFim

@@ -667,7 +667,7 @@ Namespace VBLibrary
     Public Class VB6Timer
         Inherits Timer
 
-        Private mInterval As Integer, mEnabled As Boolean = True
+        Private mInterval As Integer, mEnabled As Boolean = True, mTicking As Boolean
         Public Event Timer()
         Public Property Name6 As String
         Public Property ParentForm As IVB6ComponentContainer
@@ -697,9 +697,16 @@ Namespace VBLibrary
             End Set
         End Property
 
+        ''' <summary>As in VB6, no Timer event while the one before is still running (a dialog it shows).</summary>
         Protected Overrides Sub OnTick(e As EventArgs)
             MyBase.OnTick(e)
-            RaiseEvent Timer()
+            If mTicking Then Return
+            mTicking = True
+            Try
+                RaiseEvent Timer()
+            Finally
+                mTicking = False
+            End Try
         End Sub
     End Class
 

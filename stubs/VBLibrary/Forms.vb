@@ -8,7 +8,7 @@ Namespace VBLibrary
         Implements IVB6ComponentContainer
 
         Friend Shared ReadOnly Loaded As New List(Of VB6Form)
-        Private mInit, mLoaded, mUnloading, mUnloaded, mAsking, mRecusou As Boolean
+        Private mInit, mLoaded, mUnloading, mUnloaded, mAsking, mRecusou, mAbrindo, mFechaAoAbrir As Boolean
         Private mPointer As VBRUN.MousePointerConstants
 
         Public ReadOnly ToolTip1 As New ToolTip()
@@ -152,17 +152,34 @@ Namespace VBLibrary
         End Sub
 
         ''' <summary>Unload6: QueryUnload, then Unload, then closes unless either cancelled; from those
-        ''' events themselves (Unload Me in Form_Unload) it does nothing, as in VB6.</summary>
+        ''' events themselves (Unload Me in Form_Unload) it does nothing, as in VB6. A form that unloads
+        ''' itself in the Load that showing it raised closes once that Show is done, as VB6 never showed it.</summary>
         Friend Sub UnloadForm()
             If Not mLoaded Then
                 Dispose()
             ElseIf Not mAsking AndAlso Not AskUnload(1) Then
-                mUnloading = True
-                mRecusou = False
-                Close()
-                ' A close the form's Closing refused keeps it open.
-                If Not mRecusou AndAlso Not IsDisposed AndAlso Not Modal Then Dispose()
+                If mAbrindo Then
+                    mFechaAoAbrir = True
+                Else
+                    Fecha()
+                End If
             End If
+        End Sub
+
+        Private Sub Fecha()
+            mUnloading = True
+            mRecusou = False
+            Close()
+            ' A close the form's Closing refused keeps it open.
+            If Not mRecusou AndAlso Not IsDisposed AndAlso Not Modal Then Dispose()
+        End Sub
+
+        Protected Overrides Sub SetVisibleCore(value As Boolean)
+            Dim bAbrindo As Boolean = mAbrindo
+            mAbrindo = bAbrindo OrElse (value AndAlso Not mLoaded)
+            MyBase.SetVisibleCore(value)
+            mAbrindo = bAbrindo
+            If Not mAbrindo AndAlso mFechaAoAbrir Then mFechaAoAbrir = False : Fecha()
         End Sub
 
         Private Function AskUnload(mode As Short) As Boolean

@@ -46,6 +46,7 @@ Namespace VBLibrary
 
         Private ReadOnly mItems As New SortedDictionary(Of Integer, T)
         Private mForm As Object, mName As String
+        Private ReadOnly mHandlers As New List(Of Tuple(Of EventInfo, MethodInfo))
 
         Public Sub New(items As T())
             For Each x In items
@@ -69,6 +70,18 @@ Namespace VBLibrary
             End Get
         End Property
 
+        ''' <summary>VB6's Load of a new element (a menu item): placed after the last one, its events
+        ''' joined as the others' are.</summary>
+        Public Sub Load(Index As Integer)
+            Dim x As New T
+            Dim item = TryCast(x, ToolStripItem), last = TryCast(mItems.Last().Value, ToolStripItem)
+            item.Name = mName & "_" & Index.ToString("000")
+            item.Font = last.Font
+            last.Owner.Items.Insert(last.Owner.Items.IndexOf(last) + 1, item)
+            mItems(Index) = x
+            If mForm IsNot Nothing Then Join(Index, x)
+        End Sub
+
         Private Sub Bind(form As Object, name As String) Implements IVB6ControlArray.Bind
             If mForm IsNot Nothing Then Return
             mForm = form
@@ -80,15 +93,21 @@ Namespace VBLibrary
                     If Not seen.Add(ev.Name) Then Continue For
                     Dim m = form.GetType().GetMethods(BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).FirstOrDefault(
                         Function(x) String.Equals(x.Name, name & "_" & ev.Name, StringComparison.OrdinalIgnoreCase) AndAlso x.GetParameters().Length = 1)
-                    If m Is Nothing Then Continue For
-                    Dim nArgs = ev.EventHandlerType.GetMethod("Invoke").GetParameters().Length
-                    For Each kv In mItems
-                        Dim d = [Delegate].CreateDelegate(ev.EventHandlerType, New Handler(form, m, kv.Key), GetType(Handler).GetMethod(If(nArgs = 0, "Run0", "Run2")), False)
-                        If d IsNot Nothing Then ev.AddEventHandler(kv.Value, d)
-                    Next
+                    If m IsNot Nothing Then mHandlers.Add(Tuple.Create(ev, m))
                 Next
                 t = t.BaseType
             Loop
+            For Each kv In mItems
+                Join(kv.Key, kv.Value)
+            Next
+        End Sub
+
+        Private Sub Join(index As Integer, item As T)
+            For Each h In mHandlers
+                Dim nArgs = h.Item1.EventHandlerType.GetMethod("Invoke").GetParameters().Length
+                Dim d = [Delegate].CreateDelegate(h.Item1.EventHandlerType, New Handler(mForm, h.Item2, index), GetType(Handler).GetMethod(If(nArgs = 0, "Run0", "Run2")), False)
+                If d IsNot Nothing Then h.Item1.AddEventHandler(item, d)
+            Next
         End Sub
 
         Private Class Handler
