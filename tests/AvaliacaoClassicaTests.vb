@@ -310,6 +310,7 @@ Public Class AvaliacaoClassicaTests
         Assert.Equal("2026-03-01/2026-03-31/2026-02-25/0/0", Valor("SELECT CONCAT_WS('/', DataInicio, DataFim, DataAntecedencia, Status, TempoIndeterminado) FROM WEB_AVALDESEMP_PARAMETRO WHERE Edicao = '2026' AND CodNivel = 1 AND Periodo = 2"))
 
         ' The user opens the release from the list, closes it with an open end and saves.
+        Assert.True(Mostra(f.grGrid))
         ClicaLinha(f.grGrid, 1)
         Assert.Equal("01/03/2026", f.mskDataInicio.FormattedText)
         f.optStatus(1).Value = True
@@ -350,6 +351,7 @@ Public Class AvaliacaoClassicaTests
         EscolheNivel(f.cmdCodNivel)
         Digita(f.CRMATR1, "txMatricula", "101")
         Assert.Equal("LIDERANÇA", f.List1.Text)
+        Assert.True(Mostra(f.grItens))
         f.Command1.PerformClick()
         Dim fAval = Application.OpenForms.OfType(Of f77CadAvaliador)().Single()
         ClicaLinha(fAval.grGrid, 1)
@@ -490,6 +492,7 @@ Public Class AvaliacaoClassicaTests
         FichaGerada()
         Dim f = AbreImportacao("001;1;101;01;2026;1;2;8,50")
         Assert.Equal(IO.Path.Combine(HSIS.DiretorioTemp, "notas") & IO.Path.DirectorySeparatorChar, f.txtCaminho.Text)
+        Assert.True(Mostra(f.msfLayout))
         Assert.False(f.cmdComando(1).Enabled)
         f.cmdComando(0).PerformClick()
         Assert.True(f.cmdComando(1).Enabled)

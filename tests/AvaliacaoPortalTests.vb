@@ -400,11 +400,12 @@ Public Class AvaliacaoPortalTests
                                                 c.cmdPList(0).PerformClick()
                                                 c.cmdReprocessaSelec.PerformClick()
                                                 vListados.Add(Listados(c))
+                                                vListados.Add(CStr(Mostra(c.Grid1)))
                                                 ClicaLinha(c.Grid1, 1)
                                                 ClicaBotao(c.CRTBAR1, "SELECT")
                                             End Sub)
         f.cbAplicacaoFicha.ListIndex = 1
-        Assert.Equal({"False:1:False", "101 102", "101 102 104", "102"}, vListados.ToArray())
+        Assert.Equal({"False:1:False", "101 102", "101 102 104", "102", "True"}, vListados.ToArray())
         IncluiQuestoes(f, "C1", 1)
         Salva(f)
         Assert.Empty(Dialogos.Mensagens)
@@ -502,6 +503,7 @@ Public Class AvaliacaoPortalTests
         Dim a = CType(Programa.Abre(oMDI.mnuAvalOpc(11)), f77AvalFichas)
         Dialogos.Mensagens.Clear()
         Assert.Equal("Fichas s/ aval: 1/2", a.stBar1.Panels.Item(4).Text)
+        Assert.True(a.stBar1.Panels.Item(4).Width >= TextRenderer.MeasureText(a.stBar1.Panels.Item(4).Text, a.stBar1.Panels.Item(4).Font).Width)
         Assert.Equal("101 - Ana|102 - Bruno", a.grAval.TextMatrix(1, 6) & "|" & a.grAval.TextMatrix(2, 6))
         ' Employees picked by filters narrow the list.
         Quando(Of f77CadFichaDetalheColabs)(Sub(c)
@@ -515,6 +517,7 @@ Public Class AvaliacaoPortalTests
         Dim vGrade As New List(Of String)
         Quando(Of f77AvalFichasEdita)(Sub(e)
                                           vGrade.Add(String.Join(",", Enumerable.Range(1, 5).Select(Function(i) e.grAval.TextMatrix(i, 0) & " " & e.grAval.TextMatrix(i, 1))))
+                                          vGrade.Add(CStr(Mostra(e.grAval)))
                                           For Each iLinha As Integer In {2, 3}   ' Cliente 1 and 2 get the same evaluator
                                               ClicaLinha(e.grAval, iLinha)
                                               Quando(Of f77CadAvaliadorAv)(Sub(p)
@@ -533,7 +536,7 @@ Public Class AvaliacaoPortalTests
                                           ClicaBotao(e.CRTBAR1, "SAI")
                                       End Sub)
         ClicaBotao(a.CRTBAR1, "EDITA")
-        Assert.Equal({"0 - Autoavaliação 00001,1 - Cliente 00001,1 - Cliente 00002,4 - Gestor 00001,5 - Pares 00001", "1 - Cliente Um||102 - Bruno"}, vGrade.ToArray())
+        Assert.Equal({"0 - Autoavaliação 00001,1 - Cliente 00001,1 - Cliente 00002,4 - Gestor 00001,5 - Pares 00001", "True", "1 - Cliente Um||102 - Bruno"}, vGrade.ToArray())
         Assert.Equal({"O avaliador já está em uso de outro quadrante!", "O avaliado não pode ser seu avaliador neste quadrante!", "Deseja mesmo remover este avaliador?"}, Dialogos.Mensagens.ToArray())
         Assert.Equal("0:0 11:0 12:-1 41:103 51:102", Linhas("TipoAvaliador || ':' || CodAvaliador ORDER BY TipoAvaliador", "ADC_FICHA_TAB WHERE CodAvaliado = 101"))
     End Sub
@@ -591,11 +594,11 @@ Public Class AvaliacaoPortalTests
         f.cmdRemoveTudo.PerformClick()
         Dim sExtra As String = ""
         Quando(Of f77CadFichaDetalheAval)(Sub(a)
-                                              sExtra = a.grExtra.TextMatrix(1, 0) & ":" & a.grExtra.TextMatrix(1, 1)
+                                              sExtra = a.grExtra.TextMatrix(1, 0) & ":" & a.grExtra.TextMatrix(1, 1) & ":" & Mostra(a.grExtra)
                                               ClicaBotao(a.CRTBAR1, "CANCELA")
                                           End Sub)
         ClicaBotao(f.CRTBAR1, "SALVA")
-        Assert.Equal("2 - Fornecedor:2", sExtra)
+        Assert.Equal("2 - Fornecedor:2:True", sExtra)
         Assert.Equal(2, CInt(Valor("SELECT COUNT(*) FROM ADC_PARAM_DET")))
         Quando(Of f77CadFichaDetalheAval)(Sub(a)
                                               ClicaLinha(a.grExtra, 1)

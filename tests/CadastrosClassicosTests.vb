@@ -115,6 +115,7 @@ Public Class CadastrosClassicosTests
         IncluiItem(f, "Delega tarefas")
         IncluiItem(f, New String("i"c, 300))
         Assert.Equal(50, CInt(Valor("SELECT LENGTH(Descricao02) FROM AVD_COMPETENCIA_ITEM WHERE CodCompetencia = 1 AND CodItem = 2")))
+        Assert.True(Mostra(f.grGrid))
         ClicaLinha(f.grGrid, 1)
         ClicaBotao(f.CRTBAR1, "EDITA")
         f.txDescricao.Text = "Delega e acompanha"
@@ -163,15 +164,18 @@ Public Class CadastrosClassicosTests
         Executa("INSERT INTO AVD_FICHA_COMPETENCIA (Edicao, CodNivel, Periodo, CodCompetencia) VALUES ('2024', 1, 1, 2)")
         Executa("INSERT INTO AVD_FICHA_COMP_ITEM (Edicao, CodNivel, Periodo, CodCompetencia, CodItem) VALUES ('2024', 1, 1, 2, 1)")
         Dim fFicha = Abre(Of f77CadFichaHeader)(Function(m) m.mnuAvalOpc(0))
+        Assert.True(Mostra(fFicha.grGrid))
         ClicaLinha(fFicha.grGrid, 1)
         ClicaBotao(fFicha.CRTBAR1, "EDITA")
         fFicha.cmdCorpo.PerformClick()
         Dim fCorpo = Aberto(Of f77CadFichaCorpo)()
+        Assert.True(Mostra(fCorpo.grGrid))
         ClicaLinha(fCorpo.grGrid, 1)
         ClicaBotao(fCorpo.CRTBAR1, "EDITA")
         fCorpo.cmdIncluiItem.PerformClick()
         Dim fItem = Aberto(Of f77CadItemCompetencia)()
         Assert.Equal("Comunicação", fItem.lblCompetencia.Caption)
+        Assert.True(Mostra(fItem.grGrid))
         ClicaLinha(fItem.grGrid, 2)
         ClicaBotao(fItem.CRTBAR1, "SELECT")
         Assert.True(fItem.IsDisposed)
@@ -233,6 +237,7 @@ Public Class CadastrosClassicosTests
         Assert.StartsWith("SEMESTRAL" & vbCrLf & "Treinamento semestral", f.txRecomendacao.Text)
 
         f.SSTab1.Tab = 0 ' back to the list
+        Assert.True(Mostra(f.grGrid))
         ClicaLinha(f.grGrid, 1)
         ClicaBotao(f.CRTBAR1, "EDITA")
         f.txDenominacao.Text = "Em evolução"
@@ -305,6 +310,7 @@ Public Class CadastrosClassicosTests
         Next
         Assert.Equal("1-10-1,1-10-2,2-10-1", Valor("SELECT GROUP_CONCAT(NroFilial, '-', CodLotacao, '-', CodMeta ORDER BY NroFilial, CodMeta) FROM AVD_META WHERE CodEmpresa = '001' AND P_EmpLotac = '001'"))
         Assert.Equal("Vender mais", f.grGrid.TextMatrix(1, 1))
+        Assert.True(Mostra(f.grGrid))
 
         ClicaLinha(f.grGrid, 1)
         ClicaBotao(f.CRTBAR1, "EDITA")
@@ -358,6 +364,7 @@ Public Class CadastrosClassicosTests
         Assert.Equal("2024-02-28", CDate(Valor("SELECT DataFimInclusao FROM AVD_FICHA_GESTAO_PARAMETROS WHERE CodEmpresa = '001' AND Edicao = '2024'")).ToString("yyyy-MM-dd"))
         Assert.Equal(5, CInt(Valor("SELECT LimiteMetas FROM AVD_FICHA_GESTAO_PARAMETROS WHERE Edicao = '2025'")))
 
+        Assert.True(Mostra(f.grGrid))
         ClicaLinha(f.grGrid, 2)
         ClicaBotao(f.CRTBAR1, "EDITA")
         f.txtLimiteMetas.Text = "8"
@@ -405,6 +412,7 @@ Public Class CadastrosClassicosTests
             ClicaBotao(f.CRTBAR1, "SALVA")
         Next
         Assert.Equal("Atende", Valor("SELECT Descricao FROM AVD_CONCEITO_AVALIACAO WHERE CodConceito = 2"))
+        Assert.True(Mostra(f.grGrid))
         ClicaLinha(f.grGrid, 1)
         ClicaBotao(f.CRTBAR1, "EDITA")
         f.txtDescricao.Text = "Supera as expectativas"
@@ -446,6 +454,7 @@ Public Class CadastrosClassicosTests
             ClicaBotao(f.CRTBAR1, "SALVA")
         Next
         Assert.Equal("Bruno Reis", Valor("SELECT NomeAvaliador FROM AVD_AVALIADOR WHERE CodAvaliador = 2"))
+        Assert.True(Mostra(f.grGrid))
         ClicaLinha(f.grGrid, 2)
         ClicaBotao(f.CRTBAR1, "EDITA")
         Digita(f.CRMATR1, "txMatricula", "1234")

@@ -71,6 +71,7 @@ Public Class CadastrosPortalTests
         oForm.txDenominacao.Text = "Comunicação"
         oForm.txDescricao.Text = "Expõe as ideias"
         ClicaBotao(oForm.CRTBAR1, "SALVA")
+        Assert.True(Mostra(oForm.grGrid))
         Escolhe(oForm.grGrid, "1", oForm.CRTBAR1, "EDITA")
         oForm.txDenominacao.Text = "Liderança de equipes"
         ClicaBotao(oForm.CRTBAR1, "SALVA")
@@ -395,6 +396,7 @@ Public Class CadastrosPortalTests
     <Fact>
     Public Sub Conceitos_IncluiGrupoESeusConceitos()
         LimpaTabelas("ADC_GRUPO_CONCEITOS", "ADC_CONCEITO_AVALIACAO")
+        Dim sGrupo As String = ""
         Quando(Of F77CadGrupoConceitosAv)(
             Sub(f)
                 ClicaBotao(f.CRTBAR1, "INCLUI")
@@ -404,6 +406,8 @@ Public Class CadastrosPortalTests
                 ClicaLinha(f.grGrid, Linha(f.grGrid, "G1"))
                 Quando(Of f77CadConceitoAv)(
                     Sub(c)
+                        Dim oPainel As ToolStripItem = c.stbar1.Panels.Item(1)     ' the whole text shows
+                        sGrupo = oPainel.Text & "|" & (oPainel.Width >= TextRenderer.MeasureText(oPainel.Text, oPainel.Font).Width)
                         For Each p In {"Às vezes|50", "Sempre|100"}
                             ClicaBotao(c.CRTBAR1, "INCLUI")
                             c.txtDescricao.Text = p.Split("|"c)(0)
@@ -420,6 +424,7 @@ Public Class CadastrosPortalTests
         Assert.Equal("Frequência", Valor("SELECT Descricao FROM ADC_GRUPO_CONCEITOS WHERE CodGrupo = 'G1'"))
         Assert.Equal(100, CInt(Valor("SELECT NroPontos FROM ADC_CONCEITO_AVALIACAO WHERE CodGrupo = 'G1' AND CodConceito = 2")))
         Assert.Equal("Às vezes", Valor("SELECT Descricao FROM ADC_CONCEITO_AVALIACAO WHERE CodGrupo = 'G1' AND CodConceito = 1"))
+        Assert.Equal("Grupo: G1 - Frequência|True", sGrupo)
     End Sub
 
     <Fact>

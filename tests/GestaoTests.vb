@@ -88,6 +88,7 @@ Public Class GestaoTests
         Executa("REPLACE INTO AVD_FICHA_GESTAO_CORPO_COMP VALUES ('2090', '001', 0, '001', 'XXXXXXXXXXXXXXXXX', 943)")
         Dim oMDI = Inicia()
         Dim f As f77CadFichaGestaoCorpoCompetencia = Programa.Abre(oMDI.mnuFichaGestaoModeloOpcao(0))
+        Assert.True(Mostra(f.grGrid))
         ClicaLinha(f.grGrid, Linha(f.grGrid, "2090"))     ' the user looks at 2090 first
         ClicaLinha(f.grGrid, Linha(f.grGrid, "2091"))
         ClicaBotao(f.CRTBAR1, "EDITA")
@@ -127,6 +128,7 @@ Public Class GestaoTests
             ClicaBotao(f.CRTBAR1, "SALVA")
         Next
         Assert.Equal("1:60,2:40", Valor("SELECT GROUP_CONCAT(CodMeta, ':', Peso ORDER BY CodMeta) FROM AVD_FICHA_GESTAO_CORPO_META WHERE Edicao = '2091' AND NroFilial = 1 AND CodLotacao = '1' AND DataFinal = '2091-06-30'"))
+        Assert.True(Mostra(f.grGrid))
         ClicaBotao(f.CRTBAR1, "SAI")
         Assert.True(f.IsDisposed)
         Assert.Empty(Dialogos.Mensagens)
@@ -225,6 +227,7 @@ Public Class GestaoTests
         f.cmdCorpo(0).PerformClick()
         Dim fMeta = Aberto(Of f77TabulacaoGestaoMeta)()
         Assert.Equal(3, fMeta.grGrid.Rows)
+        Assert.True(Mostra(fMeta.grGrid))
         Assert.Equal("", fMeta.grGrid.TextMatrix(2, 2))    ' 9503's grade is not 9501's
         ClicaDuplo(fMeta.grGrid, 2)
         fMeta.txtNotaSemestral.Text = "7,5"
@@ -264,6 +267,7 @@ Public Class GestaoTests
         f.cmdCorpo(1).PerformClick()
         Dim fComp = Aberto(Of f77TabulacaoGestaoCompetencia)()
         Assert.Equal("Negociação", fComp.grGrid.TextMatrix(2, 1))
+        Assert.True(Mostra(fComp.grGrid))
         Assert.Equal("", fComp.grGrid.TextMatrix(2, 2))    ' 9503's grade is not 9501's
         ClicaDuplo(fComp.grGrid, 1)
         fComp.txtNotaSemestral.Text = "6"
@@ -336,6 +340,7 @@ Public Class GestaoTests
         f.cmdCorpo(2).PerformClick()
         Dim fPDI = Aberto(Of f77TabulacaoGestaoPDIDet)()
         Assert.Equal("Antes", fPDI.txtComent(0).Text)
+        Assert.True(Mostra(fPDI.grGrid))
         ClicaDuplo(fPDI.grGrid, 1)
         fPDI.txtTexto(1).Text = "Curso avançado"
         ClicaBotao(fPDI.CRTBAR1, "SALVA")

@@ -258,6 +258,7 @@ Public Class PesquisaClimaTests
         Assert.Equal("P1:Pesquisa P1:F1:Clima 2026:10/03/2026:Não:Encerrada", String.Join(":", Enumerable.Range(0, 7).Select(Function(c) f.grPesqCtrl.TextMatrix(2, c))))
 
         ' A survey clicked in the list is edited; the sheet stays.
+        Assert.True(Mostra(f.grPesqCtrl))
         ClicaLinha(f.grPesqCtrl, 2)
         Assert.Equal("Clima 2026", f.lblFicha.Caption)
         f.txDescricao.Text = "Pesquisa de 2026"

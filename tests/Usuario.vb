@@ -38,6 +38,21 @@ Public Module Usuario
         CType(oLista.AcceptButton, Button).PerformClick()
     End Sub
 
+    ''' <summary>What the user sees of the grid: True when a picture of it holds text (dark pixels
+    ''' left of its scroll bar).</summary>
+    Public Function Mostra(ByVal pGrade As VBLibrary.VB6MSFlexGrid) As Boolean
+        Using oImagem As New Drawing.Bitmap(pGrade.ClientSize.Width, pGrade.ClientSize.Height)
+            pGrade.DrawToBitmap(oImagem, New Drawing.Rectangle(Drawing.Point.Empty, oImagem.Size))
+            For x As Integer = 0 To oImagem.Width - 20
+                For y As Integer = 0 To oImagem.Height - 1
+                    Dim c As Drawing.Color = oImagem.GetPixel(x, y)
+                    If c.A = 255 AndAlso CInt(c.R) + c.G + c.B < 200 Then Return True
+                Next
+            Next
+        End Using
+        Return False
+    End Function
+
     Private Sub Evento(ByVal pControle As Control, ByVal pMetodo As String, ByVal pArgs As EventArgs)
         GetType(Control).GetMethod(pMetodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pControle, {pArgs})
     End Sub

@@ -93,7 +93,25 @@ Namespace VBLibrary
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
+        ''' <summary>Each panel takes the VB6 layout its Tag gives: MinWidth (twips) at least, and
+        ''' AutoSize 1 (spring: the room the others leave, which Mono's StatusStrip does not share out).</summary>
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            For Each p As ToolStripStatusLabel In StatusStrip.Items
+                Dim sMin = VB6Toolbar.TagValue(p.Tag, "MinWidth")
+                If sMin <> "" Then p.Width = Math.Max(p.Width, CInt(sMin) \ 15)
+                p.Spring = VB6Toolbar.TagValue(p.Tag, "AutoSize") = "1"
+            Next
+            AddHandler StatusStrip.SizeChanged, AddressOf Estica
+            Estica()
+        End Sub
+
+        Private Sub Estica()
+            Dim molas = StatusStrip.Items.OfType(Of ToolStripStatusLabel)().Where(Function(p) p.Spring).ToList()
+            If molas.Count = 0 Then Return
+            Dim resto = StatusStrip.DisplayRectangle.Width - StatusStrip.Items.Cast(Of ToolStripItem)().Sum(Function(p) If(molas.Contains(p), 0, p.Width) + p.Margin.Horizontal)
+            For Each p In molas
+                p.Width = Math.Max(0, resto \ molas.Count)
+            Next
         End Sub
     End Class
 

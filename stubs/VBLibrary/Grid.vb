@@ -275,12 +275,14 @@ Namespace VBLibrary
             End Get
         End Property
 
-        ''' <summary>False holds back drawing until it is set True again.</summary>
+        ''' <summary>False holds back drawing until it is set True again. Set by code at run time only:
+        ''' the grid a form is built with draws.</summary>
         Public Property Redraw As Boolean
             Get
                 Return mRedraw
             End Get
             Set(value As Boolean)
+                If Not VB6Form.Live(Me) Then Return
                 mRedraw = value
                 Changed()
             End Set
