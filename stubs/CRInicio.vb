@@ -35,7 +35,10 @@ Namespace CRCustom80
             CRSessao.NroModulo = pNroModulo
             CRSessao.VERSAO = "7770"
             CRSessao.NroEstacao = CShort(Val(ConfigurationManager.AppSettings("NroEstacao")))
-            CRSessao.DiretorioTemp = IO.Path.Combine(IO.Path.GetTempPath(), "AvlDsp")
+            ' The session's temporary folder, TEMP under the working folder: the program appends file
+            ' names straight onto it and offers it in capitals (f77ImportaNotaTecnica), which on this
+            ' case-sensitive file system names the same folder only when it is written in capitals.
+            CRSessao.DiretorioTemp = "TEMP" & IO.Path.DirectorySeparatorChar
             IO.Directory.CreateDirectory(CRSessao.DiretorioTemp)
             CRSessao.CustomID = Parametro("CustomID")
             CRLib80.I_TempoMaxInatividade = CInt(Val(Parametro("TempoMaxInatividade")))

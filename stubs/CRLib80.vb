@@ -174,9 +174,11 @@ Namespace CRLib80
             Return True
         End Function
 
-        ''' <summary>The person's last situation code ("01" and "02" are active).</summary>
+        ''' <summary>The person's last situation code in two digits ("01" and "02" are active; the
+        ''' column holds the plain code), "" when there is none.</summary>
         Public Function CR_fGetUltSitPessoa(ByVal pCodPessoa As Integer) As String
-            Return Valor("SELECT mteUltSituacao FROM MATRICULA_EXTERNA WHERE mteCodPessoa = ?", pCodPessoa)
+            Dim sSituacao As String = Trim(Valor("SELECT mteUltSituacao FROM MATRICULA_EXTERNA WHERE mteCodPessoa = ?", pCodPessoa))
+            Return If(sSituacao = "", "", sSituacao.PadLeft(2, "0"c))
         End Function
 
         Public Function CR_fGetNomePessoa(ByVal pCodPessoa As Integer) As String

@@ -29,7 +29,7 @@ Namespace CRResMgr80
                 End Select
                 Dim sPasta As String = If(CR_DirTemp <> "", CR_DirTemp, Path.GetTempPath())
                 Directory.CreateDirectory(sPasta)
-                mArquivo = Path.Combine(sPasta, sNome & ".txt")
+                mArquivo = Path.Combine(sPasta, sNome & ".TXT")
                 File.WriteAllText(mArquivo, If(CR_Titulo <> "", CR_Titulo & vbCrLf & vbCrLf, ""))
             End If
             File.AppendAllText(mArquivo, pLinha & vbCrLf)

@@ -6,8 +6,9 @@
 
 Namespace CRSelMat80
 
-    ''' <summary>The register (TIPO_PESSOA.tppPesFisCadastro) the people are taken from: 0 any,
-    ''' 1 the normal register, 2 the reduced one.</summary>
+    ''' <summary>The register (TIPO_PESSOA.tppPesFisCadastro) the people are taken from: 0 any
+    ''' (crAutonomo too: the company's employees and the self-employed), 1 the normal register, 2
+    ''' the reduced one.</summary>
     Public Enum crEnumTipoCadastro
         crTipoCADNenhum = 0
         crCadaNenhum = 0
@@ -16,7 +17,7 @@ Namespace CRSelMat80
         crTabela = 0
         crAtivo = 1
         crEnumTpCadastroColaborador = 1
-        crAutonomo = 2
+        crAutonomo = 0
     End Enum
 
     ''' <summary>The kind of person: 0 any, 1 natural persons. Every registration of
@@ -136,10 +137,11 @@ Namespace CRSelMat80
             End Set
         End Property
 
-        ''' <summary>Clears the person, without an event.</summary>
+        ''' <summary>Clears the person and answers Resposta(False), as a cleared number does.</summary>
         Public Sub CR_Reset()
             mMatricula.Text = ""
             Mostra(Nothing)
+            RaiseEvent Resposta(False)
         End Sub
 
         ''' <summary>Shows the person of that code and answers Resposta as a lookup does.</summary>
@@ -155,7 +157,6 @@ Namespace CRSelMat80
             If bCancela Then Return
             If sMatricula = "" Then
                 CR_Reset()
-                RaiseEvent Resposta(False)
                 Return
             End If
             Responde(SqlPessoa & "mteNroMatrExterno = ? AND " & SqlFiltros & " ORDER BY mteNroFilial", Val(sMatricula), CRSessao.CodEmpresa, CInt(mConfig.Cadastro), CInt(mConfig.Cadastro), CInt(mConfig.Situacao), CInt(mConfig.Candidato))

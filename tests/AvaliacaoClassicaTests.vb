@@ -249,7 +249,7 @@ Public Class AvaliacaoClassicaTests
         f.cbPeriodo.ListIndex = 3  ' Inicial, offered while no sheet was generated
         f.cmdGera.PerformClick()
         Assert.Equal("0/1/1/1", Valor("SELECT CONCAT_WS('/', DataAvaliacao, EditaFicha, FimAvalAuto, FimAvalGestor, FimAvalFinal) FROM AVD_FICHA_PESSOA_HEADER WHERE CodPessoa = 1001 AND Edicao = '2026' AND Periodo = 2"))
-        Dim sResumo As String = IO.File.ReadAllText(IO.Path.Combine(HSIS.DiretorioTemp, "AvlDsp_Inicial_N1_E2026_" & HSIS.NroEstacao.ToString("0000") & ".txt"))
+        Dim sResumo As String = IO.File.ReadAllText(IO.Path.Combine(HSIS.DiretorioTemp, "AvlDsp_Inicial_N1_E2026_" & HSIS.NroEstacao.ToString("0000") & ".TXT"))
         Assert.StartsWith("Colaboradores gerados pelo método INICIAL", sResumo)
         Assert.Contains("Perído: 2 - Inicial", sResumo)
         Assert.Empty(Dialogos.Mensagens)
@@ -490,8 +490,10 @@ Public Class AvaliacaoClassicaTests
     <Fact>
     Public Sub ImportaNotaTecnica_ValidaEGravaANota()
         FichaGerada()
-        Dim f = AbreImportacao("001;1;101;01;2026;1;2;8,50")
-        Assert.Equal(IO.Path.Combine(HSIS.DiretorioTemp, "notas") & IO.Path.DirectorySeparatorChar, f.txtCaminho.Text)
+        Dim f As f77ImportaNotaTecnica = Programa.Abre(Programa.Inicia(False, "CST0038").mnuAvalOpc(9))
+        Dialogos.Esquece()
+        ' The file is in the folder the import offers: the session's temporary folder.
+        IO.File.WriteAllLines(IO.Path.Combine(HSIS.DiretorioTemp, "AVLDSP_IMPNOTATECNICA.TXT"), {"001;1;101;01;2026;1;2;8,50"})
         Assert.True(Mostra(f.msfLayout))
         Assert.False(f.cmdComando(1).Enabled)
         f.cmdComando(0).PerformClick()
@@ -505,10 +507,12 @@ Public Class AvaliacaoClassicaTests
     Public Sub ImportaNotaTecnica_LinhasInvalidas_LogENaoImporta()
         FichaGerada()
         Dim f = AbreImportacao("001;1;101;01;2026;1;2;8,50", "001;1;101;01;2026;1;5;x", "001;1;999;01;2025;1;2;7,00", "001;1;101")
+        Assert.Equal(IO.Path.GetFullPath(IO.Path.Combine(HSIS.DiretorioTemp, "notas")) & IO.Path.DirectorySeparatorChar, f.txtCaminho.Text)
         f.cmdComando(0).PerformClick()
         Assert.False(f.cmdComando(1).Enabled)
         Assert.StartsWith("Ocorreram erros na validação do arquivo AVLDSP_IMPNOTATECNICA.TXT.", Assert.Single(Dialogos.Mensagens))
         Dim sLog As String = IO.Path.Combine(f.txtCaminho.Text, "AVLDSP_IMPNOTATECNICA_LOG" & HSIS.NroEstacao.ToString("0000") & ".TXT")
+        Assert.Contains(sLog, IO.Directory.GetFiles(f.txtCaminho.Text))     ' named as the program names it
         Dim sTexto As String = IO.File.ReadAllText(sLog)
         Assert.Contains("Linha Processada: 2" & vbCrLf & "Campo 007: É Obrigatório e deve ser numérico de 0 a 2!" & vbCrLf & "Campo 010: É Obrigatório e deve ser numérico!" & vbCrLf & "Ficha de Avaliação Modelo não cadastrada!", sTexto)
         Assert.Contains("Linha Processada: 3" & vbCrLf & "Colaborador não encontrado!", sTexto)

@@ -62,7 +62,7 @@ Public Class AvaliacaoPortalTests
         LimpaTabelas("CES_CARGO", "TIPO_PESSOA", "PESSOA_PESS", "PESSOA_FIS_FUNC", "PESSOA_FUNC", "MATRICULA_EXTERNA")
         Executa("INSERT INTO CES_CARGO (CodEmpresa, CodCargo, Denominacao, ElegivelAvalCompet) VALUES ('001', 'C01', 'Analista', 1), ('001', 'C02', 'Gerente', 1), ('001', 'C03', 'Estagiário', 0)")
         Executa("INSERT INTO TIPO_PESSOA (tppCodTipoPessoa, tppDenominacao, tppPesFisCadastro, tppCodAgrupMatr) VALUES ('01', 'Empregado', 1, 'M1')")
-        For Each v As String() In {({"101", "Ana", "C01", "103", "01"}), ({"102", "Bruno", "C01", "103", "01"}), ({"103", "Carla", "C02", "0", "01"}), ({"104", "Davi", "C01", "103", "3"})}
+        For Each v As String() In {({"101", "Ana", "C01", "103", "1"}), ({"102", "Bruno", "C01", "103", "1"}), ({"103", "Carla", "C02", "0", "1"}), ({"104", "Davi", "C01", "103", "3"})}
             Executa("INSERT INTO MATRICULA_EXTERNA (mteCodPessoa, mteCodEmpresa, mteNroFilial, mteNroMatrExterno, mteNomeExtenso, mteUltSituacao, mteCodAgrupMatr) VALUES (?, '001', 1, ?, ?, ?, 'M1')", v(0), v(0), v(1), v(4))
             Executa("INSERT INTO PESSOA_FUNC (pfuCodPessoa, pfuCodPessoaSuperv, pfuCodLotacao, pfuDtInicioContrato, pfuTipoContrato) VALUES (?, ?, '1', CURDATE() - INTERVAL 1 YEAR, '1')", v(0), v(3))
             Executa("INSERT INTO PESSOA_FIS_FUNC (pffCodPessoa, pffCodCargo) VALUES (?, ?)", v(0), v(2))
@@ -308,7 +308,7 @@ Public Class AvaliacaoPortalTests
         f.cmdReplicaMetasOrg.PerformClick()
         Assert.Equal(": M1:Q1 M1:Q2 M2:Q1", Linhas("CodCompetencia || ':' || CodItemCompet ORDER BY 1", "ADC_PARAM_DET WHERE ChvIdentificacao = 'E1#001#####2#101'"))
         Assert.Equal(4, CInt(Valor("SELECT COUNT(*) FROM ADC_PARAM_DET WHERE ChvIdentificacao = 'E1#001#####2#102'")))
-        Dim sResumo As String = IO.File.ReadAllText(IO.Path.Combine(HSIS.DiretorioTemp, "AvalAplicMetasOrg_001.txt"))
+        Dim sResumo As String = IO.File.ReadAllText(IO.Path.Combine(HSIS.DiretorioTemp, "AvalAplicMetasOrg_001.TXT"))
         Assert.Contains("Total de colaboradores alterados: 1", sResumo)
         Assert.Contains("102 - Bruno", sResumo)
     End Sub
@@ -427,7 +427,7 @@ Public Class AvaliacaoPortalTests
         ' One sheet per evaluator slot (self, manager 103) for each active person with a supervisor.
         Const sLinhas As String = "CodAvaliado || ':' || TipoAvaliador || ':' || CodAvaliador || ':' || Nota ORDER BY 1"
         Assert.Equal("101:0:0:-1.0000 101:41:103:-1.0000 102:0:0:-1.0000 102:41:103:-1.0000", Linhas(sLinhas, "ADC_FICHA_TAB WHERE CodCompetencia = 'C1'"))
-        Dim sResumo As String = IO.File.ReadAllText(IO.Directory.GetFiles(HSIS.DiretorioTemp, "AvalColabsNaoGerados_*.txt").Max())
+        Dim sResumo As String = IO.File.ReadAllText(IO.Directory.GetFiles(HSIS.DiretorioTemp, "AvalColabsNaoGerados_*.TXT").Max())
         Assert.Contains("103        - Carla", sResumo)
         Assert.DoesNotContain("Davi", sResumo)
 
@@ -475,7 +475,7 @@ Public Class AvaliacaoPortalTests
         Dialogos.Responde(DialogResult.Yes)
         g.cmdGeraFichas.PerformClick()
         Assert.StartsWith("Alguns colaboradores selecionados não serão gerados por não possuírem modelos", Dialogos.Mensagens(0))
-        Dim sResumo As String = IO.File.ReadAllText(IO.Directory.GetFiles(HSIS.DiretorioTemp, "ColabsSemFicha_*.txt").Max())
+        Dim sResumo As String = IO.File.ReadAllText(IO.Directory.GetFiles(HSIS.DiretorioTemp, "ColabsSemFicha_*.TXT").Max())
         Assert.Contains("103        - Carla", sResumo)
         Assert.DoesNotContain("Ana", sResumo)
         Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM ADC_FICHA_TAB")))
@@ -493,7 +493,6 @@ Public Class AvaliacaoPortalTests
     Public Sub AvaliadoresDasFichas_EscolheRecusaERemoveAvaliadores()
         Edicao(1)
         Pessoas()
-        Executa("UPDATE TIPO_PESSOA SET tppPesFisCadastro = 2")
         Ficha("E1#001#####1#0", 1, 0, "C1/I1")
         Gerada(101, "0:0", "11:-1", "12:-1", "41:103", "51:-1")
         Gerada(102, "0:0", "41:103")

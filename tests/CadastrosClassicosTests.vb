@@ -281,6 +281,10 @@ Public Class CadastrosClassicosTests
         ClicaBotao(fRec.CRTBAR1, "SALVA")
         Assert.Equal(159, CInt(Valor("SELECT LENGTH(Descricao06) FROM AVD_RECOMENDACAO WHERE CodTendencia = 1 AND Periodo = 2")))
         Assert.Equal("Acompanhar", Valor("SELECT Descricao01 FROM AVD_RECOMENDACAO WHERE Periodo = 0"))
+        ClicaBotao(fRec.CRTBAR1, "SAI")
+        f.SSTab1.Tab = 0     ' back to the list, which clears the record
+        ClicaBotao(f.CRTBAR1, "SAI")     ' the recommendations' window is already closed
+        Assert.True(f.IsDisposed)
         Assert.Empty(Dialogos.Mensagens)
     End Sub
 
@@ -460,6 +464,11 @@ Public Class CadastrosClassicosTests
         Digita(f.CRMATR1, "txMatricula", "1234")
         ClicaBotao(f.CRTBAR1, "SALVA")
         Assert.Equal("Maria Souza/501", Valor("SELECT NomeAvaliador || '/' || CodPessoa FROM AVD_AVALIADOR WHERE CodAvaliador = 1"))
+        ' The next one included has no employee unless one is picked.
+        ClicaBotao(f.CRTBAR1, "INCLUI")
+        f.txNomeAvaliador.Text = "Carla Dias"
+        ClicaBotao(f.CRTBAR1, "SALVA")
+        Assert.Equal(Valor("SELECT CodPessoa FROM AVD_AVALIADOR WHERE CodAvaliador = 2"), Valor("SELECT CodPessoa FROM AVD_AVALIADOR WHERE CodAvaliador = 3"))
         ClicaLinha(f.grGrid, 3)
         ClicaBotao(f.CRTBAR1, "IMPRIME")
         Assert.Contains("Seleção: {AVD_AVALIADOR.CodAvaliador} = 2", Relatorio("adcAvaliadores_o"))

@@ -208,13 +208,14 @@ Public Class GestaoTests
         Assert.Equal("", f.txtCodAvaliador.Text)
         Assert.False(f.chkSupervisor.Enabled)
         Assert.False(f.cmdCorpo(0).Enabled)
+        f.txtEdicao.Text = ""       ' another edition clears the employee, who is picked again
+        Digita(f.CRMATR1, "txMatricula", "9503")
         f.cmdCadastroAvaliador.PerformClick()
         Dim fAval = Aberto(Of f77CadAvaliador)()
         ClicaLinha(fAval.grGrid, Linha(fAval.grGrid, "0952"))
         ClicaBotao(fAval.CRTBAR1, "SELECT")
         Assert.Equal("Diana Externa", f.lblNomAvaliador.Caption)
         Assert.True(f.cmdCorpo(0).Enabled)
-        f.txtEdicao.Text = ""
         f.cmdCorpo(0).PerformClick()
         Assert.Equal({"Informe a Edição da Ficha de Gestão"}, Dialogos.Mensagens)
     End Sub

@@ -153,8 +153,10 @@ Namespace VBLibrary
 
         ''' <summary>Unload6: QueryUnload, then Unload, then closes unless either cancelled; from those
         ''' events themselves (Unload Me in Form_Unload) it does nothing, as in VB6. A form that unloads
-        ''' itself in the Load that showing it raised closes once that Show is done, as VB6 never showed it.</summary>
+        ''' itself in the Load that showing it raised closes once that Show is done, as VB6 never showed it.
+        ''' A form already unloaded stays as it is.</summary>
         Friend Sub UnloadForm()
+            If mUnloaded OrElse IsDisposed Then Return
             If Not mLoaded Then
                 Dispose()
             ElseIf Not mAsking AndAlso Not AskUnload(1) Then
