@@ -253,7 +253,6 @@ Partial Friend Class MDIAvalDesemp
                     mnuOpcRel(1).Visible = False 'CONTROLE DE METAS
                     mnuOpcRel(2).Visible = True 'GESTÃO DE DESEMPENHO
                     mnuOpcRel_003.Visible = True
-                    mnuOpcRel_003.Visible = True
                     mnuOpcRel(4).Visible = True
 
                 Case Else

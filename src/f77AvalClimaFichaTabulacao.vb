@@ -466,6 +466,16 @@ RetAlocaTab:
 				'grava a ultima questao
 				If T_Tab(iPtr - 1).TipoResposta = 0 Then
 					For iI = 1 To VBLibrary.VB6ArrayMethods.UBound6(vColuna, 1)
+						' Its N/R as for the others: the fichas with no answer.
+						If iI = iColRes Then
+							If iTotReg > iSoma Then
+								vColuna(iColRes).FrqResp = iTotReg - iSoma
+								vColuna(iColRes).Percent = vColuna(iColRes).FrqResp * 100 / iTotReg
+							End If
+							iSoma = 0
+						Else
+							iSoma = iSoma + vColuna(iI).FrqResp
+						End If
 						GravaImgImpressao(iFilProc, iLotProc, iPtr, iqst, vColuna, iI, QstAnt, iTotReg, iNroQstAnt, iCont)
 						If ExibeTab = 1 Then
 							iNode = TVQuestoes.Nodes.Add("F" & iqst, 4, "F" & iqst & Trim(vColuna(iI).Titulo.Value) & CStr(iPtr + iI), vColuna(iI).FrqResp & " - " & Space(6 - VBLibrary.VB6Methods.Len6(VBLibrary.VB6Methods.Format6(vColuna(iI).Percent, "##0.00", 0, 0))) & VBLibrary.VB6Methods.Format6(vColuna(iI).Percent, "##0.00", 0, 0) & " - " & vColuna(iI).Titulo.Value, 0, 0)

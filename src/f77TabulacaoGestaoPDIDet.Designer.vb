@@ -516,7 +516,7 @@ Partial Class f77TabulacaoGestaoPDIDet
         Me.CRTBAR2.AutoRedraw = True
         Me.CRTBAR2.BackColor = System.Drawing.SystemColors.Control
         Me.CRTBAR2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CRTBAR2.Location = New System.Drawing.Point(-63, 398)
+        Me.CRTBAR2.Location = New System.Drawing.Point(0, 398)
         Me.CRTBAR2.Name = "CRTBAR2"
         Me.CRTBAR2.Size = New System.Drawing.Size(507, 39)
         Me.CRTBAR2.TabIndex = 34

@@ -1496,6 +1496,8 @@ Friend Class o77CadFichaTab
                             lSql = lSql & " ))"
                             lSql = lSql & " Where APD.ChvIdentificacao = $[" & pFD.ChvIdentificacao & "]"
                             lSql = lSql & " AND APD.CodEmpresa = $[" & CR77LibLogin.HSIS.CodEmpresa & "]"
+                            ' Only the model's questions: its header row has no competency item.
+                            lSql = lSql & " AND ACI.CodItem IS NOT NULL"
 
                             'Comanda o processamento
                             With CR77Lib.oSQL

@@ -427,6 +427,7 @@ Public Class AvaliacaoPortalTests
         ' One sheet per evaluator slot (self, manager 103) for each active person with a supervisor.
         Const sLinhas As String = "CodAvaliado || ':' || TipoAvaliador || ':' || CodAvaliador || ':' || Nota ORDER BY 1"
         Assert.Equal("101:0:0:-1.0000 101:41:103:-1.0000 102:0:0:-1.0000 102:41:103:-1.0000", Linhas(sLinhas, "ADC_FICHA_TAB WHERE CodCompetencia = 'C1'"))
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM ADC_FICHA_TAB WHERE CodCompetencia = ''")))    ' only the model's questions
         Dim sResumo As String = IO.File.ReadAllText(IO.Directory.GetFiles(HSIS.DiretorioTemp, "AvalColabsNaoGerados_*.TXT").Max())
         Assert.Contains("103        - Carla", sResumo)
         Assert.DoesNotContain("Davi", sResumo)
@@ -436,6 +437,16 @@ Public Class AvaliacaoPortalTests
         Dialogos.Responde(DialogResult.No)
         g.cmdGeraFichas.PerformClick()
         Assert.Equal(80, CInt(Valor("SELECT MIN(Nota) FROM ADC_FICHA_TAB")))
+        ' Answered sheets are in the portal general report (of the edition's tendency group).
+        Executa("REPLACE INTO ADC_GRUPO_TENDENCIA_AVALIACAO (Codigo, Descricao) VALUES (1, 'Única')")
+        Executa("REPLACE INTO ADC_TENDENCIA_AVALIACAO (CodGrupo, Codigo, Descricao) VALUES (1, 1, 'Boa')")
+        Executa("UPDATE ADC_PARAM, ADC_TIPO_FICHAS SET ADC_PARAM.CodGrupoTendencias = 1, ADC_TIPO_FICHAS.CodGrupoTendencias = 1, NroEixo = 1, DataIniTabulacao = CURDATE(), DataFimTabulacao = CURDATE()")
+        Dialogos.Mensagens.Clear()
+        Dim r = CType(Programa.Abre(oMDI.mnuOpcRel(0)), f77RelatorioGeralAdc)
+        ClicaBotao(r.CRTBAR1, "IMPRIME")
+        Assert.Equal("", String.Join("|", Dialogos.Mensagens))
+        Assert.Equal("101 102", Linhas("CodPessoa ORDER BY 1", "ADC_RESUMO_HEADER"))
+        r.Close()
         g.chkLimpaFichas.Value = 1
         Dialogos.Responde(DialogResult.No)
         g.cmdGeraFichas.PerformClick()

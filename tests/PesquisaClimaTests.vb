@@ -311,6 +311,21 @@ Public Class PesquisaClimaTests
     End Sub
 
     <Fact>
+    Public Sub Tabulacao_SemTextoLivre_UltimaQuestaoComSeuNR()
+        Pesquisa()
+        Executa("DELETE FROM AVD_AVALCLIMA_INDIV WHERE einCodQuestao = 2")     ' R1 to R3 remain
+        ' A third question in columns, which only R1 answered, is the last one tabulated.
+        Executa("INSERT INTO AVD_AVALCLIMA_QUESTAO VALUES (3, 1, 'Indicaria a empresa?', '', 'AMB')")
+        Executa("INSERT INTO AVD_AVALCLIMA_FICHADET VALUES ('F1', 3, 3)")
+        Executa("INSERT INTO AVD_AVALCLIMA_INDIV (einCodEmpresa, einPesquisa, einCodAvalClima, einCodFicha, einNroFicha, einCodQuestao, einColunaResposta, einNroFilial, einCodLotacao, einTipoPessoa) VALUES ('001', 'R1', 'P1', 'F1', 1, 3, 1, 1, '1', '01')")
+        Dim f As f77AvalClimaFichaTabulacao = Abre(Function(m) m.mnuOpcRel(4))
+        f.cmdSelTodos.PerformClick()
+        f.cmdTabula.PerformClick()
+        Assert.Equal("0:Concordo:1:33.33:|0:Neutro:0:0.00:|0:Discordo:0:0.00:|0:N/R:2:66.67:", Linhas("etiTipoQuebraRelatorio = 1 AND etiNroQuestao = 2"))
+        Assert.Equal("2 -  66,67 - N/R", f.TVQuestoes.Nodes.Cast(Of VBLibrary.VB6Node).Last().Text.TrimEnd())
+    End Sub
+
+    <Fact>
     Public Sub Tabulacao_QuebraPorFilialDaEmpresa_SoParaORelatorio()
         Pesquisa()
         Dim f As f77AvalClimaFichaTabulacao = Abre(Function(m) m.mnuOpcRel(4))

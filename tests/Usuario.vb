@@ -4,9 +4,13 @@ Public Module Usuario
     Private mEscolha As String
     Private mTimer As Timer
 
-    ''' <summary>Clicks the toolbar button of that Key (INCLUI, SALVA, EXCLUI ...).</summary>
+    ''' <summary>Clicks the toolbar button of that Key (INCLUI, SALVA, EXCLUI ...), which must lie
+    ''' inside its form.</summary>
     Public Sub ClicaBotao(ByVal pBarra As Control, ByVal pChave As String)
-        pBarra.Controls.OfType(Of ToolStrip)().First().Items(pChave).PerformClick()
+        Dim oBarra As ToolStrip = pBarra.Controls.OfType(Of ToolStrip)().First()
+        Dim oForm As Form = pBarra.FindForm()
+        If oForm IsNot Nothing AndAlso oForm.Visible Then Assert.True(oForm.ClientRectangle.Contains(oForm.PointToClient(oBarra.PointToScreen(oBarra.Items(pChave).Bounds.Location))), pChave & " lies outside " & oForm.Name)
+        oBarra.Items(pChave).PerformClick()
     End Sub
 
     Public Sub ClicaLinha(ByVal pGrade As VBLibrary.VB6MSFlexGrid, ByVal pLinha As Integer)
