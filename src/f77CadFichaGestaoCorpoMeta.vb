@@ -85,13 +85,14 @@ Partial Class f77CadFichaGestaoCorpoMeta
                 Case 2 'Metas
                     ' Lists only goals from AVD_META with no matching row in
                     ' AVD_FICHA_GESTAO_CORPO_META (CodMeta IS NULL below), so a goal already on
-                    ' the sheet cannot be picked twice. The join matches on goal, department,
-                    ' P_EmpLotac, branch and company only; the edition is not part of the match.
+                    ' the sheet of this edition cannot be picked twice. The join matches on goal,
+                    ' department, P_EmpLotac, branch, company and the edition (quotes doubled as below).
                     sSqlMetas = " AVD_META LEFT JOIN AVD_FICHA_GESTAO_CORPO_META ON (AVD_META.CodMeta = AVD_FICHA_GESTAO_CORPO_META.CodMeta)" & _
                                 " AND (AVD_META.Codlotacao = AVD_FICHA_GESTAO_CORPO_META.CodLotacao)" & _
                                 " AND (AVD_META.P_EmpLotac = AVD_FICHA_GESTAO_CORPO_META.P_EmpLotac)" & _
                                 " AND (AVD_META.NroFilial = AVD_FICHA_GESTAO_CORPO_META.NroFilial)" & _
-                                " AND (AVD_META.CodEmpresa = AVD_FICHA_GESTAO_CORPO_META.CodEmpresa)"
+                                " AND (AVD_META.CodEmpresa = AVD_FICHA_GESTAO_CORPO_META.CodEmpresa)" & _
+                                " AND (AVD_FICHA_GESTAO_CORPO_META.Edicao = '" & Replace(txtEdicao.Text, "'", "''") & "')"
 
                     sSqlMetas = sSqlMetas & " WHERE "
                     sSqlMetas = sSqlMetas & "AVD_META.CodEmpresa = '" & HSIS.CodEmpresa & "'"

@@ -528,6 +528,7 @@ Public Class AvaliacaoPortalTests
         Quando(Of f77AvalFichasEdita)(Sub(e)
                                           vGrade.Add(String.Join(",", Enumerable.Range(1, 5).Select(Function(i) e.grAval.TextMatrix(i, 0) & " " & e.grAval.TextMatrix(i, 1))))
                                           vGrade.Add(CStr(Mostra(e.grAval)))
+                                          vGrade.Add(String.Join("|", {e.stBar1.Panels(1), e.stBar1.Panels(2), e.stBar2.Panels(1)}.Select(Function(p) p.Text & " " & p.Placement.ToString())))
                                           For Each iLinha As Integer In {2, 3}   ' Cliente 1 and 2 get the same evaluator
                                               ClicaLinha(e.grAval, iLinha)
                                               Quando(Of f77CadAvaliadorAv)(Sub(p)
@@ -546,7 +547,7 @@ Public Class AvaliacaoPortalTests
                                           ClicaBotao(e.CRTBAR1, "SAI")
                                       End Sub)
         ClicaBotao(a.CRTBAR1, "EDITA")
-        Assert.Equal({"0 - Autoavaliação 00001,1 - Cliente 00001,1 - Cliente 00002,4 - Gestor 00001,5 - Pares 00001", "True", "1 - Cliente Um||102 - Bruno"}, vGrade.ToArray())
+        Assert.Equal({"0 - Autoavaliação 00001,1 - Cliente 00001,1 - Cliente 00002,4 - Gestor 00001,5 - Pares 00001", "True", "Edição: E1 Main|Nome: Edição 1 Main|Avaliado: 101 - Ana Main", "1 - Cliente Um||102 - Bruno"}, vGrade.ToArray())
         Assert.Equal({"O avaliador já está em uso de outro quadrante!", "O avaliado não pode ser seu avaliador neste quadrante!", "Deseja mesmo remover este avaliador?"}, Dialogos.Mensagens.ToArray())
         Assert.Equal("0:0 11:0 12:-1 41:103 51:102", Linhas("TipoAvaliador || ':' || CodAvaliador ORDER BY TipoAvaliador", "ADC_FICHA_TAB WHERE CodAvaliado = 101"))
     End Sub

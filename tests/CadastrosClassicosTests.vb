@@ -59,10 +59,18 @@ Public Class CadastrosClassicosTests
         ClicaLinha(f.grGrid, 2)
         ClicaBotao(f.CRTBAR1, "IMPRIME")
         Assert.Contains("Seleção: {AVD_COMPETENCIA.CodCompetencia} = 2", Relatorio("adcCompetencia_o"))
+        Executa("INSERT INTO AVD_COMPETENCIA_ITEM (CodCompetencia, CodItem, Descricao01) VALUES (2, 1, 'Define metas')")
         Dialogos.Responde(DialogResult.Yes)
         ClicaBotao(f.CRTBAR1, "EXCLUI")
         Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM AVD_COMPETENCIA")))
         Assert.Equal({"Confirma a exclusão do registro?"}, Dialogos.Mensagens)
+        ' The next competency takes the freed code 2, and none of the deleted one's items.
+        ClicaBotao(f.CRTBAR1, "INCLUI")
+        f.txDenominacao.Text = "Negociação"
+        f.txDescricao.Text = "d"
+        ClicaBotao(f.CRTBAR1, "SALVA")
+        Dim oItens = Aberto(Of f77CadItemCompetencia)()
+        Assert.Equal("Negociação|2|", oItens.lblCompetencia.Caption & "|" & Valor("SELECT MAX(CodCompetencia) FROM AVD_COMPETENCIA") & "|" & oItens.grGrid.TextMatrix(1, 1))
     End Sub
 
     <Fact>

@@ -110,6 +110,8 @@ Public Class GestaoTests
     Public Sub FichaModeloMeta_IncluiMetasComPesos()
         PreparaEdicao()
         Executa("DELETE FROM AVD_FICHA_GESTAO_CORPO_META")
+        ' The 2090 sheet's goals can still be picked for 2091's.
+        Executa("INSERT INTO AVD_FICHA_GESTAO_CORPO_META (Edicao, CodEmpresa, NroFilial, P_EmpLotac, CodLotacao, CodMeta, Peso) VALUES ('2090', '001', 1, '001', '1', 1, 50), ('2090', '001', 1, '001', '1', 2, 50)")
         Dim oMDI = Inicia()
         Dim f As f77CadFichaGestaoCorpoMeta = Programa.Abre(oMDI.mnuFichaGestaoModeloOpcao(1))
         f.txtEdicao.Text = "2091"
@@ -127,6 +129,7 @@ Public Class GestaoTests
             f.txtIndicador.Text = "Meta " & vMeta(0)
             ClicaBotao(f.CRTBAR1, "SALVA")
         Next
+        Assert.Equal({"2"}, Usuario.Listados)   ' goal 1 is already on 2091's sheet
         Assert.Equal("1:60,2:40", Valor("SELECT GROUP_CONCAT(CodMeta, ':', Peso ORDER BY CodMeta) FROM AVD_FICHA_GESTAO_CORPO_META WHERE Edicao = '2091' AND NroFilial = 1 AND CodLotacao = '1' AND DataFinal = '2091-06-30'"))
         Assert.True(Mostra(f.grGrid))
         ClicaBotao(f.CRTBAR1, "SAI")

@@ -3,6 +3,8 @@
 Public Module Usuario
     Private mEscolha As String
     Private mTimer As Timer
+    ''' <summary>The first column of the last pick list shown.</summary>
+    Public Listados As String()
 
     ''' <summary>Clicks the toolbar button of that Key (INCLUI, SALVA, EXCLUI ...), which must lie
     ''' inside its form.</summary>
@@ -37,6 +39,7 @@ Public Module Usuario
         Dim oLista As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = "CRLista" AndAlso f.Visible)
         If oLista Is Nothing Then Return
         mTimer.Dispose()
+        Listados = oLista.Controls.OfType(Of ListView)().First().Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
         Dim oItem As ListViewItem = oLista.Controls.OfType(Of ListView)().First().Items.Cast(Of ListViewItem).First(Function(i) i.Text = mEscolha)
         oItem.Selected = True
         CType(oLista.AcceptButton, Button).PerformClick()

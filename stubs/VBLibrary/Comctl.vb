@@ -93,22 +93,31 @@ Namespace VBLibrary
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
+        Private ReadOnly mLargura As New Dictionary(Of ToolStripItem, Integer)
+
         ''' <summary>Each panel takes the VB6 layout its Tag gives: MinWidth (twips) at least, and
         ''' AutoSize 1 (spring: the room the others leave, which Mono's StatusStrip does not share out).</summary>
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             For Each p As ToolStripStatusLabel In StatusStrip.Items
                 Dim sMin = VB6Toolbar.TagValue(p.Tag, "MinWidth")
                 If sMin <> "" Then p.Width = Math.Max(p.Width, CInt(sMin) \ 15)
+                mLargura(p) = p.Width
                 p.Spring = VB6Toolbar.TagValue(p.Tag, "AutoSize") = "1"
             Next
             AddHandler StatusStrip.SizeChanged, AddressOf Estica
             Estica()
         End Sub
 
+        ''' <summary>Lays the panels out left to right as VB6 does: one that runs past the bar's edge is cut
+        ''' there (Mono's StatusStrip would hide it), and springs share what is left.</summary>
         Private Sub Estica()
             Dim molas = StatusStrip.Items.OfType(Of ToolStripStatusLabel)().Where(Function(p) p.Spring).ToList()
-            If molas.Count = 0 Then Return
-            Dim resto = StatusStrip.DisplayRectangle.Width - StatusStrip.Items.Cast(Of ToolStripItem)().Sum(Function(p) If(molas.Contains(p), 0, p.Width) + p.Margin.Horizontal)
+            Dim resto = StatusStrip.DisplayRectangle.Width - molas.Sum(Function(p) p.Margin.Horizontal)
+            For Each p As ToolStripItem In StatusStrip.Items
+                If molas.Contains(p) Then Continue For
+                p.Width = Math.Max(0, Math.Min(mLargura(p), resto - p.Margin.Horizontal))
+                resto -= p.Width + p.Margin.Horizontal
+            Next
             For Each p In molas
                 p.Width = Math.Max(0, resto \ molas.Count)
             Next
