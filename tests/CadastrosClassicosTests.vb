@@ -14,10 +14,6 @@ Public Class CadastrosClassicosTests
         Return CType(Programa.Abre(pItem(oMDI)), T)
     End Function
 
-    Private Shared Function Aberto(Of T As Form)() As T
-        Return Application.OpenForms.OfType(Of T)().Last()
-    End Function
-
     ''' <summary>Selects that text of the box and clicks it, as a user picks a word.</summary>
     Private Shared Sub ClicaTexto(ByVal pCaixa As TextBox, ByVal pTexto As String)
         pCaixa.Select(pCaixa.Text.IndexOf(pTexto), pTexto.Length)

@@ -10,11 +10,6 @@ Public Class CadastrosPortalTests
         Programa.FechaFilhas()
     End Sub
 
-    ''' <summary>The newest open form of that type (a picker, or a form a button opened).</summary>
-    Private Shared Function Aberta(Of T As Form)() As T
-        Return Application.OpenForms.OfType(Of T)().Last()
-    End Function
-
     ''' <summary>Acts on the next form of that type shown modally, while it is open; a failure is
     ''' kept for Verifica.</summary>
     Private Sub Quando(Of T As Form)(ByVal pAcao As Action(Of T))
@@ -59,7 +54,7 @@ Public Class CadastrosPortalTests
         oForm.txDenominacao.Text = "Liderança"
         oForm.txDescricao.Text = "Conduz a equipe"
         oForm.cmdPL.PerformClick()
-        Dim oGrupos = Aberta(Of F77CadGrupoEscalasAv)()
+        Dim oGrupos = Aberto(Of F77CadGrupoEscalasAv)()
         Escolhe(oGrupos.grGrid, "2", oGrupos.CRTBAR1, "SELECT")
         Assert.Equal("De 1 a 10", oForm.lblGrupoEscalas.Caption)
         ClicaBotao(oForm.CRTBAR1, "SALVA")
@@ -185,7 +180,7 @@ Public Class CadastrosPortalTests
 
         ClicaLinha(oForm.grGrid, Linha(oForm.grGrid, "000001"))
         oForm.cmdTendencias.PerformClick()
-        Dim oTend = Aberta(Of F77CadTendenciaAval)()
+        Dim oTend = Aberto(Of F77CadTendenciaAval)()
         For Each sTendencia As String In {"Alto potencial", "Em desenvolvimento"}
             ClicaBotao(oTend.CRTBAR1, "INCLUI")
             oTend.txtDescricao.Text = sTendencia
@@ -330,7 +325,7 @@ Public Class CadastrosPortalTests
         oForm.txNome.Text = "Avaliação 2025"
         oForm.txPesoTotal.Text = "100"
         oForm.cmdPL.PerformClick()
-        Dim oGrupos = Aberta(Of F77CadGrupoTendenciaAval)()
+        Dim oGrupos = Aberto(Of F77CadGrupoTendenciaAval)()
         Escolhe(oGrupos.grGrid, "000002", oGrupos.CRTBAR1, "SELECT")
         Assert.Equal("Nine box", oForm.lblGrupoTendencias.Caption)
         ClicaBotao(oForm.CRTBAR1, "SALVA")
@@ -339,13 +334,13 @@ Public Class CadastrosPortalTests
 
         ClicaLinha(oForm.grAval, Linha(oForm.grAval, "2025"))
         oForm.cmdTipoFichas.PerformClick()
-        Dim oTipos = Aberta(Of f77CadSubParametros)()
+        Dim oTipos = Aberto(Of f77CadSubParametros)()
         ClicaBotao(oTipos.CRTBAR1, "INCLUI")
         oTipos.txNome.Text = "Competências 2025"
         oTipos.txPesoTotal.Text = "100"
         oTipos.cbTipoAvaliacao.ListIndex = 1
         oTipos.cmdPL.PerformClick()
-        oGrupos = Aberta(Of F77CadGrupoTendenciaAval)()
+        oGrupos = Aberto(Of F77CadGrupoTendenciaAval)()
         Escolhe(oGrupos.grGrid, "000001", oGrupos.CRTBAR1, "SELECT")
         For Each oData In {oTipos.txeDtIniInclusao, oTipos.txeDtFimInclusao, oTipos.txeDtIniRevisao, oTipos.txeDtFimRevisao, oTipos.txeDtIniAvaliacao, oTipos.txeDtFimAvaliacao}
             oData.Mask = "##/##/####"
@@ -378,7 +373,7 @@ Public Class CadastrosPortalTests
         Dim oForm = CType(Programa.Abre(oMDI.mnuCadOpc(7)), f77CadFichaParametro)
         ClicaLinha(oForm.grAval, Linha(oForm.grAval, "2025"))
         oForm.cmdTipoFichas.PerformClick()
-        Dim oTipos = Aberta(Of f77CadSubParametros)()
+        Dim oTipos = Aberto(Of f77CadSubParametros)()
         ClicaLinha(oTipos.grAval, 1)
         ClicaBotao(oTipos.CRTBAR1, "EDITA")
         oTipos.cbTipoAvaliacao.ListIndex = 2
@@ -500,7 +495,7 @@ Public Class CadastrosPortalTests
         Dim oCompet = CType(Programa.Abre(oMDI.mnuCadOpc(0)), f77CadCompet)
         ClicaBotao(oCompet.CRTBAR1, "INCLUI")
         oCompet.cmdPL.PerformClick()
-        Dim oForm = Aberta(Of F77CadGrupoEscalasAv)()
+        Dim oForm = Aberto(Of F77CadGrupoEscalasAv)()
         ClicaBotao(oForm.CRTBAR1, "INCLUI")
         oForm.txtCodGrupo.Text = "E1"
         oForm.txtDescricao.Text = "De 0 a 100"
@@ -509,10 +504,10 @@ Public Class CadastrosPortalTests
 
         ClicaBotao(oForm.CRTBAR1, "SAI")
         oCompet.cmdPL.PerformClick()
-        oForm = Aberta(Of F77CadGrupoEscalasAv)()
+        oForm = Aberto(Of F77CadGrupoEscalasAv)()
         ClicaLinha(oForm.grGrid, Linha(oForm.grGrid, "E1"))
         oForm.cmdEscalas.PerformClick()
-        Dim oEscala = Aberta(Of f77CadEscalaAv)()
+        Dim oEscala = Aberto(Of f77CadEscalaAv)()
         For Each p In {"Regular|0|59", "Bom|60|100"}
             ClicaBotao(oEscala.CRTBAR1, "INCLUI")
             oEscala.txtDescricao.Text = p.Split("|"c)(0)
@@ -534,13 +529,13 @@ Public Class CadastrosPortalTests
         Dim oCompet = CType(Programa.Abre(oMDI.mnuCadOpc(0)), f77CadCompet)
         ClicaBotao(oCompet.CRTBAR1, "INCLUI")
         oCompet.cmdPL.PerformClick()
-        Dim oForm = Aberta(Of F77CadGrupoEscalasAv)()
+        Dim oForm = Aberto(Of F77CadGrupoEscalasAv)()
         Escolhe(oForm.grGrid, "E1", oForm.CRTBAR1, "EXCLUI")
         Assert.Contains(Dialogos.Mensagens, Function(m) m.Contains("Escalas do Grupo"))
 
         ClicaLinha(oForm.grGrid, Linha(oForm.grGrid, "E1"))
         oForm.cmdEscalas.PerformClick()
-        Dim oEscala = Aberta(Of f77CadEscalaAv)()
+        Dim oEscala = Aberto(Of f77CadEscalaAv)()
         Escolhe(oEscala.grGrid, "1", oEscala.CRTBAR1, "EDITA")
         oEscala.txValorFinal.Text = "120"
         oEscala.txtDescricao.Text = "Ótimo"

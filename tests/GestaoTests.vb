@@ -56,10 +56,6 @@ Public Class GestaoTests
         Return Enumerable.Range(1, pGrade.Rows - 1).First(Function(r) pGrade.TextMatrix(r, 0) = pCodigo)
     End Function
 
-    Private Shared Function Aberto(Of T As Form)() As T
-        Return Application.OpenForms.OfType(Of T)().Last()
-    End Function
-
     Private Shared Sub Escolhe(ByVal pLista As VBLibrary.VB6ListBox, ByVal pCodigo As Integer)
         pLista.Selected(Enumerable.Range(0, pLista.ListCount).First(Function(i) pLista.ItemData(i) = pCodigo)) = True
     End Sub

@@ -39,11 +39,17 @@ Public Module Usuario
         Dim oLista As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = "CRLista" AndAlso f.Visible)
         If oLista Is Nothing Then Return
         mTimer.Dispose()
-        Listados = oLista.Controls.OfType(Of ListView)().First().Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
-        Dim oItem As ListViewItem = oLista.Controls.OfType(Of ListView)().First().Items.Cast(Of ListViewItem).First(Function(i) i.Text = mEscolha)
+        Dim vItens = oLista.Controls.OfType(Of ListView)().First().Items.Cast(Of ListViewItem)()
+        Listados = vItens.Select(Function(i) i.Text).ToArray()
+        Dim oItem As ListViewItem = vItens.First(Function(i) i.Text = mEscolha)
         oItem.Selected = True
         CType(oLista.AcceptButton, Button).PerformClick()
     End Sub
+
+    ''' <summary>The newest open form of that type (a picker, or a form a button opened).</summary>
+    Public Function Aberto(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().Last()
+    End Function
 
     ''' <summary>What the user sees of the grid: True when a picture of it holds text (dark pixels
     ''' left of its scroll bar).</summary>
