@@ -37,6 +37,11 @@ Namespace ADODB
         adParamInput = 1
     End Enum
 
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
+
     ''' <summary>The errors ADO raises, with the numbers that Err.Number shows.</summary>
     Public Class ADOException
         Inherits COMException
@@ -181,6 +186,12 @@ Namespace ADODB
             Get
                 Fechado()
                 Return mPos >= mLinhas.Count
+            End Get
+        End Property
+
+        Public ReadOnly Property State As ObjectStateEnum
+            Get
+                Return If(mAberto, ObjectStateEnum.adStateOpen, ObjectStateEnum.adStateClosed)
             End Get
         End Property
 
