@@ -409,6 +409,7 @@ Dim oColecao As o77CadGrupoTendenciaAval
 				End If
 
 				.Row = iPos
+				If oGrupoTendenciaAval.Codigo = iCodigo Then iLinha = iPos
 				.Col = 0
 				' The code is padded to six digits, so 42 shows as "000042". The click handlers
 				' read it back with CShort.
@@ -430,6 +431,7 @@ Dim oColecao As o77CadGrupoTendenciaAval
         If iPos > 0 Then
             Me.SSTab1.Enabled = True
             If Me.fModoExibe And iCodigo > 0 Then
+                Me.txCodGrupo.Text = CStr(iCodigo)
                 sCarregaObjeto()
                 Me.grGrid.Row = iLinha
                 Me.grGrid.Col = 0
