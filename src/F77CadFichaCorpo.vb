@@ -582,7 +582,7 @@ error_Renamed:
                 oFC = .Competencias.Item(1)
 
                 lblCompetencia.Caption = oFC.Denominacao
-                lblDescCompet.Caption = oFC.Descricao01 & oFC.Descricao02 & oFC.Descricao03 & oFC.Descricao04 & oFC.Descricao05 & oFC.Descricao02
+                lblDescCompet.Caption = oFC.Descricao01 & oFC.Descricao02 & oFC.Descricao03 & oFC.Descricao04 & oFC.Descricao05 & oFC.Descricao06
 
                 For Each oFI In oFC.ItensAvaliacao
                     ' Entries read like "#0003".
