@@ -13,9 +13,10 @@ Partial Friend Class f77CadFichaDetalhe
 
     Private Sub sImprime()
         Dim sFormula As String = ""
-        ' The report is limited to the edition text shown in the combo, so entries with a "("
-        ' suffix pass that suffix through as well.
-        sFormula = "{ADC_PARAM_DET.EDICAO} = '" & cbSelEdicao.Text & "'"
+        ' The report is limited to the edition shown in the combo, without any "(" suffix.
+        Dim sEdicao As String = cbSelEdicao.Text
+        If InStr(sEdicao, "(") > 0 Then sEdicao = Trim(VB.Left(sEdicao, InStr(sEdicao, "(") - 1))
+        sFormula = "{ADC_PARAM_DET.EDICAO} = '" & sEdicao & "'"
 
         Dim Relator As New CRRelMgr80.CRGerenciadorRelatorios
         CR77LibRelats.CR_s77SetRPreviewDim(Relator, "Fichas Modelo")
@@ -24,7 +25,7 @@ Partial Friend Class f77CadFichaDetalhe
 
         Relator.SelectionFormula = sFormula
         Relator.SetFormula("NotasImp = 1", 0)
-        Relator.SetFormula("NomEmpr = '" & HSIS.NomeEmpresa & "'", 0)
+        Relator.SetFormula("NomEmpr = '" & Replace(HSIS.NomeEmpresa, "'", "''") & "'", 0)
         Relator.ReportFileName = CR77Lib.CR_f76MontaNomeExterno("adcModFichas_o.rpt", True, 0)
         ' Action(1) returns False on failure, and the report's own error code and message are then
         ' shown.
