@@ -227,6 +227,7 @@ L1:
         cbAbrangencia.ListIndex = 0
         chkPermiteGerarPDI.Value = vbUnchecked
         chkFinalizada.Value = vbUnchecked
+        chkUsaFichaMetas.Value = vbUnchecked
         txGrupoTendencias.Text = ""
         lblGrupoTendencias.Caption = ""
         ' The weight-change flag is reset so the next edit starts without a pending warning.
@@ -304,7 +305,7 @@ L1:
             Case 7
                 fBuscaNomeAbrangencia = "7 - Empresa/Filial/Cargo"
             Case 8
-                fBuscaNomeAbrangencia = "9 - Empresa/Colaborador"
+                fBuscaNomeAbrangencia = "8 - Empresa/Colaborador"
         End Select
     End Function
 

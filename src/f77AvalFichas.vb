@@ -894,7 +894,7 @@ ProxFicha:
             Case 7 ' Cargo
                 fBuscaNomeAbrangencia = "7 - Empresa/Filial/Cargo"
             Case 8 ' Individual
-                fBuscaNomeAbrangencia = "9 - Empresa/Colaborador"
+                fBuscaNomeAbrangencia = "8 - Empresa/Colaborador"
         End Select
     End Function
 

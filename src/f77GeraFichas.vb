@@ -1120,7 +1120,7 @@ TrataErro:
             Case 6 : fBuscaNomeAbrangencia = "6 - Empresa/Cargo"
             Case 7 : fBuscaNomeAbrangencia = "7 - Empresa/Filial/Cargo"
             ' Values not listed here return Nothing, and the status panel shows only its label.
-            Case 8 : fBuscaNomeAbrangencia = "9 - Empresa/Colaborador"
+            Case 8 : fBuscaNomeAbrangencia = "8 - Empresa/Colaborador"
         End Select
 
     End Function
