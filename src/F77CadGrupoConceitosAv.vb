@@ -318,6 +318,7 @@ TrataErro:
         If iGRid > 0 Then
             SSTab1.Enabled = True
             If fModoExibe And sCodGrupo <> "" Then
+                txtCodGrupo.Text = sCodGrupo
                 Call sCarregaObjeto()
                 grGrid.Row = iRegSelect
                 grGrid.Col = 0
