@@ -301,6 +301,7 @@ L1:
         If iNewRow > 0 Then
             SSTab1.Enabled = True
             If fModoExibe And sCodGrupo <> "" Then
+                txtCodGrupo.Text = sCodGrupo
                 Call sCarregaObjeto()
                 grGrid.Row = iIndexSel
                 grGrid.Col = 0
