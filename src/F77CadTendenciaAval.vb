@@ -113,7 +113,7 @@ Partial Friend Class F77CadTendenciaAval
 
 				' The audit entry is written only if Inclui or Edita returned without raising,
 				' because any error jumps to the handler.
-				oAudit.CR_Registra("Cad. TendenciaAval/" & If(fInclusao, "Inclui/", "Edita/") & "Código: " & CStr(iCodigo))
+				oAudit.CR_Registra("Cad. TendenciaAval/" & If(fInclusao, "Inclui/", "Edita/") & "Código: " & CStr(oTendenciaAval.Codigo))
 				
 				CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBNao)
 				
