@@ -796,7 +796,8 @@ Friend Class o77TipoFicha
             System.Windows.Forms.Application.DoEvents()
         End While
 
-        ' Only the reference is dropped here. The recordset is not closed explicitly.
+        ' The recordset is closed before the reference is dropped.
+        rs.Close()
         rs = Nothing
         '
 fbuscaUsaConsensualFichas_Sai:
@@ -806,6 +807,7 @@ fbuscaUsaConsensualFichas_Err:
         ' The method name is passed as context for the report. After it, Resume jumps to the
         ' normal exit, so the error is consumed here.
         Call oErr.CR_TrataErros(Err.Number, Err.Description, 0, "Método: o77TipoFichafbuscaUsaConsensualFichas")
+        If Not rs Is Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
         Resume fbuscaUsaConsensualFichas_Sai
     End Sub
 
