@@ -21,7 +21,7 @@ Module Pathing
                     originalPath.Substring(0, 2), sb, size)
                 If error1 = 0 Then
                     Dim di As New System.IO.DirectoryInfo(originalPath)
-                    Dim dirName As String = System.IO.Path.GetFullPath(originalPath).Substring(System.IO.Path.GetPathRoot(originalPath).Length)
+                    Dim dirName As String = System.IO.Path.GetFullPath(originalPath).Substring(2)
                     nl = sb.ToString().Trim() + dirName
                     Return nl
                 End If
