@@ -14,6 +14,7 @@ Partial Friend Class f77AvalClimaCtrlPesquisa
     Private lfLoading As Boolean
     Private lsUsrPrivInd As String = ""
     Private liModoEdicao As Short
+    Private lfCarregandoGrid As Boolean
     Private oAvClmCtrl As o77AvalClimaControle
 
 
@@ -281,6 +282,8 @@ Trata_Erro:
 
         Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
 
+        lfCarregandoGrid = True
+
         ' Shrinking to the header row first drops the old data. Regrowing then yields blank filler
         ' rows sized to the grid height, e.g. Height 2300 / 230 = 10 rows.
         grPesqCtrl.Rows = 1
@@ -356,6 +359,7 @@ Trata_Erro:
         End With
 
 Sair_Func:
+        lfCarregandoGrid = False
         Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
         Exit Sub
 
@@ -400,6 +404,7 @@ Trata_Erro:
                 End If
 
                 frEdicao.Caption = "Edição"
+                liModoEdicao = 0
                 frEdicao.Enabled = True
                 ' Both key fields are locked in edit mode, so an edit cannot change the record's
                 ' key.
@@ -433,7 +438,7 @@ TratarErro:
         opPesqHabilitada(0).Value = False
         opPesqHabilitada(1).Value = False
         txeDataRegistro.Text = ""
-        ' Mode 0 means neither insert nor loaded record.
+        ' Mode 0 means not inserting.
         liModoEdicao = 0
 
     End Sub
@@ -441,6 +446,8 @@ TratarErro:
 
 #Region "Métodos do Grid"
     Private Sub grPesqCtrl_Click() Handles grPesqCtrl.Click
+
+        If lfCarregandoGrid Then Exit Sub
 
         With grPesqCtrl
 
