@@ -68,11 +68,11 @@ Trata_Erro:
 		' Only rows written for this station by GravaImgImpressao are printed.
 		Report1.SelectionFormula = "{AVD_AVALCLIMA_TABIMP.etiNroEstacao} = " & CR77LibLogin.HSIS.NroEstacao
 
-		Report1.SetFormula("NomEmpr= '" & CR77LibLogin.HSIS.NomeEmpresa & "'", 0)
+		Report1.SetFormula("NomEmpr= '" & Replace(CR77LibLogin.HSIS.NomeEmpresa, "'", "''") & "'", 0)
 
-        Report1.SetFormula("FichaEntrevista= '" & sCodFicha & "'", 1)
+        Report1.SetFormula("FichaEntrevista= '" & Replace(sCodFicha, "'", "''") & "'", 1)
 
-        Report1.SetFormula("Pesquisa= '" & lblPesquisa.Caption & "    " & lblFicha.Caption & "'", 2)
+        Report1.SetFormula("Pesquisa= '" & Replace(lblPesquisa.Caption & "    " & lblFicha.Caption, "'", "''") & "'", 2)
 
         Report1.ReportFileName = CR77Lib.CR_f76MontaNomeExterno("acdTabAvalClima", False, 0)
 
