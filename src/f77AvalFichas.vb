@@ -123,7 +123,7 @@ Friend Class f77AvalFichas
         If cbSelFilial.ListIndex > 0 Then
             fCadFichaDetalheColabs.CR_NroFilial = CShort(cbSelFilial.List(cbSelFilial.ListIndex))
         End If
-        If cbSelEdicao.ListIndex > 0 Then
+        If cbSelEdicao.ListIndex >= 0 Then
             If cbSelFiltro2.ListIndex > 0 Then
                 ' Abrangência 3 filters by lotação, 4 and 5 by activity group, 6 and 7 by cargo.
                 ' The same mapping is used in sCarregaGrid and sMontaGrids.
@@ -471,6 +471,7 @@ ErrorHandler:
             pObj.ListIndex = 0
         End If
         '
+        If Not oRs Is Nothing Then oRs.Close()
         oRs = Nothing
         Exit Sub
     End Sub
@@ -495,6 +496,7 @@ ErrorHandler:
             ' Concatenating with "" turns a Null field into an empty string.
             fGetCodGrupoAtividades = "" & oRs.Fields("CodGrupo").Value
         End If
+        If Not oRs Is Nothing Then oRs.Close()
         oRs = Nothing
         Exit Function
     End Function
@@ -656,6 +658,7 @@ ErrorHandler:
                     ' Only the first form whose scope matches and passes the type filter is added.
                     ' Abrangência 1 has no case, so such forms never match here.
                     For Each oFD In oCadFichaTab.Fichas
+                        AchouSub = False
                         Select Case oFD.Abrangencia '------------ Empresa - Filial - Lotação - Cargo - Grupo - Individual
                             Case 2
                                 If oFD.NroFilial = SubChaveAvaliado(i) Then
@@ -764,9 +767,9 @@ ProxFicha:
             For i = 1 To CInt(grAval.Rows - 1)
                 .Col = 1
                 If .Text <> "" Then
-                    'Obs: Usa a coluna 9 para guardar o count das fichas avaliador para SUB chave
+                    'Obs: A coluna 8 guarda a chave de identificação da ficha
                     .Row = i
-                    .Col = 9
+                    .Col = 8
                     If .Text = pFD.ChvIdentificacao Then
                         bAchou = True
                         Exit For
