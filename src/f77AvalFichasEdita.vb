@@ -176,13 +176,15 @@ Trata_Erro:
 		' type has set mTipoAvaliador.
 		cmdRemove.Enabled = False
 		CRMATR1.CR_iBloqueado = True
-		txCodAvaliador.Enabled = True
-		cmdPL.Enabled = True
+		txCodAvaliador.Enabled = False
+		cmdPL.Enabled = False
 		
 		With grAval
 			.Col = 0
 			If .Row > 0 Then
 				If Trim(.Text) = "" Then Exit Sub
+				txCodAvaliador.Enabled = True
+				cmdPL.Enabled = True
 				
 				' Rebuilds the slot code as the type digit before "-" in column 0 plus the
 				' unpadded sequence from column 1, e.g. "5 - Pares" and "00002" give "52". Rows
@@ -234,6 +236,8 @@ Trata_Erro:
 					.ColSel = .Cols - 1
 				End If
 				
+			Else
+				Exit Sub
 			End If
 		End With
 		cmdRemove.Enabled = True
