@@ -107,7 +107,7 @@ Partial Class f77CadAvaliador
                 End With
 
                 ' Auditoria
-                oAudit.CR_Registra("Cad. Avaliadores/" & If(Me.fInclusao, "Inclui/", "Edita/") & "Código: " & CStr(iCodigo))
+                oAudit.CR_Registra("Cad. Avaliadores/" & If(Me.fInclusao, "Inclui/", "Edita/") & "Código: " & txCodAvaliador.Text)
                 CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.Cancela)
             Case "CANCELA"
                 sLimpaTela()
@@ -129,7 +129,7 @@ Partial Class f77CadAvaliador
 
                     .ReportFileName() = CR_f76MontaNomeExterno("adcAvaliadores_o.rpt", True, 0)
                     .LogOnServer(CR_oRegConexao.FonteDados, CR_oRegConexao.UserID, CR_oRegConexao.UserPWD)
-                    .SetFormula("NomEmpr = '" & HSIS.NomeEmpresa & "'", 0)
+                    .SetFormula("NomEmpr = '" & Replace(HSIS.NomeEmpresa, "'", "''") & "'", 0)
                     .SetFormula("CodEmp = '" & HSIS.CodEmpresa & "'", 1)
                     ' With a code on screen only that assessor is printed; otherwise all of them
                     ' are.
@@ -319,6 +319,7 @@ L_FatalError:
                 ' This runs only on the first load in selection mode with a positive code.
                 ' Clearing fModoExibe stops later reloads, after Cancela, from reopening edit.
                 If fModoExibe And iCodigo > 0 Then
+                    txCodAvaliador.Text = CStr(iCodigo)
                     sCarregaObjeto()
                     grGrid.Row = iPosicao
                     grGrid.Col = 0
