@@ -302,7 +302,6 @@ L_Erro:
         oCadAval = Nothing
         oAval = Nothing
 
-        My.Forms.f77CadAvaliador = Nothing
 
     End Sub
 
@@ -438,6 +437,7 @@ L_Erro:
 		If iLinha > 0 Then
 			SSTab1.Enabled = True
 			If fModoExibe And (lCodigo > 0) Then
+				txCodAvaliador.Text = CStr(lCodigo)
 				Call sCarregaObjeto()
 				grGrid.Row = iLinhaSel
 				grGrid.Col = 0
