@@ -223,7 +223,7 @@ Friend Class f77CadCompet
                 CRRelMgr80.CR77LibRelats.CR_s77SetRPreviewDim(oReport, Me.lblTitulo.Caption)
                 With oReport
                     .LogOnServer(CR77Lib.CR_oRegConexao.FonteDados, CR77Lib.CR_oRegConexao.UserID, CR77Lib.CR_oRegConexao.UserPWD)
-                    .SetFormula("NomEmpr = '" & CR77LibLogin.HSIS.NomeEmpresa & "'", 0)
+                    .SetFormula("NomEmpr = '" & Replace(CR77LibLogin.HSIS.NomeEmpresa, "'", "''") & "'", 0)
                     .ReportFileName = CR77Lib.CR_f76MontaNomeExterno("adcCompet_o.rpt", True, 0)
                     ' With a competency on screen only it is printed; otherwise the whole register.
                     .SelectionFormula = If(Me.txCodCompetencia.Text <> "", "{ADC_COMPETENCIA.CodCompetencia} = '" & Me.txCodCompetencia.Text & "'", "")
@@ -483,6 +483,7 @@ Erro_CRTBAR1_Clicado:
             ' The tabs stay disabled, as set in the designer, until at least one item is listed.
             Me.SSTab1.Enabled = True
             If Me.fModoExibe And Me.sCodCompet <> "" Then
+                Me.txCodCompetencia.Text = Me.sCodCompet
                 Call sCarregaObjeto()
                 Me.grGrid.Row = iLinha
                 Me.grGrid.Col = 0
@@ -521,9 +522,12 @@ Erro_Carga:
                     Me.txDescricao.Text = .Descricao01 & .Descricao02 & .Descricao03 & .Descricao04 & .Descricao05 & .Descricao06
                     Me.txCodGrupoEscalas.Text = .CodGrupoEscalas
                     Me.lblGrupoEscalas.Caption = Me.oCadComp.GrupoEscalasDescricao(.CodGrupoEscalas)
-                    ' Zero or less means no linked employee, and the selector is left as it was.
+                    ' Zero or less means no linked employee, and the selector and person code are cleared.
                     If .CodPessoaVinculada > 0 Then
                         Me.CRMATR1.CR_SetPessoa(.CodPessoaVinculada)
+                    Else
+                        Me.CRMATR1.CR_Reset()
+                        Me.lCodPessoa = 0
                     End If
                     Me.txEdicao.Text = If(.Edicao, "")
                     ' fLoading is set above, so these assignments do not fire the change and click
