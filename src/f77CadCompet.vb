@@ -198,12 +198,12 @@ Friend Class f77CadCompet
                     .CodPessoaVinculada = If(.ExibePortal = 1 And Me.lCodPessoa > 0, Me.lCodPessoa, 0)
                     .Edicao = Me.txEdicao.Text
                 End With
-                CR77Lib.oAudit.CR_Registra("Cad.Competencias/" & If(Me.fInclusao, "Inclui/", "Edita/") & "Código: " & Me.oComp.CodCompetencia)
                 If Me.fInclusao Then
                     Me.oCadComp.Inclui(Me.oComp)
                 Else
                     Me.oCadComp.Edita(Me.oComp)
                 End If
+                CR77Lib.oAudit.CR_Registra("Cad.Competencias/" & If(Me.fInclusao, "Inclui/", "Edita/") & "Código: " & Me.oComp.CodCompetencia)
                 Me.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
             Case "CANCELA"
                 Call sLimpaTela()

@@ -128,18 +128,19 @@ Partial Friend Class f77CadCompetencia
                     .CodTipo = CShort(If(optTipo(0).Value, 0, 1))
                 End With
 
-                ' The audit entry is written before the insert or update runs.
-                oAudit.CR_Registra("Cad.Competencias/" & If(fInclusao, "Inclui/", "Edita/") & "Código: " & txCodCompetencia.Text)
+                ' The audit entry is written after the insert or update runs.
                 If fInclusao Then
                     ' After an insert, the record is treated as existing. A later Save then edits
                     ' it, and the items form opens for the new code.
                     cmdItens.Enabled = True
                     oCadComp.Inclui(oComp)
+                    oAudit.CR_Registra("Cad.Competencias/Inclui/Código: " & txCodCompetencia.Text)
                     CRTBAR1.CR_SetBarra("1222221")
                     fInclusao = False
                     cmdItens_Click()
                 Else
                     oCadComp.Edita(oComp)
+                    oAudit.CR_Registra("Cad.Competencias/Edita/Código: " & txCodCompetencia.Text)
                     CRTBAR1.CR_ClicaBotao(crEnumTBBotoes.crxbCancela)
                 End If
             Case "CANCELA"
@@ -149,6 +150,7 @@ Partial Friend Class f77CadCompetencia
                 SSTab1.set_TabCaption(1, "...")
                 SSTab1.set_TabEnabled(1, False)
                 fInclusao = False
+                cmdItens.Enabled = True
                 ' Cancel also closes any open items form, so it never shows a competency that is
                 ' no longer loaded.
                 Unload6(f77CadItemCompetencia)
@@ -158,7 +160,7 @@ Partial Friend Class f77CadCompetencia
                 oReport = New CRRelMgr80.CRGerenciadorRelatorios
                 CR_s77SetRPreviewDim(oReport, "Cadastro de Competências")
                 oReport.LogOnServer(CR_oRegConexao.FonteDados, CR_oRegConexao.UserID, CR_oRegConexao.UserPWD)
-                oReport.SetFormula("NomEmpr = '" & HSIS.NomeEmpresa & "'", 0)
+                oReport.SetFormula("NomEmpr = '" & Replace(HSIS.NomeEmpresa, "'", "''") & "'", 0)
                 oReport.SetFormula("CodEmp = '" & HSIS.CodEmpresa & "'", 1)
                 oReport.ReportFileName = CR_f76MontaNomeExterno("adcCompetencia_o.rpt", True, 0)
                 ' An empty code prints every competency. Otherwise only the current one is
@@ -347,6 +349,7 @@ Erro_CRTBAR1_Clicado:
                 ' Preselection happens only once per Exibe call, because fModoExibe is cleared
                 ' afterwards.
                 If fModoExibe And iCodigo > 0 Then
+                    txCodCompetencia.Text = CStr(iCodigo)
                     sCarregaObjeto()
                     grGrid.Row = iSelItemRow
                     grGrid.Col = 0
