@@ -133,7 +133,7 @@ Friend Class f77CadConceitoAv
                     oCadConceitoAvaliacao.Edita(oConceitoAv)
                 End If
                 oAudit.CR_Registra("Cad. " & "ConceitoAvaliacoes" & "/" & _
-                                   If(fInclusao, "Inclui/", "Edita/") & "Código: " & CStr(iCodigo))
+                                   If(fInclusao, "Inclui/", "Edita/") & "Código: " & CStr(oConceitoAv.CodConceito))
                 ' Cancel after saving reloads the grid with the saved values.
                 CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CR_CANCELA)
             Case "CANCELA"
