@@ -85,6 +85,7 @@ Partial Friend Class f77CadConceitoAvaliacao
                 Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
                 With oConceitoAvaliacao
                     .CodConceito = CShort(Me.txtCodConceito.Text)
+                    iCodigo = .CodConceito
                     .Descricao = Me.txtDescricao.Text
                     If fInclusao Then
                         oCadConceitoAvaliacao.Inclui(oConceitoAvaliacao)
@@ -297,6 +298,7 @@ TrataErro:
                 ' In selection mode with a preset code, the grade opens in edit once. Clearing
                 ' fModoExibe stops later reloads from reopening it.
                 If fModoExibe And iCodigo > 0 Then
+                    txtCodConceito.Text = CStr(iCodigo)
                     Call sCarregaObjeto()
                     grGrid.row = iParaLinha
                     grGrid.col = 0

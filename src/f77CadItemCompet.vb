@@ -455,6 +455,7 @@ Trata_Erro:
             ' This runs once: fModoExibe is cleared afterwards, so later reloads do not reopen the
             ' item for editing.
             If fModoExibe And sCodItem <> "" Then
+                txCodItem.Text = sCodItem
                 sCarregaObjeto()
                 grGrid.Row = posLast
                 grGrid.Col = 0
