@@ -189,7 +189,6 @@ TrataErro:
         On Error Resume Next
         oCadConceitoAvaliacao = Nothing
         oConceitoAv = Nothing
-        My.Forms.f77CadConceitoAvaliacao = Nothing
     End Sub
 
     Private Sub grGrid_Click() Handles grGrid.Click

@@ -147,12 +147,12 @@ Partial Friend Class f77CadEscalaAv
 					Exit Sub
 				End If
 				' Both bounds are inclusive: 0 and 100 pass, while -1 and 100.5 are rejected. The
-				' numeric checks above run first, so Val only sees numeric text.
-				If Val(txValorInicial.Text) < 0 Or Val(txValorInicial.Text) > 100 Then
+				' numeric checks above run first, so CDbl only sees numeric text.
+				If CDbl(txValorInicial.Text) < 0 Or CDbl(txValorInicial.Text) > 100 Then
                     VBLibrary.VB6Methods.MsgBox6("Valor inicial deve estar entre 0 e 100!", MsgBoxStyle.Critical, "Aviso")
 					Exit Sub
 				End If
-				If Val(txValorFinal.Text) < 0 Or Val(txValorFinal.Text) > 100 Then
+				If CDbl(txValorFinal.Text) < 0 Or CDbl(txValorFinal.Text) > 100 Then
                     VBLibrary.VB6Methods.MsgBox6("Valor final deve estar entre 0 e 100!", MsgBoxStyle.Critical, "Aviso")
 					Exit Sub
 				End If
@@ -176,7 +176,7 @@ Partial Friend Class f77CadEscalaAv
                     Else
                         oCadEscalaAv.Edita(oEscalaAv)
                     End If
-					Call CR77Lib.oAudit.CR_Registra("Cad. EscalasNotas/" & If(fInclusao, "Inclui/", "Edita/") & "Código: " & CStr(iCodigo))
+					Call CR77Lib.oAudit.CR_Registra("Cad. EscalasNotas/" & If(fInclusao, "Inclui/", "Edita/") & "Código: " & txtCodEscala.Text)
 				End With
 				' Clicking Cancel after a save resets the tabs and toolbar and reloads the grid,
 				' so the saved scale shows up.
@@ -251,7 +251,7 @@ Controle_Erro1:
 		oEscalaAv = Nothing
 		
 		
-		My.Forms.f77CadConceitoAvaliacao = Nothing
+		My.Forms.f77CadEscalaAv = Nothing
 		
 	End Sub
 	
