@@ -463,7 +463,7 @@ ErrorHandler:
         '
         oRs = HSIS.BDConexao.Execute(sSQL)
         pObj.AddItem("TODOS")
-        Do While Not oRs.EOF
+        Do While Not oRs Is Nothing AndAlso Not oRs.EOF
             pObj.AddItem(Strings.Left(oRs.Fields("CodGrupo").Value & Space(8), 8) & " - " & oRs.Fields("Denominacao").Value)
             oRs.MoveNext()
         Loop

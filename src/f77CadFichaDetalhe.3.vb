@@ -152,7 +152,7 @@ Partial Friend Class f77CadFichaDetalhe
                 If oSP.UsaGrupoConceitos = 0 Then
                     sNomTabela = "(ADC_COMPETENCIA INNER JOIN ADC_COMPETENCIA_ITEM ON ADC_COMPETENCIA.CodCompetencia = ADC_COMPETENCIA_ITEM.CodCompetencia)" & " WHERE " & "(ADC_COMPETENCIA_ITEM.CodGrupoConceitos is null or ADC_COMPETENCIA_ITEM.CodGrupoConceitos = '')"
                 Else
-                    sNomTabela = "(ADC_COMPETENCIA INNER JOIN ADC_COMPETENCIA_ITEM ON ADC_COMPETENCIA.CodCompetencia = ADC_COMPETENCIA_ITEM.CodCompetencia)" & " WHERE " & "(not ADC_COMPETENCIA_ITEM.CodGrupoConceitos is null or ADC_COMPETENCIA_ITEM.CodGrupoConceitos <> '')"
+                    sNomTabela = "(ADC_COMPETENCIA INNER JOIN ADC_COMPETENCIA_ITEM ON ADC_COMPETENCIA.CodCompetencia = ADC_COMPETENCIA_ITEM.CodCompetencia)" & " WHERE " & "(not ADC_COMPETENCIA_ITEM.CodGrupoConceitos is null and ADC_COMPETENCIA_ITEM.CodGrupoConceitos <> '')"
                 End If
 
                 ' The evaluation type is the text before the first "-" in the combo entry, so
@@ -488,7 +488,7 @@ L1:
         With pObj
             .AddItem("TODOS", -1)
 
-            Do While Not rs.EOF
+            Do While Not rs Is Nothing AndAlso Not rs.EOF
                 .AddItem(Strings.Left((rs.Fields("CodGrupo").Value & Space(8)), 8) & " - " & rs.Fields("Denominacao").Value, -1)
                 rs.MoveNext()
             Loop
@@ -499,6 +499,9 @@ L1:
             End If
         End With
 
+        If Not (rs Is Nothing) Then
+            rs.Close()
+        End If
         rs = Nothing
 
     End Sub
@@ -577,7 +580,7 @@ L1:
             ' Colaborador takes the width the other columns leave, less 360, but never less than
             ' 3500. Example: Width 15000 and Abrangencia 3 hide columns 4 and 5. With Finalizada
             ' at 1200, that gives 15000 - (850+1500+800+3500+1200+360) = 6790.
-            .ColWidth(.Col) = .Width - (.ColWidth(0) + .ColWidth(1) + .ColWidth(2) + .ColWidth(3) + .ColWidth(4) + .ColWidth(5) + .ColWidth(7) + 360)
+            .ColWidth(.Col) = .Width - (.ColWidth(0) + .ColWidth(1) + .ColWidth(2) + .ColWidth(3) + .ColWidth(4) + .ColWidth(5) + 1200 + 360)
             If .ColWidth(6) < 3500 Then
                 .ColWidth(.Col) = 3500
             End If

@@ -623,7 +623,7 @@ TrataErro:
 
         'Carrega objeto FilComboBox
         pObj.AddItem("TODOS")
-        Do While Not rRec.EOF
+        Do While Not rRec Is Nothing AndAlso Not rRec.EOF
             pObj.AddItem(Microsoft.VisualBasic.Left(rRec.Fields("CodGrupo").Value & Microsoft.VisualBasic.Space(8), 8) & " - " & rRec.Fields("Denominacao").Value)
             rRec.MoveNext()
         Loop
@@ -631,6 +631,7 @@ TrataErro:
         If pObj.ListCount > 0 Then
             pObj.ListIndex = 0
         End If
+        If Not rRec Is Nothing Then rRec.Close()
         rRec = Nothing
 
     End Sub
