@@ -24,7 +24,7 @@ Partial Friend Class f77CadFichaDetalhe
             If InStr(cbSelEdicao.Text, " (") > 0 Then
                 ' The edition label may carry a " (" suffix. Only the text up to that point is
                 ' passed as the edition.
-                UFP = oCadFP.BuscaFicha(HSIS.CodEmpresa, VB.Left(cbSelEdicao.Text, InStr(cbSelEdicao.Text, " (")))
+                UFP = oCadFP.BuscaFicha(HSIS.CodEmpresa, VB.Left(cbSelEdicao.Text, InStr(cbSelEdicao.Text, " (") - 1))
             Else
                 UFP = oCadFP.BuscaFicha(HSIS.CodEmpresa, cbSelEdicao.Text)
             End If
@@ -196,7 +196,7 @@ Partial Friend Class f77CadFichaDetalhe
             Case 7
                 oAbrang = "7 - Empresa/Filial/Cargo"
             Case 8
-                oAbrang = "9 - Empresa/Colaborador"
+                oAbrang = "8 - Empresa/Colaborador"
         End Select
 
         fBuscaNomeAbrangencia = oAbrang
@@ -567,7 +567,7 @@ Partial Friend Class f77CadFichaDetalhe
         If vInd > 25 Then
             Dim vResto As Integer
             vResto = vInd Mod 25
-            vLetra = vLetra & VB6VariantMethods.Chr6(vResto + 96) & VB6VariantMethods.Chr6(vInd - vResto * 25 + 96)
+            vLetra = vLetra & VB6VariantMethods.Chr6(vInd \ 25 + 97) & VB6VariantMethods.Chr6(vResto + 97)
         Else
             ' For vInd up to 25 the code is "a" followed by the letter vInd places into the
             ' alphabet. For example, 1 gives "aa" and 3 gives "ac".
