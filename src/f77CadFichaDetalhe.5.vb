@@ -317,11 +317,13 @@ L1:
         Dim n1 As Short = 0
         Dim oNPr As New o77ParamDet
         Dim seq As Short = 0
+        Dim nUltItem As Short = 0
         Dim aResp() As Long = {} 'lista de respondentes que são atualizados
         Dim aNotUpdate() As Long = {} 'lista de respondentes que não são atualizados
         Dim Mudou As Boolean = False
         Dim Atualizado As Boolean = False
         Dim bRemove As Boolean = False
+        Dim bFalhaExclusao As Boolean = False
 
         Try
             If MessageBox.Show("Este processo replica todas as questões organizacionais da ficha para os colaboradores que ainda não completaram o limite de metas, retornando ao final para verificação manual, a relação de colaboradores não atualizados devido já possuírem o limite de metas atingido." & vbNewLine &
@@ -334,11 +336,17 @@ L1:
                     ' ****************** Loop nos colaboradores com fichas individuais da abrangência da ficha modelo carregada
                     For Each oFDIndiv As o77ParamDet In oCadFD.Fichas
                         oCadFD.CarregaQuestoesFicha(oFDIndiv)
-                        ' The removal list and the counter start over for each employee.
+                        ' The removal list, the counters and the flags start over for each employee.
                         RespsExclude = {}
                         seq = 0
+                        nUltItem = 0
+                        bRemove = False
+                        For n1 = 0 To UBound(Resps)
+                            Resps(n1).Existe = False
+                        Next
                         '... Verifica as questões(Itens) existentes na ficha para exclui-las caso não sejam da ficha modelo
                         For Each oFPi As o77ParamDet In oCadFD.QuestoesFichas
+                            If oFPi.NroItem > nUltItem Then nUltItem = oFPi.NroItem
                             For n1 = 0 To UBound(Resps)
                                 Mudou = False
                                 If Resps(n1).Competencia = oFPi.CodCompetencia And Resps(n1).CompetItem = oFPi.CodItemCompet Then
@@ -394,6 +402,7 @@ L1:
                                 ' earlier successful removals then counts in both totals.
                                 If oCadFD.ExcluiItem(oNPr, False) = False Then
                                     bRemove = True
+                                    bFalhaExclusao = True
                                     'exibir coleção de respondentes dos itens que não foram removidos
                                     aNotUpdate.Add(oFDIndiv.CodPessoaAvaliado)
                                     Exit For
@@ -423,7 +432,8 @@ L1:
                                         oNPr.CodCargo = oFDIndiv.CodCargo
                                         oNPr.CodPessoaAvaliado = oFDIndiv.CodPessoaAvaliado
                                         oNPr.CodPessoaRespons = oFDIndiv.CodPessoaRespons
-                                        oNPr.NroItem = seq
+                                        nUltItem += 1
+                                        oNPr.NroItem = nUltItem
                                         ' New questions start with weight 0 and not finalised,
                                         ' with the scope fields copied from the individual form.
                                         oNPr.PesoItem = 0
@@ -469,9 +479,9 @@ L1:
                     .CR_GravaTexto(String.Format("Total de colaboradores não alterados: {0}", UBound(aNotUpdate) + 1))
                     .CR_GravaTexto("*---------------------------------------")
                     If UBound(aNotUpdate) > -1 Then
-                        ' Once any removal fails, bRemove stays True for the rest of the run, so
+                        ' Once any removal fails, bFalhaExclusao stays True for the rest of the run, so
                         ' this heading covers the whole list.
-                        If bRemove Then
+                        If bFalhaExclusao Then
                             .CR_GravaTexto("A sincronização da ficha organizacional implica em remover algumas questões existentes nas fichas dos colaboradores, para isso é necessário excluir as gerações (tabulações) dos colaboradores listados abaixo:")
                         Else
                             .CR_GravaTexto("Não foi possível atualizar as metas organizacionais nos colaboradores abaixo devido o número de questões estar fora do limite cadastrado:")

@@ -549,6 +549,7 @@ TrataErro:
         .CodCargo = "" & dh807RecordSet.Fields("CodCargo").Value
         .CodPessoaAvaliado = 0 & dh807RecordSet.Fields("CodPessoaAvaliado").Value
         .CodPessoaRespons = 0 & dh807RecordSet.Fields("CodPessoaRespons").Value
+        .NroItem = 0 & dh807RecordSet.Fields("NroItem").Value
         .Finalizada = dh807RecordSet.Fields("Finalizada").Value
       End With
       mQuestoesFichas.Add(oFicha)
