@@ -264,9 +264,9 @@ Partial Class f77CadFichaDetalhe
 
                     For i = 0 To lstCargosSelecionados.ListCount - 1
 
-                        ' A new sheet record is built only when adding without selected employees.
-                        ' Otherwise the current oFD is passed on as it is.
-                        If mCodPessoas.Count <= 0 And fModo = 1 Then
+                        ' A new sheet record is built for each job when adding. Otherwise the
+                        ' current oFD is passed on as it is.
+                        If fModo = 1 Then
 
                             oFD = New o77ParamDet
 
@@ -484,6 +484,8 @@ Partial Class f77CadFichaDetalhe
                                         If cbCargo.ListIndex = 0 Then
                                             MsgBox6("Selecione um cargo!", MsgBoxStyle.Critical, "Aviso")
                                             Exit Sub
+                                        Else
+                                            .CodCargo = Trim(VB.Left(cbCargo.List(cbCargo.ListIndex), VB.InStr(cbCargo.List(cbCargo.ListIndex), "-") - 1))
                                         End If
                                     End If
                                 ' On this path the job for this scope is taken from cbCargo, not
