@@ -373,6 +373,7 @@ err_CRTBAR1_Button:
             tpQuad.Q3 = rs.Fields("Q3").Value
             tpQuad.Q4 = rs.Fields("Q4").Value
         End If
+        rs.Close()
 
         ' From here the collection holds only the extra reviewers that were loaded. SALVA rebuilds
         ' it completely.
@@ -433,6 +434,9 @@ err_CRTBAR1_Button:
 errLoc:
         ' On any error only this message appears, and the remaining types are not loaded.
         VBLibrary.VB6Methods.MsgBox6("erro sCarregaGridAvaliadores", MsgBoxStyle.OkOnly, Nothing)
+        If Not rs Is Nothing Then
+            If (rs.State And ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
+        End If
     End Sub
 
     Private Sub cmdAdicionaAval_Click() Handles cmdAdicionaAval.Click
