@@ -495,7 +495,7 @@ PROC_ERR:
         If dset.EOF Then
             Grid1.Visible = True
             i = CR77Lib.oErr.CR_Msg(289, 16, "Crítica")
-            Exit Sub
+            GoTo Proc_Bye
         End If
 
         Grid1.TextMatrix(0, 0) = "Seleciona"
