@@ -346,7 +346,7 @@ ErrorHandler:
 
     Private Sub Form_QueryUnload(ByRef Cancel As Short, ByRef UnloadMode As Short) Handles MyBase.QueryUnload
         'Verifica se Tecla X foi pressionada
-        If UnloadMode = 1 Then
+        If UnloadMode = 0 Or UnloadMode = 1 Then
             ' Leaving through the window's close button first runs CANCELA, so the grid is
             ' reloaded before Form_Unload checks the weight total.
             CRTBAR1.CR_ClicaBotao(crEnumTBBotoes.vbXTBCancela)
