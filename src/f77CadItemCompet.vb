@@ -77,7 +77,10 @@ Friend Class f77CadItemCompet
 
         ' Any row in ADC_FICHA_TAB for this competency and item means the item is already used in
         ' forms, so the chosen group is dropped and the fields stay unchanged.
-        If Not CmdTemp.Execute().EOF Then
+        Dim rsTemp As ADODB.Recordset = CmdTemp.Execute()
+        Dim bEmUso As Boolean = Not rsTemp.EOF
+        rsTemp.Close()
+        If bEmUso Then
             Call MsgBox6("Um grupo de conceitos não pode ser vinculado ou removido, pois este item já está em uso em fichas de avaliação!", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Aviso")
             Exit Sub
         End If
@@ -499,6 +502,8 @@ Trata_Erro:
 
                     If .CodGrupoConceitos <> "" Then
                         lblGrupoConceitos.Caption = oCadIComp.fBuscaDescrGrupoConceito(.CodGrupoConceitos)
+                    Else
+                        lblGrupoConceitos.Caption = ""
                     End If
 
                     chkDesativada.Value = .Desativada
