@@ -125,7 +125,8 @@ Friend Class f77CadItemCompetencia
                 Else
                     oCadIComp.Edita(oIComp)
                 End If
-                oAudit.CR_Registra("Itens Avaliação/" & If(fInclusao, "Inclui/", "Edita/") & "Código: " & CStr(iCodigo))
+                oAudit.CR_Registra("Itens Avaliação/" & If(fInclusao, "Inclui/", "Edita/") & "Código: " & _
+                    txCodCompetencia.Text & ":" & txCodItem.Text)
 
                 CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crCancela)
 
