@@ -493,6 +493,7 @@ L15:    D_DES.J_sExibeMsg(Err(), "CRTBAR1_Clicado: " & button.Key)
                 ' The preselection runs only once. Clearing fModoExibe keeps later reloads after
                 ' save or cancel from reopening the edit tab.
                 If fModoExibe And iCodigo > 0 Then
+                    txtCodigo.Text = CStr(iCodigo)
                     sCarregaObjeto()
 
                     grGrid.Row = j
