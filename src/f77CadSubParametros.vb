@@ -77,7 +77,7 @@ Partial Friend Class f77CadSubParametros
                 cbQ2.Enabled = True
                 cbQ3.Enabled = False
                 cbQ4.Enabled = False
-                chkUsaConsensual.Enabled = True
+                chkUsaConsensual.Enabled = (chkPermiteAvalExterna.Value <> 1)
             Case 2
                 cbQ2.ListIndex = 2
                 cbQ3.ListIndex = 3
@@ -696,7 +696,7 @@ L1:
             Case 7
                 fBuscaNomeAbrangencia = "7 - Empresa/Filial/Cargo"
             Case 8
-                fBuscaNomeAbrangencia = "9 - Empresa/Colaborador"
+                fBuscaNomeAbrangencia = "8 - Empresa/Colaborador"
         End Select
     End Function
     ''' <summary>
@@ -920,7 +920,7 @@ L1:
 
                 .Col = 2
                 mTipoFicha = VB.Left(.Text, 1)
-                If mTipoFicha = 1 Then
+                If mTipoFicha = 2 Then
                     fraMetas.Visible = True
                 Else
                     fraMetas.Visible = False
