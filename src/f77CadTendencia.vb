@@ -205,7 +205,7 @@ Partial Friend Class f77CadTendencia
           Dim CodErr As Short
           Call CR_s77SetRPreviewDim(oRPT, "Cadastro de Tendências")
           Call oRPT.LogOnServer(CR_oRegConexao.FonteDados, CR_oRegConexao.UserID, CR_oRegConexao.UserPWD)
-          Call oRPT.SetFormula("NomEmpr = '" & HSIS.NomeEmpresa & "'", 0)
+          Call oRPT.SetFormula("NomEmpr = '" & Replace(HSIS.NomeEmpresa, "'", "''") & "'", 0)
           Call oRPT.SetFormula("CodEmp = '" & HSIS.CodEmpresa & "'", 1)
           oRPT.ReportFileName = CR_f76MontaNomeExterno("adcTendencias_o.rpt", True, 0)
           If txCodTendencia.Text <> "" Then
@@ -526,6 +526,7 @@ TrataErro:
         ' In selection mode with a code given, that trend is opened once. The flag is then cleared
         ' so later reloads of the grid do not reopen it.
         If fModoExibe And iCodigo > 0 Then
+          txCodTendencia.Text = CStr(iCodigo)
           Call sCarregaObjeto()
           grGrid.Row = iPos
           grGrid.Col = 0
@@ -638,6 +639,8 @@ TrataErro:
     txDenominacao.Text = ""
     txDescricao.Text = ""
     txQuadrante.Text = ""
+    txNotaMin.Text = ""
+    txNotaMax.Text = ""
     txRecomendacao.Text = ""
     lblPeriodo.Caption = ""
     cmdEdita.Enabled = False
