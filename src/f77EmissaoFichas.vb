@@ -442,8 +442,8 @@ Imprimir_Ficha:
         ' rules out zero. So the level goes in unquoted, as a number.
         sFormula = sFormula & "{AVD_FICHA_HEADER.CodNivel} = " & txCodNivel.Text
         sFormula = sFormula & " AND "
-        ' This uses the list position, which matches ItemData for the first three entries.
-        sFormula = sFormula & "{AVD_FICHA_HEADER.Periodo} = " & cbPeriodo.ListIndex
+        ' This uses ItemData, the period code that generation stores for each entry.
+        sFormula = sFormula & "{AVD_FICHA_HEADER.Periodo} = " & cbPeriodo.ItemData(cbPeriodo.ListIndex)
         sFormula = sFormula & " AND "
         sFormula = sFormula & "ISNULL({AVD_FICHA_PESSOA_HEADER.DataAvaliacao})" 'Imprimir somente os não tabulados
         If lCodPessoa > 0 Then
