@@ -67,7 +67,7 @@ Partial Friend Class f77EmissaoFichasSellevan
                         .DataFim = VBLibrary.VB6Methods.Format6(FimSemestre, "dd/mm/yyyy", 0, 0)
                         ' Only a selected person narrows the run; 0 (nothing chosen) and -1
                         ' (selection failed) generate for everyone.
-                        If lCodPessoa > 0 Then .CodPessoa = lCodPessoa
+                        If lCodPessoa > 0 Then .CodPessoa = lCodPessoa Else .CodPessoa = 0
 
                         .GeraTodasFichas(0)
 
@@ -89,7 +89,7 @@ Partial Friend Class f77EmissaoFichasSellevan
 
                         .DataIni = VBLibrary.VB6Methods.Format6(IniSemestre, "dd/mm/yyyy", 0, 0)
                         .DataFim = VBLibrary.VB6Methods.Format6(FimSemestre, "dd/mm/yyyy", 0, 0)
-                        If lCodPessoa > 0 Then .CodPessoa = lCodPessoa
+                        If lCodPessoa > 0 Then .CodPessoa = lCodPessoa Else .CodPessoa = 0
 
                         .GeraTodasFichas(0)
 
@@ -118,7 +118,7 @@ Partial Friend Class f77EmissaoFichasSellevan
                         .DataIni = VBLibrary.VB6Methods.Format6(IniSemestre, "dd/mm/yyyy", 0, 0)
                         .DataFim = VBLibrary.VB6Methods.Format6(FimSemestre, "dd/mm/yyyy", 0, 0)
                         .Inicial = False
-                        If lCodPessoa > 0 Then .CodPessoa = lCodPessoa
+                        If lCodPessoa > 0 Then .CodPessoa = lCodPessoa Else .CodPessoa = 0
                         .GeraTodasFichas(0)
 
                     Case 3 'inicial
@@ -276,9 +276,8 @@ Rotina_Erro:
                 sSql = sSql & "{AVD_FICHA_HEADER.CodNivel} = " & CStr(txCodNivel.Text)
                 sSql = sSql & " AND "
 
-                ' The filter uses the list position, not ItemData; for the first three entries the
-                ' two are equal.
-                sSql = sSql & "{AVD_FICHA_HEADER.Periodo} = " & CStr(cbPeriodo.ListIndex)
+                ' The filter uses ItemData, the period code the forms were generated with.
+                sSql = sSql & "{AVD_FICHA_HEADER.Periodo} = " & CStr(cbPeriodo.ItemData(cbPeriodo.ListIndex))
                 sSql = sSql & " AND "
 
                 ' Only forms with no evaluation date are printed.
