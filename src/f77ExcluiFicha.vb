@@ -54,10 +54,12 @@ Friend Class f77ExcluiFicha
             commandLine = commandLine & " Edicao = '" & sEdicao & "'"
             commandLine = commandLine & " AND "
             commandLine = commandLine & " CodPessoaAvaliado = " & lCodPessoa
+            If Not RsExclui Is Nothing Then RsExclui.Close()
+            RsExclui = Nothing
             RsExclui = HSIS.BDConexao.Execute(commandLine, , 0)
             If RsExclui.EOF Then
                 VBLibrary.VB6Methods.MsgBox6("Nenhuma ficha encontrada para este colaborador!", 16, "Aviso")
-                Exit Sub
+                GoTo Sai_Cmd
             End If
         End If
 
@@ -84,6 +86,8 @@ Friend Class f77ExcluiFicha
             commandLine = commandLine & " CodPessoaAvaliado = " & lCodPessoa
             ' Must run before ADC_PARAM_DET is deleted, because ChvIdentificacao is read from that
             ' row.
+            If Not RsExclui Is Nothing Then RsExclui.Close()
+            RsExclui = Nothing
             RsExclui = HSIS.BDConexao.Execute(commandLine, , 0)
             If Not RsExclui.EOF Then
 
