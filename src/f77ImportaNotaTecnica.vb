@@ -138,6 +138,7 @@ Friend Class f77ImportaNotaTecnica
 10285:                      tdfCriterio = tdfCriterio & " AND Edicao = '" & Replace(.C005, "'", "''") & "'"
 10290:                      tdfCriterio = tdfCriterio & " AND CodNivel = " & Val(.C006).ToString(System.Globalization.CultureInfo.InvariantCulture)
 10295:                      tdfCriterio = tdfCriterio & " AND Periodo = " & Val(.C007).ToString(System.Globalization.CultureInfo.InvariantCulture)
+10297:                      If Not rs Is Nothing Then rs.Close() : rs = Nothing
 10300:                      rs = CR77LibLogin.HSIS.BDConexao.Execute(tdfCriterio, , 0)
 10305:                      If Not rs.EOF Then
                                 'Atualiza a Nota Técnica
@@ -355,6 +356,7 @@ ErrHandler:
 10685:                  tdfCriterio = tdfCriterio & " WHERE Edicao = '" & Replace(.C005, "'", "''") & "'"
 10690:                  tdfCriterio = tdfCriterio & " AND CodNivel = " & Val(.C006).ToString(System.Globalization.CultureInfo.InvariantCulture)
 10695:                  tdfCriterio = tdfCriterio & " AND Periodo = " & Val(.C007).ToString(System.Globalization.CultureInfo.InvariantCulture)
+10697:                  If Not rs Is Nothing Then rs.Close() : rs = Nothing
 10700:                  rs = CR77LibLogin.HSIS.BDConexao.Execute(tdfCriterio, , 0)
 
 10705:                  If Not rs.EOF Then
@@ -365,6 +367,7 @@ ErrHandler:
 10720:                      tdfCriterio = tdfCriterio & " AND Edicao = '" & Replace(.C005, "'", "''") & "'"
 10725:                      tdfCriterio = tdfCriterio & " AND CodNivel = " & Val(.C006).ToString(System.Globalization.CultureInfo.InvariantCulture)
 10730:                      tdfCriterio = tdfCriterio & " AND Periodo = " & Val(.C007).ToString(System.Globalization.CultureInfo.InvariantCulture)
+10732:                      rs.Close() : rs = Nothing
 10735:                      rs = CR77LibLogin.HSIS.BDConexao.Execute(tdfCriterio, , 0)
 
 10740:                      If rs.EOF = True Then
