@@ -598,7 +598,7 @@ Partial Friend Class f77RelatorioGeral
                                             ' IN brackets into parentheses. So every field in the
                                             ' formula must be written as TABLE.Column and must
                                             ' exist in the FROM below.
-                                            strSql = strSql & Replace(Replace(Replace(Replace(strFormula, "{", ""), "}", ""), "[", "("), "]", ")")
+                                            strSql = strSql & Replace(Replace(Replace(Replace(Replace(Replace(strFormula, "{", ""), "}", ""), "[", "("), "]", ")"), "UCASE(", "UPPER("), "Date(", "DATEFROMPARTS(")
                                             strSql = strSql & strGroupBy
 
                                             HSIS.BDConexao.Execute(strSql)
@@ -609,7 +609,7 @@ Partial Friend Class f77RelatorioGeral
                                             strSql = strSql & ", AVD_FICHA_PESSOA.CodPessoa"
                                             strSql = strSql & strFrom
                                             strSql = strSql & " WHERE "
-                                            strSql = strSql & Replace(Replace(Replace(Replace(strFormula, "{", ""), "}", ""), "[", "("), "]", ")")
+                                            strSql = strSql & Replace(Replace(Replace(Replace(Replace(Replace(strFormula, "{", ""), "}", ""), "[", "("), "]", ")"), "UCASE(", "UPPER("), "Date(", "DATEFROMPARTS(")
                                             strSql = strSql & strGroupBy
                                             strSql = strSql & ", AVD_FICHA_PESSOA.CodPessoa"
 
