@@ -86,6 +86,10 @@ Partial Friend Class f77RelatorioGeralAdc
 						optQbr.Item(5).Enabled = True
 						optQbr.Item(2).Value = True
 					Case 4 'Grupo de atividades
+						optQbr.Item(3).Enabled = True
+						optQbr.Item(4).Enabled = True
+						optQbr.Item(5).Enabled = True
+						optQbr.Item(3).Value = True
 					Case 5 ' Abrangência Filial GA
 						optQbr.Item(3).Enabled = True
 						optQbr.Item(4).Enabled = True
@@ -604,14 +608,15 @@ LeitErro:
 			Case 7
 				fBuscaNomeAbrangencia = "7 - Empresa/Filial/Cargo"
 			Case 8
-				fBuscaNomeAbrangencia = "9 - Empresa/Colaborador"
+				fBuscaNomeAbrangencia = "8 - Empresa/Colaborador"
 		End Select
 	End Function
 	
 	Public Function InDebug() As Boolean
 		'UPGRADE_WARNING: Não é possível resolver propriedade padrão do objeto Err. Clique aqui para obter mais informações: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
+		Dim iZero As Integer
 		On Error Resume Next
-		Debug.Print(1 / 0)
+		Debug.Print(1 \ iZero)
 		InDebug = Err.Number <> 0
 	End Function
 End Class
