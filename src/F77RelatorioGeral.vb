@@ -51,57 +51,57 @@ Partial Friend Class f77RelatorioGeral
 				Next i
 				' After every entry is unticked, the first entry is made the current one, so each
 				' list ends in the same state whichever button cleared it.
-				lstSituacao.ListIndex = 0
+				If (lstSituacao.ListCount > 0) Then lstSituacao.ListIndex = 0
 			Case 1 ' Empresa
 				For i = 0 To lstEmpresa.ListCount - 1
 					lstEmpresa.Selected(i) = False
 				Next i
-				lstEmpresa.ListIndex = 0
+				If (lstEmpresa.ListCount > 0) Then lstEmpresa.ListIndex = 0
 			Case 2 ' Filial
 				For i = 0 To lstFilial.ListCount - 1
 					lstFilial.Selected(i) = False
 				Next i
-				lstFilial.ListIndex = 0
+				If (lstFilial.ListCount > 0) Then lstFilial.ListIndex = 0
 			Case 3 ' Lotação
 				For i = 0 To lstLotacao.ListCount - 1
 					lstLotacao.Selected(i) = False
 				Next i
-				lstLotacao.ListIndex = 0
+				If (lstLotacao.ListCount > 0) Then lstLotacao.ListIndex = 0
 			Case 4 ' TipoPessoa
 				For i = 0 To lstTipoPessoa.ListCount - 1
 					lstTipoPessoa.Selected(i) = False
 				Next i
-				lstTipoPessoa.ListIndex = 0
+				If (lstTipoPessoa.ListCount > 0) Then lstTipoPessoa.ListIndex = 0
 			Case 5 ' Nivel Hierarquico
 				For i = 0 To lstNivelHierarquico.ListCount - 1
 					lstNivelHierarquico.Selected(i) = False
 				Next i
-				lstNivelHierarquico.ListIndex = 0
+				If (lstNivelHierarquico.ListCount > 0) Then lstNivelHierarquico.ListIndex = 0
 			Case 6 ' Cargo
 				For i = 0 To lstCargo.ListCount - 1
 					lstCargo.Selected(i) = False
 				Next i
-				lstCargo.ListIndex = 0
+				If (lstCargo.ListCount > 0) Then lstCargo.ListIndex = 0
 			Case 7 ' Competencia
 				For i = 0 To lstCompetencia.ListCount - 1
 					lstCompetencia.Selected(i) = False
 				Next i
-				lstCompetencia.ListIndex = 0
+				If (lstCompetencia.ListCount > 0) Then lstCompetencia.ListIndex = 0
 			Case 8 ' Item Avaliacao
 				For i = 0 To lstItemAvaliacao.ListCount - 1
 					lstItemAvaliacao.Selected(i) = False
 				Next i
-				lstItemAvaliacao.ListIndex = 0
+				If (lstItemAvaliacao.ListCount > 0) Then lstItemAvaliacao.ListIndex = 0
 			Case 9 ' Tendencia
 				For i = 0 To lstTendencia.ListCount - 1
 					lstTendencia.Selected(i) = False
 				Next i
-				lstTendencia.ListIndex = 0
+				If (lstTendencia.ListCount > 0) Then lstTendencia.ListIndex = 0
 			Case 10 ' Media
 				For i = 0 To lstMedia.ListCount - 1
 					lstMedia.Selected(i) = False
 				Next i
-				lstMedia.ListIndex = 0
+				If (lstMedia.ListCount > 0) Then lstMedia.ListIndex = 0
 		End Select
 	End Sub
 	
@@ -122,57 +122,57 @@ Partial Friend Class f77RelatorioGeral
 				Next i
 				' The first entry becomes the current one after ticking, which matches the clear
 				' handler.
-				lstSituacao.ListIndex = 0
+				If (lstSituacao.ListCount > 0) Then lstSituacao.ListIndex = 0
 			Case 1 ' Empresa
 				For i = 0 To lstEmpresa.ListCount - 1
 					lstEmpresa.Selected(i) = True
 				Next i
-				lstEmpresa.ListIndex = 0
+				If (lstEmpresa.ListCount > 0) Then lstEmpresa.ListIndex = 0
 			Case 2 ' Filial
 				For i = 0 To lstFilial.ListCount - 1
 					lstFilial.Selected(i) = True
 				Next i
-				lstFilial.ListIndex = 0
+				If (lstFilial.ListCount > 0) Then lstFilial.ListIndex = 0
 			Case 3 ' Lotação
 				For i = 0 To lstLotacao.ListCount - 1
 					lstLotacao.Selected(i) = True
 				Next i
-				lstLotacao.ListIndex = 0
+				If (lstLotacao.ListCount > 0) Then lstLotacao.ListIndex = 0
 			Case 4 ' TipoPessoa
 				For i = 0 To lstTipoPessoa.ListCount - 1
 					lstTipoPessoa.Selected(i) = True
 				Next i
-				lstTipoPessoa.ListIndex = 0
+				If (lstTipoPessoa.ListCount > 0) Then lstTipoPessoa.ListIndex = 0
 			Case 5 ' Nivel Hierarquico
 				For i = 0 To lstNivelHierarquico.ListCount - 1
 					lstNivelHierarquico.Selected(i) = True
 				Next i
-				lstNivelHierarquico.ListIndex = 0
+				If (lstNivelHierarquico.ListCount > 0) Then lstNivelHierarquico.ListIndex = 0
 			Case 6 ' Cargo
 				For i = 0 To lstCargo.ListCount - 1
 					lstCargo.Selected(i) = True
 				Next i
-				lstCargo.ListIndex = 0
+				If (lstCargo.ListCount > 0) Then lstCargo.ListIndex = 0
 			Case 7 ' Competencia
 				For i = 0 To lstCompetencia.ListCount - 1
 					lstCompetencia.Selected(i) = True
 				Next i
-				lstCompetencia.ListIndex = 0
+				If (lstCompetencia.ListCount > 0) Then lstCompetencia.ListIndex = 0
 			Case 8 ' Item Avaliacao
 				For i = 0 To lstItemAvaliacao.ListCount - 1
 					lstItemAvaliacao.Selected(i) = True
 				Next i
-				lstItemAvaliacao.ListIndex = 0
+				If (lstItemAvaliacao.ListCount > 0) Then lstItemAvaliacao.ListIndex = 0
 			Case 9 ' Tendencia
 				For i = 0 To lstTendencia.ListCount - 1
 					lstTendencia.Selected(i) = True
 				Next i
-				lstTendencia.ListIndex = 0
+				If (lstTendencia.ListCount > 0) Then lstTendencia.ListIndex = 0
 			Case 10 ' Media
 				For i = 0 To lstMedia.ListCount - 1
 					lstMedia.Selected(i) = True
 				Next i
-				lstMedia.ListIndex = 0
+				If (lstMedia.ListCount > 0) Then lstMedia.ListIndex = 0
 		End Select
 	End Sub
 

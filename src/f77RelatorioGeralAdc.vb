@@ -214,42 +214,42 @@ Partial Friend Class f77RelatorioGeralAdc
                 For i = 0 To lstSituacao.ListCount - 1
                     lstSituacao.set_Selected(i, True)
                 Next
-                lstSituacao.ListIndex = 0
+                If (lstSituacao.ListCount > 0) Then lstSituacao.ListIndex = 0
             Case 2
                 For i = 0 To lstFilial.ListCount - 1
                     lstFilial.set_Selected(i, True)
                 Next
-                lstFilial.ListIndex = 0
+                If (lstFilial.ListCount > 0) Then lstFilial.ListIndex = 0
             Case 3
                 For i = 0 To lstLotacao.ListCount - 1
                     lstLotacao.set_Selected(i, True)
                 Next
-                lstLotacao.ListIndex = 0
+                If (lstLotacao.ListCount > 0) Then lstLotacao.ListIndex = 0
             Case 4
                 For i = 0 To lstTipoPessoa.ListCount - 1
                     lstTipoPessoa.set_Selected(i, True)
                 Next
-                lstTipoPessoa.ListIndex = 0
+                If (lstTipoPessoa.ListCount > 0) Then lstTipoPessoa.ListIndex = 0
             Case 5
                 For i = 0 To lstGrupoCargos.ListCount - 1
                     lstGrupoCargos.set_Selected(i, True)
                 Next
-                lstGrupoCargos.ListIndex = 0
+                If (lstGrupoCargos.ListCount > 0) Then lstGrupoCargos.ListIndex = 0
             Case 6
                 For i = 0 To lstCargo.ListCount - 1
                     lstCargo.set_Selected(i, True)
                 Next
-                lstCargo.ListIndex = 0
+                If (lstCargo.ListCount > 0) Then lstCargo.ListIndex = 0
             Case 7
                 For i = 0 To lstCompetencia.ListCount - 1
                     lstCompetencia.set_Selected(i, True)
                 Next
-                lstCompetencia.ListIndex = 0
+                If (lstCompetencia.ListCount > 0) Then lstCompetencia.ListIndex = 0
             Case 8
                 For i = 0 To lstItemAvaliacao.ListCount - 1
                     lstItemAvaliacao.set_Selected(i, True)
                 Next
-                lstItemAvaliacao.ListIndex = 0
+                If (lstItemAvaliacao.ListCount > 0) Then lstItemAvaliacao.ListIndex = 0
         End Select
     End Sub
     ''' <summary>
@@ -287,7 +287,7 @@ Partial Friend Class f77RelatorioGeralAdc
                 With Report1
                     .LogOnServer(CR77Lib.CR_oRegConexao.FonteDados, CR77Lib.CR_oRegConexao.UserID, CR77Lib.CR_oRegConexao.UserPWD)
                     .SelectionFormula = "{ADC_RESUMO_HEADER.NroEstacao} = " & CR77LibLogin.HSIS.NroEstacao
-                    .SetFormula("NomEmpr = '" & CR77LibLogin.HSIS.NomeEmpresa & "'", 0)
+                    .SetFormula("NomEmpr = '" & Replace(CR77LibLogin.HSIS.NomeEmpresa, "'", "''") & "'", 0)
                     .SetFormula("TipoQuebra = " & iQuebra, 1)
                     .SetFormula("Sintetica = " & chkSintetica.Value, 2)
                     .SetFormula("EvidComentPlanoAc = " & chkEvidComentPlanoAc.Value, 3)
