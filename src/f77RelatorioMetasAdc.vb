@@ -55,37 +55,37 @@ Partial Friend Class f77RelatorioMetasAdc
 				For i = 0 To lstSituacao.ListCount - 1
 					lstSituacao.Selected(i) = False
 				Next 
-				lstSituacao.ListIndex = 0
+				If (lstSituacao.ListCount > 0) Then lstSituacao.ListIndex = 0
 			Case 1
 				For i = 0 To lstGestoresSelecionados.ListCount - 1
 					lstGestoresSelecionados.Selected(i) = False
 				Next 
-				lstGestoresSelecionados.ListIndex = 0
+				If (lstGestoresSelecionados.ListCount > 0) Then lstGestoresSelecionados.ListIndex = 0
 			Case 2
 				For i = 0 To lstFilial.ListCount - 1
 					lstFilial.Selected(i) = False
 				Next 
-				lstFilial.ListIndex = 0
+				If (lstFilial.ListCount > 0) Then lstFilial.ListIndex = 0
 			Case 3
 				For i = 0 To lstLotacao.ListCount - 1
 					lstLotacao.Selected(i) = False
 				Next 
-				lstLotacao.ListIndex = 0
+				If (lstLotacao.ListCount > 0) Then lstLotacao.ListIndex = 0
 			Case 4
 				For i = 0 To lstTipoPessoa.ListCount - 1
 					lstTipoPessoa.Selected(i) = False
 				Next 
-				lstTipoPessoa.ListIndex = 0
+				If (lstTipoPessoa.ListCount > 0) Then lstTipoPessoa.ListIndex = 0
 			Case 5
 				For i = 0 To lstGrupoCargos.ListCount - 1
 					lstGrupoCargos.Selected(i) = False
 				Next 
-				lstGrupoCargos.ListIndex = 0
+				If (lstGrupoCargos.ListCount > 0) Then lstGrupoCargos.ListIndex = 0
 			Case 6
 				For i = 0 To lstCargo.ListCount - 1
 					lstCargo.Selected(i) = False
 				Next 
-				lstCargo.ListIndex = 0
+				If (lstCargo.ListCount > 0) Then lstCargo.ListIndex = 0
 		End Select
 		
 	End Sub
@@ -98,37 +98,39 @@ Partial Friend Class f77RelatorioMetasAdc
 				For i = 0 To lstSituacao.ListCount - 1
 					lstSituacao.Selected(i) = True
 				Next 
-				lstSituacao.ListIndex = 0
+				If (lstSituacao.ListCount > 0) Then lstSituacao.ListIndex = 0
 			Case 1
 				For i = 0 To lstGestoresSelecionados.ListCount - 1
 					lstGestoresSelecionados.Selected(i) = True
 				Next 
-				lstGestoresSelecionados.ListIndex = 0
+				If lstGestoresSelecionados.ListCount > 0 Then
+					lstGestoresSelecionados.ListIndex = 0
+				End If
 			Case 2
 				For i = 0 To lstFilial.ListCount - 1
 					lstFilial.Selected(i) = True
 				Next 
-				lstFilial.ListIndex = 0
+				If (lstFilial.ListCount > 0) Then lstFilial.ListIndex = 0
 			Case 3
 				For i = 0 To lstLotacao.ListCount - 1
 					lstLotacao.Selected(i) = True
 				Next 
-				lstLotacao.ListIndex = 0
+				If (lstLotacao.ListCount > 0) Then lstLotacao.ListIndex = 0
 			Case 4
 				For i = 0 To lstTipoPessoa.ListCount - 1
 					lstTipoPessoa.Selected(i) = True
 				Next 
-				lstTipoPessoa.ListIndex = 0
+				If (lstTipoPessoa.ListCount > 0) Then lstTipoPessoa.ListIndex = 0
 			Case 5
 				For i = 0 To lstGrupoCargos.ListCount - 1
 					lstGrupoCargos.Selected(i) = True
 				Next 
-				lstGrupoCargos.ListIndex = 0
+				If (lstGrupoCargos.ListCount > 0) Then lstGrupoCargos.ListIndex = 0
 			Case 6
 				For i = 0 To lstCargo.ListCount - 1
 					lstCargo.Selected(i) = True
 				Next 
-				lstCargo.ListIndex = 0
+				If (lstCargo.ListCount > 0) Then lstCargo.ListIndex = 0
 		End Select
 		
 		
@@ -304,7 +306,7 @@ Trata_Erro:
 				' bAlterouFiltro is shared with tab 6. Reloading cargos here clears the flag, so
 				' tab 6 will not reload gestores afterwards. The list click handlers already do
 				' that themselves.
-				If bAlterouFiltro Or lstCargo.ListCount = 0 Then
+				If lstCargo.ListCount = 0 Then
 					sCarregaCargos(lstCargo)
 					bAlterouFiltro = False
 				End If
@@ -636,7 +638,7 @@ Trata_Erro:
 			Case 7
 				fBuscaNomeAbrangencia = "7 - Empresa/Filial/Cargo"
 			Case 8
-				fBuscaNomeAbrangencia = "9 - Empresa/Colaborador"
+				fBuscaNomeAbrangencia = "8 - Empresa/Colaborador"
 		End Select
 	End Function
 	
@@ -788,6 +790,8 @@ Trata_Erro:
 			End If
 			rs.MoveNext()
 		End While
+		rs.Close()
+		rs = Nothing
 		
 		'emite os dados do banco de dados
 		If VB.Trim(sCodPessoas) <> "" Then
@@ -811,6 +815,8 @@ Trata_Erro:
 				lstGestoresSelecionados.ItemData(lstGestoresSelecionados.NewIndex) = CInt(rs.Fields("mteCodPessoa").Value)
 				rs.MoveNext()
 			End While
+			rs.Close()
+			rs = Nothing
 		End If
 		
 		'seleciona todos para usabilidade
