@@ -263,6 +263,7 @@ MyErrorHandler:
         End While
 
 LblCarregaOK:
+        If rdTemp.State = ADODB.ObjectStateEnum.adStateOpen Then rdTemp.Close()
         fLoading = False
         grGrid.Redraw = True
         MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
