@@ -600,8 +600,8 @@ Inicio:
                     ' is done only when the row is visible.
                     txNota.Top = 4995 + (iRow * 245)
                 End If
-                fAlterou = False
                 txNota.Text = CStr(nNota)
+                fAlterou = False
                 If oTab.BuscaEditaFicha = True Then
                     txNota.Visible = True
                     txNota.SelStart = 0
