@@ -40,9 +40,18 @@ Partial Class f77TabulacaoGestao
         If chkSupervisor.Value = VBRUN.CheckBoxConstants.vbChecked Then
             fraAvaliador.Enabled = False
         Else
+            Dim I As Short
             txtCodAvaliador.Text = ""
             lblNomAvaliador.Caption = ""
             fraAvaliador.Enabled = True
+            For I = 0 To cmdCorpo.Count - 1
+                cmdCorpo(I).Enabled = False
+            Next
+            With o77FichaGestao
+                .CodAvaliador = Val(txtCodAvaliador.Text)
+                .NomAvaliador = lblNomAvaliador.Caption
+                .AvaliadorSupervisor = False
+            End With
         End If
 
     End Sub
@@ -266,6 +275,8 @@ TrataErro:
             ' example, "202" resets it and "2024" does not.
             If VB6Methods.Len6(txtEdicao.Text) <> 4 Then
                 CRMATR1.CR_Reset()
+            Else
+                o77FichaGestao.Edicao = txtEdicao.Text
             End If
         End If
     End Sub
