@@ -110,6 +110,7 @@ TrataErro:
 		SQLstr = "SELECT * FROM PARAMETRO_INSTALACAO "
 		SQLstr = SQLstr & " ORDER BY parInsNroSequencial"
 		
+		If Not mvarDset Is Nothing AndAlso mvarDset.State <> ADODB.ObjectStateEnum.adStateClosed Then mvarDset.Close()
 		mvarDset = CR77LibLogin.HSIS.BDConexao.Execute(SQLstr, , 0)
 		' An empty table sets Retorno to 1 and leaves the previous field values in place.
 		If mvarDset.EOF Then
@@ -120,9 +121,9 @@ TrataErro:
 		'Guarda valores da Classe
 		mvarParNroSeq = mvarDset.Fields("parInsNroSequencial").Value
 		mvarNomeParam = "" & mvarDset.Fields("parInsNomeParametro").Value
-		' Without the "" & prefix, a NULL here goes to TrataErro and sets Retorno to 2, whereas
-		' LeProximo accepts a NULL.
-		mvarParConteudo = Trim(mvarDset.Fields("parInsConteudoParam").Value)
+		' With the "" & prefix, a NULL here is read as an empty string, as LeProximo
+		' accepts a NULL.
+		mvarParConteudo = Trim("" & mvarDset.Fields("parInsConteudoParam").Value)
 		mvarRetorno = 0
 		
 		Exit Sub
@@ -170,6 +171,7 @@ TrataErro:
 	Private Sub Class_Terminate_VB6()
 		
 		On Error Resume Next 
+		If Not mvarDset Is Nothing AndAlso mvarDset.State <> ADODB.ObjectStateEnum.adStateClosed Then mvarDset.Close()
 		mvarDset = Nothing
 		
 	End Sub
