@@ -155,6 +155,7 @@ Friend Class o77AvalClimaControle
             Exit Sub
         End If
         '
+        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
         mDset = Nothing
         mDset = New ADODB.Recordset
         '
@@ -246,6 +247,7 @@ MontaSet_err:
         '
         mBuscaChave = True
 BuscaChave_Exit:
+        If Not wdset Is Nothing AndAlso wdset.State = ADODB.ObjectStateEnum.adStateOpen Then wdset.Close()
         wdset = Nothing
         Exit Function
 BuscaChave_err:
@@ -341,8 +343,10 @@ Salva_Grava:
         With oSQL
             If .CR_Traduz(wSQLSt, False) Then
                 mCnx.Execute(.CR_SQLGerado)
+                wInsert = 0
             Else
                 wret = oErr.CR_ExibeErros(ERR_DB_ERRO_ABRIR_SET, .CR_MsgErro & vbNewLine & .CR_SQLGerado, 16, "Método: Salva Pesquisa de Clima", DB_ERROS)
+                mRetorno = RetFuncao.RetFalhou
                 Exit Sub
             End If
         End With
@@ -363,6 +367,7 @@ Salva_Grava:
                     mCnx.Execute(.CR_SQLGerado)
                 Else
                     wret = oErr.CR_ExibeErros(ERR_DB_ERRO_ABRIR_SET, .CR_MsgErro & vbNewLine & .CR_SQLGerado, 16, "Método: Salva Pesquisa de Clima", DB_ERROS)
+                    mRetorno = RetFuncao.RetFalhou
                     Exit Sub
                 End If
             End With
@@ -494,6 +499,7 @@ Exclui_err:
     Private Sub Class_Terminate_VB6()
         On Error Resume Next
 
+        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
         mDset = Nothing
         mCnx = Nothing
 
