@@ -276,6 +276,8 @@ Err_Rtn:
 
         mvarCn.Execute(sSQL, , ADODB.ExecuteOptionEnum.adOptionUnspecified)
 
+        If bInclui = 1 Then mvarChaveExiste = True
+
         mvarRetorno = 0
 
 Err_Exit:
