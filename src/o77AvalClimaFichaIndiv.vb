@@ -96,11 +96,20 @@ Friend Class o77AvalClimaFichaIndiv
             rst.MoveNext()
         Loop
 
+        mvarRetorno = 0
+
+Fim:
+        If Not rst Is Nothing Then
+            rst.Close()
+        End If
+        rst = Nothing
+
         Exit Function
 
 Trata_erro:
         Call CR77Lib.oErr.CR_TrataErros(Err.Number, Err.Description, 0, "Método: BuscaFilialLotacao")
         mvarRetorno = 2
+        Resume Fim
 
     End Function
 
