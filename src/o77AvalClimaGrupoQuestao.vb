@@ -205,7 +205,7 @@ ErrorHandler:
     End Function
 
     ''' <summary>
-    ''' pModo 1 inserts and any other value updates. The choice must agree with the last BuscaChave:
+    ''' pModo 1 inserts and any other value updates. The choice must agree with the last BuscaChave or insert:
     ''' an insert on an existing code gives 15 and an update on a missing code gives 45, with
     ''' nothing written. Rerun BuscaChave after changing CodGrupo, since its stored answer is
     ''' reused.
@@ -260,6 +260,7 @@ ErrorHandler:
 		'-- executa a instrução SQL
 		'----------------------------------------------------------
 		mvarCn.Execute(sSQL, , -1)
+		If lExecModo = 1 Then mvarChaveExiste = True
 		
 		mvarRetorno = 0
 		
