@@ -105,11 +105,12 @@ Friend Class o77CadAvaliador
                 ' yet. In that case a code is taken from Proximo and the row is saved at once, so
                 ' the supervisor can be linked to the subordinate. If another caller gets the same
                 ' code first, Inclui raises error 15.
-                obj.CodAvaliador = Me.Proximo ' Não é Avaliador porém precisa salvar o seu Subordinado
                 ' Prefixing 0 turns a null field into "0" and a value like 42 into "042", which
                 ' converts back to 42.
                 obj.CodPessoa = 0 & rset.Fields("pfuCodPessoaSuperv").Value
                 obj.NomeAvaliador = "" & rset.Fields("mteNomeExtenso").Value
+                rset.Close()
+                obj.CodAvaliador = Me.Proximo ' Não é Avaliador porém precisa salvar o seu Subordinado
                 Call Me.Inclui(obj)
             Else
                 obj.CodAvaliador = 0 & rset.Fields("CodAvaliador").Value
@@ -118,6 +119,7 @@ Friend Class o77CadAvaliador
             End If
         End If
 
+        If rset.State = ADODB.ObjectStateEnum.adStateOpen Then rset.Close()
         BuscaAvaliadorSupervisorDoColaborador = obj
     End Function
 
@@ -236,12 +238,15 @@ Friend Class o77CadAvaliador
                 ' WHERE clause on the new code has just been checked to match nothing, so only the
                 ' added row is written.
                 rset.Open(.CR_SQLGerado, mCnx, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic, ADODB.CommandTypeEnum.adCmdText)
-                rset.AddNew()
-                rset.Fields("CodAvaliador").Value = obj.CodAvaliador
-                rset.Fields("NomeAvaliador").Value = "" & obj.NomeAvaliador
-                rset.Fields("CodPessoa").Value = obj.CodPessoa
-                rset.Update()
-                rset.Close()
+                Try
+                    rset.AddNew()
+                    rset.Fields("CodAvaliador").Value = obj.CodAvaliador
+                    rset.Fields("NomeAvaliador").Value = "" & obj.NomeAvaliador
+                    rset.Fields("CodPessoa").Value = obj.CodPessoa
+                    rset.Update()
+                Finally
+                    rset.Close()
+                End Try
                 rset = Nothing
             Else
                 Call Err.Raise(1019, cObjName, .CR_MsgErro & vbNewLine & .CR_SQLGerado, ctErr)
@@ -285,13 +290,16 @@ Friend Class o77CadAvaliador
                 rset.Open(.CR_SQLGerado, mCnx, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic, ADODB.CommandTypeEnum.adCmdText)
                 ' Every row with this code gets the new name and person. CodAvaliador itself is
                 ' never changed here.
-                Do While Not rset.EOF
-                    rset.Fields("NomeAvaliador").Value = "" & obj.NomeAvaliador
-                    rset.Fields("CodPessoa").Value = obj.CodPessoa
-                    rset.Update()
-                    rset.MoveNext()
-                Loop
-                rset.Close()
+                Try
+                    Do While Not rset.EOF
+                        rset.Fields("NomeAvaliador").Value = "" & obj.NomeAvaliador
+                        rset.Fields("CodPessoa").Value = obj.CodPessoa
+                        rset.Update()
+                        rset.MoveNext()
+                    Loop
+                Finally
+                    rset.Close()
+                End Try
                 rset = Nothing
             Else
                 Call Err.Raise(1019, cObjName, .CR_MsgErro & vbNewLine & .CR_SQLGerado, ctErr)
@@ -336,6 +344,7 @@ Friend Class o77CadAvaliador
             BuscaChave = True
         End If
 
+        rset.Close()
         rset = Nothing
     End Function
     Public Sub Exclui(ByVal pObjeto As o77Avaliador)
@@ -415,6 +424,7 @@ Friend Class o77CadAvaliador
             End If
         End If
 
+        rset.Close()
         rset = Nothing
 
         Proximo = lngRetorno
