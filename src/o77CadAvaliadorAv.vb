@@ -62,6 +62,8 @@ Friend Class o77CadAvaliadorAv
 		If Not DSsuperv.EOF Then
 			fAvaliadorSupervisor = True
 		End If
+		DSsuperv.Close()
+		DSsuperv = Nothing
 		
 		
 	End Function
@@ -292,6 +294,7 @@ Friend Class o77CadAvaliadorAv
 			BuscaChave = True
 		End If
 		
+		RsBusca.Close()
 		RsBusca = Nothing
 		
 	End Function
@@ -369,6 +372,7 @@ Friend Class o77CadAvaliadorAv
 			End If
 		End If
 		
+		DSnro.Close()
 		DSnro = Nothing
 		
 	End Function
@@ -406,6 +410,7 @@ Friend Class o77CadAvaliadorAv
 			GetNomeAval = "" & DSaval.Fields("NomeAvaliador").Value
 		End If
 		
+		DSaval.Close()
 		DSaval = Nothing
 		
 	End Function
