@@ -378,6 +378,7 @@ Friend Class o77CadCompet
         Else
             BuscaChave = True
         End If
+        oSet.Close()
         oSet = Nothing
 
     End Function
@@ -436,7 +437,8 @@ Friend Class o77CadCompet
             GrupoEscalasDescricao = "" & oSet.Fields("Descricao").Value
         End If
 
-L0:     oSet = Nothing
+L0:     If Not oSet Is Nothing AndAlso oSet.State = ObjectStateEnum.adStateOpen Then oSet.Close()
+        oSet = Nothing
         Exit Function
 L1:     GrupoEscalasDescricao = ""
         Resume L0
@@ -451,6 +453,7 @@ L1:     GrupoEscalasDescricao = ""
 
         Dim vSQL As String = "SELECT CodCompetencia FROM ADC_COMPETENCIA"
         Dim oSet As ADODB.Recordset = CR77LibLogin.HSIS.BDConexao.Execute(vSQL, , 0)
+        Dim vMax As Double = 0
         fCodCompetNumerica = ""
         While Not oSet.EOF
             If Not IsDBNull(oSet.Fields("CodCompetencia").Value) Then
@@ -458,6 +461,7 @@ L1:     GrupoEscalasDescricao = ""
                     fCodCompetNumerica = ""
                     GoTo L2
                 End If
+                If Val(oSet.Fields("CodCompetencia").Value) > vMax Then vMax = Val(oSet.Fields("CodCompetencia").Value)
             Else
                 fCodCompetNumerica = ""
                 GoTo L2
@@ -466,15 +470,17 @@ L1:     GrupoEscalasDescricao = ""
         End While
 
         vSQL = "SELECT MAX(CodCompetencia) as M FROM ADC_COMPETENCIA"
+        oSet.Close()
         oSet = CR77LibLogin.HSIS.BDConexao.Execute(vSQL, , 0)
 
         If Not oSet.EOF Then
             ' Example: codes 3, 7 and 12, if MAX returns 12, give "13". The lowercase "m" still
             ' finds the alias M because ADO matches field names without regard to case.
-            fCodCompetNumerica = "" & (Val(oSet.Fields("m").Value) + 1)
+            fCodCompetNumerica = "" & (Math.Max(vMax, Val(oSet.Fields("m").Value)) + 1)
         End If
 
-L2:     oSet = Nothing
+L2:     If Not oSet Is Nothing AndAlso oSet.State = ObjectStateEnum.adStateOpen Then oSet.Close()
+        oSet = Nothing
         Exit Function
 L3:     fCodCompetNumerica = ""
         Resume L2
