@@ -335,6 +335,7 @@ Friend Class o77CadCompetencia
 		Else
 			BuscaChave = True
 		End If
+		lDset.Close()
 		
 		lDset = Nothing
 		
@@ -420,6 +421,7 @@ Friend Class o77CadCompetencia
 				Proximo = lDset.Fields("M").Value + 1
 			End If
 		End If
+		lDset.Close()
 		
 		lDset = Nothing
 		
