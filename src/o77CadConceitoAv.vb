@@ -76,7 +76,11 @@ Friend Class o77CadConceitoAv
 	
 	Public ReadOnly Property Contador() As Short
 		Get
-			Contador = mConceitoAvaliacoes.Count
+			If mConceitoAvaliacoes Is Nothing Then
+				Contador = 0
+			Else
+				Contador = mConceitoAvaliacoes.Count
+			End If
 		End Get
 	End Property
 	
@@ -264,6 +268,7 @@ Friend Class o77CadConceitoAv
 			BuscaChave = True
 		End If
 		
+		recSet.Close()
 		recSet = Nothing
 	End Function
 	
@@ -328,6 +333,7 @@ Friend Class o77CadConceitoAv
 			End If
 		End If
 		
+		recSet.Close()
 		recSet = Nothing
 		
 	End Function
@@ -364,6 +370,7 @@ Friend Class o77CadConceitoAv
 			End If
 		End If
 		
+		recSet.Close()
 		recSet = Nothing
 	End Function
 	
@@ -401,6 +408,7 @@ Friend Class o77CadConceitoAv
 			End If
 		End If
 		
+		recSet.Close()
 		recSet = Nothing
 	End Function
 	
