@@ -73,7 +73,7 @@ Friend Class o77CadConceitoAvaliacao
 	'Contador(R)
 	Public ReadOnly Property Contador() As Short
 		Get
-			Contador = mConceitoAvaliacoes.Count
+			If Not mConceitoAvaliacoes Is Nothing Then Contador = mConceitoAvaliacoes.Count
 		End Get
 	End Property
 	
@@ -100,7 +100,7 @@ Friend Class o77CadConceitoAvaliacao
 		End If
 		
 		' If the query returns no rows, this stays Nothing, so callers must test
-		' ConceitoAvaliacoes before reading Contador or the indexer.
+		' ConceitoAvaliacoes before reading the indexer; Contador then reads 0.
 		mConceitoAvaliacoes = Nothing
 		mDset = Nothing
 		
@@ -263,6 +263,7 @@ Friend Class o77CadConceitoAvaliacao
             BuscaChave = True
         End If
 
+		lSet.Close()
 		lSet = Nothing
 	End Function
 	
@@ -334,6 +335,7 @@ Friend Class o77CadConceitoAvaliacao
             End If
         End If
 
+        lSet.Close()
         lSet = Nothing
     End Function
 	
@@ -368,6 +370,7 @@ Friend Class o77CadConceitoAvaliacao
             End If
         End If
 
+        lSet.Close()
         lSet = Nothing
     End Function
 	
@@ -406,6 +409,7 @@ Friend Class o77CadConceitoAvaliacao
             End If
         End If
 
+        lSet.Close()
         lSet = Nothing
     End Function
 	
