@@ -106,6 +106,8 @@ Friend Class o77CadEmpAvalAv
 		End With
 		
 		If mDset.EOF Then
+			mDset.Close()
+			mDset = Nothing
 			Exit Sub
 		End If
 		
@@ -121,6 +123,7 @@ Friend Class o77CadEmpAvalAv
 			
 			mDset.MoveNext()
 		End While
+		mDset.Close()
 		
 		mDset = Nothing
 		
@@ -193,6 +196,7 @@ Friend Class o77CadEmpAvalAv
 			BuscaChave = True
 		End If
 		
+		recSet.Close()
 		recSet = Nothing
 	End Function
 	
