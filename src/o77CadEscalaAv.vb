@@ -66,7 +66,7 @@ Friend Class o77CadEscalaAv
     End Property
     ReadOnly Property Contador() As Short
         Get
-            Contador = mEscalasNotas.Count
+            If Not mEscalasNotas Is Nothing Then Contador = mEscalasNotas.Count
         End Get
     End Property
     '=============================================================
@@ -282,6 +282,7 @@ Friend Class o77CadEscalaAv
             BuscaChave = True
         End If
 
+        mDsetChave.Close()
         mDsetChave = Nothing
     End Function
     Sub ExcluiConceito(ByVal pObjeto As o77EscalaAv)
@@ -347,6 +348,7 @@ Friend Class o77CadEscalaAv
 
         End If
 
+        mDsetMAX.Close()
         mDsetMAX = Nothing
     End Function
     Public Function Minimo(ByVal pCodGrupoEscala As String) As Short
@@ -382,6 +384,7 @@ Friend Class o77CadEscalaAv
 
         End If
 
+        mDsetMin.Close()
         mDsetMin = Nothing
     End Function
     '==========================[Demais Funcoes e Procedures]===========================================
@@ -422,6 +425,7 @@ Friend Class o77CadEscalaAv
             End If
         End If
 
+        mDset.Close()
         mDset = Nothing
     End Function
     '==========================[Geradas pelo VB na criação da classe]==================================
