@@ -221,6 +221,7 @@ Friend Class o77CadFichaCorpo
 				VBLibrary.VB6Methods.DoEvents6()
 			End With
 		Loop 
+		rs.Close()
 		' If no competency matched, rsItens was never assigned, and this still only clears the
 		' reference.
 		rsItens = Nothing
@@ -329,6 +330,7 @@ Friend Class o77CadFichaCorpo
 		Else
 			BuscaChave = True
 		End If
+		rs.Close()
 		
 		rs = Nothing
 	End Function
@@ -498,6 +500,7 @@ Friend Class o77CadFichaCorpo
 		Else
 			BuscaChaveItem = True
 		End If
+		rs.Close()
 		
 		rs = Nothing
 	End Function
