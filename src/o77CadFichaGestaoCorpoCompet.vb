@@ -74,7 +74,11 @@ Friend Class o77CadFichaGestaoCorpoCompet
   Public ReadOnly Property Contador() As Short
     Get
       'Retorna a quantidade de itens existentes no set
-      Contador = mFichasGestaoCorpoCompetencias.Count
+      If mFichasGestaoCorpoCompetencias Is Nothing Then
+        Contador = 0
+      Else
+        Contador = mFichasGestaoCorpoCompetencias.Count
+      End If
     End Get
   End Property
   ' --------------------------------------------------------------------
@@ -161,6 +165,7 @@ Friend Class o77CadFichaGestaoCorpoCompet
     End If
 
     'Fecha o objeto Set
+    wDset.Close()
     wDset = Nothing
   End Sub
   ' ----------------------------------------------------------------
@@ -259,6 +264,7 @@ Friend Class o77CadFichaGestaoCorpoCompet
     End If
 
     'Fecha o set
+    wDset.Close()
     wDset = Nothing
   End Function
 
