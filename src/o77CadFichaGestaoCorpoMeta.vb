@@ -44,7 +44,7 @@ Friend Class o77CadFichaGestaoCorpoMeta
 	
 	Public ReadOnly Property Contador() As Short
 		Get
-			Contador = mFichasGestaoCorpoMetas.Count
+			If Not mFichasGestaoCorpoMetas Is Nothing Then Contador = mFichasGestaoCorpoMetas.Count
 		End Get
 	End Property
 	
@@ -89,6 +89,7 @@ Friend Class o77CadFichaGestaoCorpoMeta
 			CalculaSoma = 0 & rs("Soma").Value
 		End If
 		
+		rs.Close()
 		rs = Nothing
 		
 	End Function
@@ -171,6 +172,7 @@ Friend Class o77CadFichaGestaoCorpoMeta
 			
 		End If
 		
+		rs.Close()
 		rs = Nothing
 		
 	End Sub
@@ -218,6 +220,7 @@ Friend Class o77CadFichaGestaoCorpoMeta
 			ContaMetas = 0 & rs("TotReg").Value
 		End If
 		
+		rs.Close()
 		rs = Nothing
 		
 	End Function
