@@ -48,7 +48,7 @@ Friend Class o77CadFichaGestaoPDIDet
     End Property
     Public ReadOnly Property Contador() As Short
         Get
-            Contador = mFichaGestaoPDIDets.Count()
+            If Not mFichaGestaoPDIDets Is Nothing Then Contador = mFichaGestaoPDIDets.Count()
         End Get
     End Property
     Public ReadOnly Property FichaGestaoPDIDets() As Collection
@@ -135,6 +135,7 @@ Friend Class o77CadFichaGestaoPDIDet
                 lRs.MoveNext()
             Loop
         End If
+        lRs.Close()
         'UPGRADE_NOTE: Object lRs may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v80/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
         lRs = Nothing
 
@@ -326,6 +327,7 @@ Friend Class o77CadFichaGestaoPDIDet
                 ProximoCodPDI = lRs.Fields("ProxCodPDI").Value + 1
             End If
         End If
+        lRs.Close()
         'UPGRADE_NOTE: Object lRs may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v80/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
         lRs = Nothing
 
