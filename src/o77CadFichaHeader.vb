@@ -336,6 +336,7 @@ Friend Class o77CadFichaHeader
     End If
 
     'Fecha o set
+    wDset.Close()
     wDset = Nothing
   End Function
 
