@@ -464,6 +464,7 @@ Friend Class o77CadGrupoConceitoAv
             BuscaChave = True
         End If
 
+        vDset.Close()
         vDset = Nothing
 
     End Function
@@ -561,6 +562,8 @@ Friend Class o77CadGrupoConceitoAv
 
         Dim vDset As Recordset 'Recordset'
 
+        Dim vMax As Double 'Maior CodGrupo numerico
+
         ' Like VerificaGrupo, this reads through CR77LibLogin.HSIS.BDConexao and skips the 1002
         ' and 1020 checks. An empty result means no code can be suggested.
         On Error GoTo fCodGrupoNumerico_Error
@@ -584,6 +587,7 @@ Friend Class o77CadGrupoConceitoAv
                     fCodGrupoNumerico = ""
                     GoTo fCodGrupoNumerico_End
                 End If
+                If Val(vDset("CodGrupo").Value) > vMax Then vMax = Val(vDset("CodGrupo").Value)
             Else
                 ' A null CodGrupo also stops the suggestion.
                 fCodGrupoNumerico = ""
@@ -598,6 +602,7 @@ Friend Class o77CadGrupoConceitoAv
 
         vSQL = "SELECT MAX(CodGrupo) as M FROM ADC_GRUPO_CONCEITOS"
 
+        vDset.Close()
         vDset = CR77LibLogin.HSIS.BDConexao.Execute(vSQL)
 
         'Traz o maior CodGrupo e soma mais um
@@ -605,11 +610,14 @@ Friend Class o77CadGrupoConceitoAv
         If vDset.EOF = False Then
             ' Val turns the highest code into a number before one is added; for example, a maximum
             ' of "7" gives "8". The & "" turns the sum back into text.
-            fCodGrupoNumerico = Val(vDset("M").Value) + 1 & ""
+            fCodGrupoNumerico = vMax + 1 & ""
         End If
 
 fCodGrupoNumerico_End:
 
+        If Not vDset Is Nothing Then
+            If vDset.State <> ObjectStateEnum.adStateClosed Then vDset.Close()
+        End If
         vDset = Nothing
         Exit Function
 
@@ -674,6 +682,7 @@ fCodGrupoNumerico_Error:
 
 VerificaGrupo_End:
 
+        If Not vDset Is Nothing AndAlso vDset.State = ObjectStateEnum.adStateOpen Then vDset.Close()
         vDset = Nothing
         Exit Function
 
