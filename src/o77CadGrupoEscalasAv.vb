@@ -462,6 +462,7 @@ Friend Class o77CadGrupoEscalasAv
             BuscaChave = True
         End If
 
+        vDset.Close()
         vDset = Nothing
 
     End Function
@@ -559,6 +560,8 @@ Friend Class o77CadGrupoEscalasAv
 
         Dim vDset As Recordset 'Recordset'
 
+        Dim vMaior As Double = 0 'Maior CodGrupo numerico
+
         ' This function reads through CR77LibLogin.HSIS.BDConexao, not mCnx, and sends plain SQL
         ' without CR_Traduz. It therefore works without BDConexao or BDClasse being set and skips
         ' the 1002 and 1020 checks.
@@ -583,6 +586,7 @@ Friend Class o77CadGrupoEscalasAv
                     fCodGrupoNumerico = ""
                     GoTo fCodGrupoNumerico_End
                 End If
+                If Val(vDset("CodGrupo").Value) > vMaior Then vMaior = Val(vDset("CodGrupo").Value)
             Else
                 ' A null CodGrupo also stops the suggestion.
                 fCodGrupoNumerico = ""
@@ -595,6 +599,8 @@ Friend Class o77CadGrupoEscalasAv
 
         '-> SQL
 
+        vDset.Close()
+
         vSQL = "SELECT MAX(CodGrupo) as M FROM ADC_GRUPO_ESCALAS"
 
         vDset = CR77LibLogin.HSIS.BDConexao.Execute(vSQL)
@@ -602,13 +608,14 @@ Friend Class o77CadGrupoEscalasAv
         'Traz o maior CodGrupo e soma mais um
 
         If vDset.EOF = False Then
-            ' Val turns the highest code into a number before one is added; for example, a maximum
-            ' of "12" gives "13". The & "" turns the sum back into text.
-            fCodGrupoNumerico = Val(vDset("M").Value) + 1 & ""
+            ' The highest code, compared as a number in the loop above, has one added; for example,
+            ' a maximum of "12" gives "13". The & "" turns the sum back into text.
+            fCodGrupoNumerico = vMaior + 1 & ""
         End If
 
 fCodGrupoNumerico_End:
 
+        If Not vDset Is Nothing AndAlso vDset.State = ADODB.ObjectStateEnum.adStateOpen Then vDset.Close()
         vDset = Nothing
         Exit Function
 
