@@ -47,7 +47,11 @@ Friend Class o77CadGrupoTendenciaAval
     End Property
     Public ReadOnly Property Contador() As Short
         Get
-            Contador = mGrupoTendenciaAval.Count
+            If mGrupoTendenciaAval Is Nothing Then
+                Contador = 0
+            Else
+                Contador = mGrupoTendenciaAval.Count
+            End If
         End Get
     End Property
 
@@ -296,6 +300,7 @@ Friend Class o77CadGrupoTendenciaAval
         Else
             BuscaChave = True
         End If
+        lTemp.Close()
         lTemp = Nothing
     End Function
 
@@ -355,6 +360,7 @@ Friend Class o77CadGrupoTendenciaAval
                 Maximo = lTemp.Fields("m").Value
             End If
         End If
+        lTemp.Close()
         lTemp = Nothing
     End Function
     Public Function Minimo() As Short
@@ -386,6 +392,7 @@ Friend Class o77CadGrupoTendenciaAval
                 Minimo = lTemp.Fields("m").Value
             End If
         End If
+        lTemp.Close()
         lTemp = Nothing
     End Function
     Public Function Proximo() As Short
@@ -420,6 +427,7 @@ Friend Class o77CadGrupoTendenciaAval
                 Proximo = 1
             End If
         End If
+        lTemp.Close()
         lTemp = Nothing
     End Function
 
@@ -450,6 +458,7 @@ Friend Class o77CadGrupoTendenciaAval
         If Not lTemp.EOF Then
             BuscaDescricao = "" & lTemp.Fields("Descricao").Value
         End If
+        lTemp.Close()
         lTemp = Nothing
     End Function
 
