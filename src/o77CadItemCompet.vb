@@ -165,6 +165,7 @@ Friend Class o77CadItemCompet
 		Loop 
 		
 Trata_Saida: 
+		If Not dSet Is Nothing AndAlso dSet.State = ADODB.ObjectStateEnum.adStateOpen Then dSet.Close()
 		dSet = Nothing
 		Exit Sub
 Trata_erro: 
@@ -331,6 +332,7 @@ Trata_erro:
 		Else
 			BuscaChave = True
 		End If
+		dSet.Close()
 		
 		dSet = Nothing
 	End Function
@@ -425,6 +427,7 @@ Trata_erro:
 					fCodItemNumerico = ""
 					GoTo Trata_Saida
 				End If
+				If Val("" & dSetGenerico.Fields("CodItem").Value) > xCont Then xCont = Val("" & dSetGenerico.Fields("CodItem").Value)
 			Else
 				fCodItemNumerico = ""
 				GoTo Trata_Saida
@@ -435,7 +438,7 @@ Trata_erro:
 		
 		With CR77LibLogin.HSIS
 			' With no items, the BDClasse 2 query returns no rows and the result stays "". The MAX
-			' query returns one Null row, so Val("") + 1 gives "1".
+			' query returns one Null row, so the result is "1".
 			If .BDClasse = 2 Then
 				
 				sSQL = "SELECT CodItem as M FROM ADC_COMPETENCIA_ITEM"
@@ -453,15 +456,17 @@ Trata_erro:
 			End If
 		End With 
 		
+		dSetGenerico.Close()
 		dSetGenerico = CR77LibLogin.HSIS.BDConexao.Execute(sSQL, , 0)
 		
 		If Not dSetGenerico.EOF Then
 			' Example: a highest code of "7" gives 8, which CStr returns as "8".
-			xCont = Val("" & dSetGenerico.Fields("m").Value) + 1
+			If CR77LibLogin.HSIS.BDClasse = 2 Then xCont = Val("" & dSetGenerico.Fields("m").Value) + 1 Else xCont = xCont + 1
 			fCodItemNumerico = CStr(xCont) & ""
 		End If
 		
 Trata_Saida: 
+		If Not dSetGenerico Is Nothing AndAlso dSetGenerico.State = ADODB.ObjectStateEnum.adStateOpen Then dSetGenerico.Close()
 		dSetGenerico = Nothing
 		Exit Function
 Trata_erro: 
@@ -491,6 +496,7 @@ Trata_erro:
 		End If
 		
 Trata_Saida: 
+		If Not dSetGenerico Is Nothing AndAlso dSetGenerico.State = ADODB.ObjectStateEnum.adStateOpen Then dSetGenerico.Close()
 		dSetGenerico = Nothing
 		Exit Function
 Trata_erro: 
