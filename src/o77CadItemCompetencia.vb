@@ -80,6 +80,7 @@ Friend Class o77CadItemCompetencia
 	''' </summary>
 	Public Sub Carrega(ByVal pCodCompetencia As Short, ByVal pCodItem As Short)
 		Dim obj As o77ItemCompetencia
+		Dim rs As ADODB.Recordset = Nothing
 		Dim sSql As String = ""
 		
 		If (mCnx Is Nothing) Then
@@ -114,6 +115,7 @@ Friend Class o77CadItemCompetencia
 		With oSQL
 			If .CR_Traduz(sSql, False) Then
 				mDset = mCnx.Execute(.CR_SQLGerado, , 0)
+				rs = mDset
 			Else
 				' The description carries the translator's message and the SQL it produced, so the
 				' failing statement shows in the error.
@@ -144,6 +146,12 @@ Friend Class o77CadItemCompetencia
 			' Lets the UI process events during a long read, so event handlers can run before the
 			' load finishes.
 			VBLibrary.VB6Methods.DoEvents6()
+			
+			' A handler may have started another load meanwhile; that load owns mDset and mItens now.
+			If Not (mDset Is rs) Then
+				rs.Close()
+				Exit Sub
+			End If
 		Loop 
 		
 		mDset.Close()
@@ -279,6 +287,7 @@ Friend Class o77CadItemCompetencia
 			BuscaChave = True
 		End If
 		
+		drs.Close()
 		drs = Nothing
 		
 	End Function
@@ -358,6 +367,7 @@ Friend Class o77CadItemCompetencia
 			
 		End If
 		
+		r.Close()
 		r = Nothing
 		
 	End Function
