@@ -55,7 +55,7 @@ Friend Class o77CadMeta
 
     Public ReadOnly Property Contador() As Short
         Get
-            Contador = mMetas.Count
+            If Not mMetas Is Nothing Then Contador = mMetas.Count
         End Get
     End Property
 #End Region
@@ -128,6 +128,7 @@ Friend Class o77CadMeta
             End While
         End If
 
+        rs.Close()
         rs = Nothing
     End Sub
 
@@ -326,6 +327,7 @@ Friend Class o77CadMeta
             End If
 		End If
 		
+		rs.Close()
 		rs = Nothing
 	End Function
 #End Region
