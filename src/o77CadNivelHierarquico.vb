@@ -296,6 +296,7 @@ Friend Class o77CadNivelHierarquico
 
         '**** Verifica o Resultado da Instrução SQL
         If rst.EOF Then bRetorno = False Else bRetorno = True
+        rst.Close()
         rst = Nothing
 
         BuscaChave = bRetorno
@@ -370,6 +371,7 @@ Friend Class o77CadNivelHierarquico
                 iProximo = rst.Fields("M").Value + 1
             End If
         End If
+        rst.Close()
         rst = Nothing
 
         Proximo = iProximo
