@@ -125,6 +125,7 @@ Friend Class o77CadParam
             rsBusca.MoveNext()
             VBLibrary.VB6Methods.DoEvents6()
         Loop
+        rsBusca.Close()
         rsBusca = Nothing
     End Sub
 
@@ -150,6 +151,9 @@ Friend Class o77CadParam
             sSQL = sSQL & " WHERE Edicao =$[" & pEdicao
             sSQL = sSQL & "] AND CodEmpresa=$[" & pCodEmpresa & "]"
             sSQL = sSQL & " AND TipoFicha =%" & CStr(pTipoFicha)
+        Else
+            sSQL = sSQL & " WHERE TipoFicha =%" & CStr(pTipoFicha)
+            If Trim(pCodEmpresa) <> "" Then sSQL = sSQL & " AND CodEmpresa=$[" & pCodEmpresa & "]"
         End If
 
         With CR77Lib.oSQL
@@ -165,6 +169,7 @@ Friend Class o77CadParam
             If rsBusca.Fields("PermiteAvaliacaoExtra").Value = 1 Then fPermiteAvaliacaoExtra = 1
         End If
 
+        rsBusca.Close()
         rsBusca = Nothing
     End Function
 
@@ -190,6 +195,8 @@ Friend Class o77CadParam
         If Trim(pEdicao) <> "" Then
             sSQL = sSQL & " WHERE Edicao =$[" & pEdicao
             sSQL = sSQL & "] AND CodEmpresa=$[" & pCodEmpresa & "]"
+        ElseIf Trim(pCodEmpresa) <> "" Then
+            sSQL = sSQL & " WHERE CodEmpresa=$[" & pCodEmpresa & "]"
         End If
         sSQL = sSQL & " ORDER BY CodEmpresa ASC, Edicao ASC, "
         sSQL = sSQL & " NomeAvaliacao ASC "
@@ -221,6 +228,7 @@ Friend Class o77CadParam
         End If
         '-----------------------------------------------------------------------------
         BuscaFicha = oParam
+        rsBusca.Close()
         rsBusca = Nothing
     End Function
 
@@ -368,6 +376,7 @@ Friend Class o77CadParam
         Else
             BuscaChave = True
         End If
+        rsBusca.Close()
         rsBusca = Nothing
     End Function
 
@@ -409,6 +418,7 @@ Friend Class o77CadParam
             VBLibrary.VB6Methods.MsgBox6("Existem fichas criadas a partir deste parâmetro!", MsgBoxStyle.Critical, "Aviso")
             ExistemFichas = True
         Else
+            rsBusca.Close()
             '-----------------------------------------------------------------------------
             ' VERIFICA SE EXISTE TIPOS DE FICHAS CADASTRADO
             sSQL = "SELECT * FROM ADC_TIPO_FICHAS"
@@ -428,6 +438,7 @@ Friend Class o77CadParam
                 ExistemFichas = True
             End If
         End If
+        rsBusca.Close()
 
     End Function
 
