@@ -194,6 +194,7 @@ Class o77CadParamDet
     Loop
 
 ExitProcedure:
+    If Not dh807RecordSet Is Nothing AndAlso dh807RecordSet.State = ObjectStateEnum.adStateOpen Then dh807RecordSet.Close()
     dh807RecordSet = Nothing
     Exit Sub
 
@@ -292,6 +293,7 @@ TrataErro:
       VB6Methods.DoEvents6()
     Loop
 
+    dh807RecordSet.Close()
     dh807RecordSet = Nothing
     Exit Sub
   End Sub
@@ -379,6 +381,7 @@ TrataErro:
       VB6Methods.DoEvents6()
     Loop
 
+    dh807RecordSet.Close()
     dh807RecordSet = Nothing
     Exit Sub
   End Sub
@@ -490,6 +493,7 @@ TrataErro:
       VB6Methods.DoEvents6()
     Loop
 
+    dh807RecordSet.Close()
     dh807RecordSet = Nothing
     Exit Sub
 
@@ -557,6 +561,7 @@ TrataErro:
       VB6Methods.DoEvents6()
     Loop
 
+    dh807RecordSet.Close()
     dh807RecordSet = Nothing
     Exit Sub
   End Sub
@@ -644,6 +649,7 @@ TrataErro:
       VB6Methods.DoEvents6()
     Loop
 
+    dh807RecordSet.Close()
     dh807RecordSet = Nothing
     Exit Sub
 
@@ -813,6 +819,7 @@ TrataErro:
       ExisteFichaIndiv = True
     End If
 
+    dh807RecordSet.Close()
     dh807RecordSet = Nothing
 
   End Function
@@ -850,6 +857,7 @@ TrataErro:
       ExisteFichasMetas = True
     End If
 
+    dh807RecordSet.Close()
     dh807RecordSet = Nothing
 
   End Function
@@ -892,6 +900,7 @@ TrataErro:
       BuscaChave = True
     End If
 
+    dh807RecordSet.Close()
     dh807RecordSet = Nothing
 
   End Function
@@ -948,6 +957,7 @@ TrataErro:
       SetFinalizada = True
     End If
 
+    dh807RecordSet.Close()
     dh807RecordSet = Nothing
 
   End Function
@@ -988,6 +998,7 @@ TrataErro:
     If Not dh807RecordSet.EOF Then
       VB6Methods.MsgBox6("Existem fichas tabuladas a partir deste modelo!", MsgBoxStyle.Critical, "Aviso")
     End If
+    dh807RecordSet.Close()
 
     ' When pEdita is 1, the rows are deleted without asking. ADC_PARAM_DET_TPAVAL and
     ' ADC_FICHA_TAB are left untouched, so that the form can be rewritten.
@@ -1093,9 +1104,11 @@ TrataErro:
       If pExibeMsgErro Then
         VB6Methods.MsgBox6("Existem fichas geradas a partir deste modelo!", MsgBoxStyle.Critical, "Aviso")
       End If
+      dh807RecordSet.Close()
       ExcluiItem = False
       Exit Function
     End If
+    dh807RecordSet.Close()
 
     ' With pExibeMsgErro False, both the warning and the confirmation are skipped, and the item is
     ' deleted directly.
