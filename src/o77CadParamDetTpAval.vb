@@ -58,6 +58,7 @@ Friend Class o77CadParamDetTpAval
 
         strsql = "SELECT * FROM ADC_PARAM_DET_TPAVAL WHERE"
         strsql = strsql & " CodEmpresa = $[" & pCodEmpresa & "]"
+        strsql = strsql & " AND Edicao = $[" & pEdicao & "]"
         strsql = strsql & " AND ChvIdentificacao = $[" & pChvIdentificacao & "]"
         strsql = strsql & " AND TipoAvaliacao = %" & CStr(pTipoAvaliacao)
         strsql = strsql & " ORDER BY TipoAvaliador ASC "
@@ -92,6 +93,7 @@ Friend Class o77CadParamDetTpAval
 
         Carrega = colColecao
 
+        rs.Close()
         rs = Nothing
 
     End Function
@@ -235,6 +237,7 @@ Friend Class o77CadParamDetTpAval
             BuscaChave = True
         End If
 
+        rs.Close()
         rs = Nothing
 
     End Function
