@@ -310,6 +310,7 @@ Friend Class o77CadRecomendacao
 
         '**** Verifica o Resultado da Instrução SQL
         If rst.EOF Then bRetorno = False Else bRetorno = True
+        rst.Close()
         rst = Nothing
 
         BuscaChave = bRetorno
