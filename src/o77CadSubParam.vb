@@ -139,6 +139,7 @@ Friend Class o77CadSubParam
 			VBLibrary.VB6Methods.DoEvents6()
 		Loop 
 		
+		rs.Close()
 		rs = Nothing
 	End Sub
 
@@ -159,10 +160,10 @@ Friend Class o77CadSubParam
 
         sSQL = "SELECT * FROM ADC_TIPO_FICHAS "
 
+        sSQL = sSQL & " WHERE CodEmpresa=$[" & pCodEmpresa & "]"
+        sSQL = sSQL & " AND TipoFicha = %" & CStr(pTipoFicha)
 		If Trim(pEdicao) <> "" Then
-            sSQL = sSQL & " WHERE Edicao =$[" & pEdicao
-            sSQL = sSQL & "] AND CodEmpresa=$[" & pCodEmpresa & "]"
-            sSQL = sSQL & " AND TipoFicha = %" & CStr(pTipoFicha)
+            sSQL = sSQL & " AND Edicao =$[" & pEdicao & "]"
 		End If
 
 		sSQL = sSQL & " ORDER BY CodEmpresa ASC, Edicao ASC, "
@@ -214,6 +215,7 @@ Friend Class o77CadSubParam
 		End If
 		
 		BuscaFicha = lObjeto
+        rs.Close()
         rs = Nothing
 
     End Function
@@ -263,6 +265,7 @@ Friend Class o77CadSubParam
 		
 		
 		BuscaTipoFichas = VBLibrary.VB6Support.CloneArray6(iTipoAval, False)
+		rs.Close()
 		rs = Nothing
 		
     End Function
@@ -466,6 +469,7 @@ Friend Class o77CadSubParam
         Else
             BuscaChave = True
         End If
+        rs.Close()
 
         rs = Nothing
 
@@ -498,9 +502,11 @@ Friend Class o77CadSubParam
 		
 		If rs.EOF = False Then
 			'nao pode excluir parametro que possui fichas dependentes
+			rs.Close()
 			VBLibrary.VB6Methods.MsgBox6("Existem fichas criadas a partir deste parâmetro!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Aviso")
 			Exit Sub
 		End If
+		rs.Close()
 		
         If VBLibrary.VB6Methods.MsgBox6("Deseja mesmo remover este tipo de ficha?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.Yes Then
             sSQL = "DELETE FROM ADC_TIPO_FICHAS"
@@ -581,6 +587,7 @@ Friend Class o77CadSubParam
 			sSQL = sSQL & " AND Edicao =$[" & pEdicao & "]       "
 			sSQL = sSQL & " AND  Finalizada <> %1 "
 			sSQL = sSQL & " AND NroEixo = %2"
+			rs.Close()
 			
 			With CR77Lib.oSQL
 				If .CR_Traduz(sSQL) Then
@@ -605,6 +612,7 @@ Friend Class o77CadSubParam
 		End If
 
 Sai:
+        If Not rs Is Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
         rs = Nothing
         lParamCtrl = Nothing
         Exit Function
