@@ -37,7 +37,11 @@ Friend Class o77CadTabulacaoGestaoCompet
 
     Public ReadOnly Property Contador() As Short
         Get
-            Contador = mFichaGestaoCompetTabuladas.Count
+            If mFichaGestaoCompetTabuladas Is Nothing Then
+                Contador = 0
+            Else
+                Contador = mFichaGestaoCompetTabuladas.Count
+            End If
         End Get
     End Property
 
@@ -160,6 +164,7 @@ Friend Class o77CadTabulacaoGestaoCompet
             End While
         End If
 
+        xRs.Close()
         xRs = Nothing
     End Sub
 
