@@ -30,7 +30,11 @@ Friend Class o77CadTabulacaoGestaoMeta
 	End Property
 	Public ReadOnly Property Contador() As Short
 		Get
-			Contador = mFichaGestaoMetaTabuladas.Count
+			If mFichaGestaoMetaTabuladas Is Nothing Then
+				Contador = 0
+			Else
+				Contador = mFichaGestaoMetaTabuladas.Count
+			End If
 		End Get
 	End Property
 	' *** CONSTANTES DESTA CLASSE ***
@@ -148,6 +152,7 @@ Friend Class o77CadTabulacaoGestaoMeta
             Loop
         End If
         '
+        vVetor.Close()
         vVetor = Nothing
         '
         ' *** TERMINA FICHAGestaoMetaS ***
