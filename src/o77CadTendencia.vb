@@ -264,6 +264,7 @@ Friend Class o77CadTendencia
       BuscaChave = True
     End If
 		
+    wDset.Close()
     wDset = Nothing
 		
   End Function
@@ -330,6 +331,7 @@ Friend Class o77CadTendencia
       End If
     End If
 		
+    wDset.Close()
     wDset = Nothing
 		
   End Function
