@@ -250,6 +250,7 @@ Friend Class o77CadTendenciaAval
             BuscaChave = True
         End If
 
+        rs.Close()
         rs = Nothing
 
     End Function
@@ -314,6 +315,7 @@ Friend Class o77CadTendenciaAval
             End If
         End If
 
+        rs.Close()
         rs = Nothing
 
     End Function
@@ -349,6 +351,7 @@ Friend Class o77CadTendenciaAval
             End If
         End If
 
+        rs.Close()
         rs = Nothing
 
     End Function
@@ -386,6 +389,7 @@ Friend Class o77CadTendenciaAval
             End If
         End If
 
+        rs.Close()
         rs = Nothing
 
     End Function
