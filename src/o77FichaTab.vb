@@ -5,8 +5,8 @@ Friend Class o77FichaTab
     Private mChvIdentificacao As String = ""
     Private mCodCompetencia As String = ""
     Private mCodItemCompet As String = ""
-    Private mCodAvaliado As Short
-    Private mCodAvaliador As Short
+    Private mCodAvaliado As Integer
+    Private mCodAvaliador As Integer
     Private mTipoAvaliador As Short
     Private mCodConceitoSel As Short
     Private mCodConceitoSelConsensual As Short
