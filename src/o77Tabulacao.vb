@@ -1324,9 +1324,9 @@ Friend Class o77Tabulacao
         ' The sequence starts at 1. CarregaFichaComplementar concatenates the rows in ascending
         ' NumeroSequencia, so this numbering fixes the reading order.
         wSQL = wSQL & ",%" & CStr(J + 1)
-        ' The slices are characters 1-250, 251-500 and so on. Each slice is trimmed on its own, so
-        ' spaces at a slice boundary are not part of the stored text.
-        wSQL = wSQL & ",$[" & Trim(CR77Lib.oLib.CR_fCheckTexto(Mid(pTexto, J * 250 + 1, 250))) & "]"
+        ' The slices are characters 1-250, 251-500 and so on. Each slice is stored as it is, so
+        ' spaces at a slice boundary stay part of the stored text.
+        wSQL = wSQL & ",$[" & CR77Lib.oLib.CR_fCheckTexto(Mid(pTexto, J * 250 + 1, 250)) & "]"
         wSQL = wSQL & ")"
 
         With CR77Lib.oSQL
