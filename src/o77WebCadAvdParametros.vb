@@ -176,7 +176,7 @@ L1:
                 mSql += ", EMPRESA.empCodEmpresa, EMPRESA.empRazaoSocial"
                 mSql += ", FILIAL.filNroFilial, FILIAL.filNomeFilial "
                 mSql += ", LOTACAO.lotCodEmpresa, LOTACAO.lotCodlotacao, LOTACAO.lotDenominacao "
-                mSql += ", CES_CARGO.CodEmpresa, CES_CARGO.CodCargo, CES_CARGO.Denominacao "
+                mSql += ", CES_CARGO.CodEmpresa, CES_CARGO.CodCargo, CES_CARGO.Denominacao AS DenCargo "
                 mSql += " FROM "
                 ' There are thirteen opening parentheses, and each of the thirteen joins below
                 ' closes one. Adding or removing a join means changing this count too.
@@ -222,7 +222,7 @@ L1:
                 mSql += " INNER JOIN EMPRESA_DESCRITOR ON"
                 mSql += " EMPRESA.empCodEmpresa = EMPRESA_DESCRITOR.dcrCodEmpresa)"
                 'decimo segundo parenteses fechado -> 1
-                mSql += " LEFT JOIN EML_AVISO ON"
+                mSql += " LEFT JOIN (SELECT DISTINCT emlCodPessoa FROM EML_AVISO) EML_AVISO ON"
                 mSql += " P2.pesCodPessoa = EML_AVISO.emlCodPessoa)"
                 'decimo terceiro parenteses fechado -> 0
                 mSql += " WHERE"
@@ -290,7 +290,7 @@ L1:
                 With oSQL
                     If .CR_Traduz(mSql, True) Then
                         mSql = Replace(.CR_SQLGerado, "''''''", If(HSIS.BDClasse = 1, "' '", "''"))
-                        rsCarga = mCnx.Execute(CR77Lib.oSQL.CR_SQLGerado, , 0)
+                        rsCarga = mCnx.Execute(mSql, , 0)
                     Else
                         Err.Raise(1019, ctObj & "BuscaParamatros", .CR_MsgErro & vbNewLine & .CR_SQLGerado, ctErr)
                     End If
@@ -359,7 +359,7 @@ L1:
                                 objFicha.DenLotacao = "" & rsCarga.Fields("lotDenominacao").Value
                                 objFicha.P_EmpCargo = "" & rsCarga.Fields("CodEmpresa").Value
                                 objFicha.CodCargo = "" & rsCarga.Fields("CodCargo").Value
-                                objFicha.DenCargo = "" & rsCarga.Fields("Denominacao").Value
+                                objFicha.DenCargo = "" & rsCarga.Fields("DenCargo").Value
 
                                 vCol.Add(objFicha)
                                 objFicha = Nothing
@@ -506,6 +506,7 @@ L1:
                 mSql = mSql & " AND Periodo=%" & CStr(.Periodo)
             End If
         End With
+        rs.Close()
         With oSQL
             If .CR_Traduz(mSql) Then
                 mCnx.Execute(.CR_SQLGerado)
