@@ -74,7 +74,11 @@ Friend Class o77CadFichaGestaoParametro
 
 	Public ReadOnly Property Contador() As Short
 		Get
-			Contador = mFichaGestaoParametros.Count()
+			If mFichaGestaoParametros Is Nothing Then
+				Contador = 0
+			Else
+				Contador = mFichaGestaoParametros.Count()
+			End If
 		End Get
 	End Property
 
@@ -134,6 +138,7 @@ Friend Class o77CadFichaGestaoParametro
 				VBLibrary.VB6Methods.DoEvents6()
 			Loop
 		End If
+		xRs.Close()
 		xRs = Nothing
 	End Sub
 
