@@ -61,7 +61,11 @@ Friend Class o77CadFichaGestaoPDICom
 
 	Public ReadOnly Property Contador() As Short
 		Get
-			Contador = mFichaGestaoPDIComs.Count()
+			If mFichaGestaoPDIComs Is Nothing Then
+				Contador = 0
+			Else
+				Contador = mFichaGestaoPDIComs.Count()
+			End If
 		End Get
 	End Property
 
@@ -130,6 +134,7 @@ Friend Class o77CadFichaGestaoPDICom
 				xRs.MoveNext()
 			Loop
 		End If
+		xRs.Close()
 		xRs = Nothing
 	End Sub
 
