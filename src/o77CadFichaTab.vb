@@ -149,6 +149,7 @@ Friend Class o77CadFichaTab
         Loop
 
         'Libera o objeto
+        lConjunto.Close()
         lConjunto = Nothing
 
     End Sub
@@ -216,6 +217,7 @@ Friend Class o77CadFichaTab
 
         Carrega = lCol
         'Libera o objeto
+        lConjunto.Close()
         lConjunto = Nothing
 
     End Function
@@ -273,6 +275,7 @@ Friend Class o77CadFichaTab
 
         CarregaAvaliadores = lCol
         'Libera o objeto
+        lConjunto.Close()
         lConjunto = Nothing
 
     End Function
@@ -445,6 +448,7 @@ Friend Class o77CadFichaTab
 
         'Libera o objeto
         'UPGRADE_NOTE: O objeto lConjunto não pode ser desalocado até o ser realmente. Clique aqui para obter mais informações: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
+        lConjunto.Close()
         lConjunto = Nothing
     End Function
 
@@ -607,6 +611,7 @@ Friend Class o77CadFichaTab
 
         'Libera o objeto
         'UPGRADE_NOTE: O objeto lConjunto não pode ser desalocado até o ser realmente. Clique aqui para obter mais informações: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
+        lConjunto.Close()
         lConjunto = Nothing
 
     End Sub
@@ -732,6 +737,7 @@ Friend Class o77CadFichaTab
 
         'Libera o objeto
         'UPGRADE_NOTE: O objeto lConjunto não pode ser desalocado até o ser realmente. Clique aqui para obter mais informações: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
+        lConjunto.Close()
         lConjunto = Nothing
     End Function
     ''' <summary>
@@ -800,6 +806,7 @@ Friend Class o77CadFichaTab
 
         'Libera o objeto
         'UPGRADE_NOTE: O objeto lConjunto não pode ser desalocado até o ser realmente. Clique aqui para obter mais informações: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
+        lConjunto.Close()
         lConjunto = Nothing
     End Function
     ''' <summary>
@@ -842,6 +849,7 @@ Friend Class o77CadFichaTab
 
         'Libera o objeto
         'UPGRADE_NOTE: O objeto lConjunto não pode ser desalocado até o ser realmente. Clique aqui para obter mais informações: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
+        lConjunto.Close()
         lConjunto = Nothing
     End Function
 
@@ -966,6 +974,7 @@ Friend Class o77CadFichaTab
 
         'Libera o objeto
         'UPGRADE_NOTE: O objeto lConjunto não pode ser desalocado até o ser realmente. Clique aqui para obter mais informações: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
+        lConjunto.Close()
         lConjunto = Nothing
     End Function
 
