@@ -253,6 +253,10 @@ Public Class AvaliacaoClassicaTests
         Assert.StartsWith("Colaboradores gerados pelo método INICIAL", sResumo)
         Assert.Contains("Perído: 2 - Inicial", sResumo)
         Assert.Empty(Dialogos.Mensagens)
+        ' Printing finds them by the period they were generated with.
+        ClicaBotao(f.CRTBAR1, "IMPRIME")
+        ClicaBotao(Application.OpenForms.OfType(Of f77RelOpcaoSellevan)().Single().CRTBAR1, "IMPRIME")
+        Assert.Contains("{AVD_FICHA_HEADER.Periodo} = 2 AND", IO.File.ReadAllText(IO.Path.Combine(HSIS.DiretorioTemp, "adcFichaConsenso.txt")))
     End Sub
 
     <Fact>

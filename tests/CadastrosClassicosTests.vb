@@ -253,6 +253,8 @@ Public Class CadastrosClassicosTests
         ClicaBotao(f.CRTBAR1, "EXCLUI")
         Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM AVD_TENDENCIA")))
         Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM AVD_RECOMENDACAO")))
+        ClicaBotao(f.CRTBAR1, "INCLUI")
+        Assert.Equal("", f.txNotaMax.Text)
     End Sub
 
     <Fact>

@@ -76,6 +76,12 @@ Public Class CadastrosPortalTests
         ' Printing with a competency on screen prints only that one.
         Escolhe(oForm.grGrid, "2", oForm.CRTBAR1, "IMPRIME")
         Assert.Contains("{ADC_COMPETENCIA.CodCompetencia} = '2'", IO.File.ReadAllText(IO.Path.Combine(HSIS.DiretorioTemp, "adcCompet_o.txt")))
+
+        ' Codes are numbered by value, not as text: after 9 and 10 comes 11.
+        Executa("INSERT INTO ADC_COMPETENCIA (CodCompetencia, Denominacao) VALUES ('9', 'Ética'), ('10', 'Foco')")
+        ClicaBotao(oForm.CRTBAR1, "CANCELA")
+        ClicaBotao(oForm.CRTBAR1, "INCLUI")
+        Assert.Equal("11", oForm.txCodCompetencia.Text)
     End Sub
 
     <Fact>
@@ -541,6 +547,9 @@ Public Class CadastrosPortalTests
         oEscala.txtDescricao.Text = "Ótimo"
         ClicaBotao(oEscala.CRTBAR1, "SALVA")
         Assert.Contains("Valor final deve estar entre 0 e 100!", Dialogos.Mensagens)
+        oEscala.txValorFinal.Text = "100,5"
+        ClicaBotao(oEscala.CRTBAR1, "SALVA")
+        Assert.Equal(2, Dialogos.Mensagens.FindAll(Function(m) m = "Valor final deve estar entre 0 e 100!").Count)
         Dialogos.Responde(DialogResult.Yes)
         Escolhe(oEscala.grGrid, "1", oEscala.CRTBAR1, "EXCLUI")
         Assert.Contains(Dialogos.Mensagens, Function(m) m.Contains("Ficha de Avaliação Tabulada"))
