@@ -1,4 +1,4 @@
-''' <summary>The classic registers of the Cadastros menu (jobs 13, 14, 17, 18, 19, 24, 26, 29, 67),
+''' <summary>The classic registers of the Cadastros menu,
 ''' opened from the main window's menus or from the form that calls them.</summary>
 Public Class CadastrosClassicosTests
     Implements IDisposable
@@ -24,7 +24,7 @@ Public Class CadastrosClassicosTests
         Return IO.File.ReadAllText(IO.Path.Combine(HSIS.DiretorioTemp, pNome & ".txt"))
     End Function
 
-    ' ---- 13 Competências ----
+    ' ---- Competências ----
 
     <Fact>
     Public Sub Competencias_IncluiAbreItensEditaImprimeEExclui()
@@ -93,7 +93,7 @@ Public Class CadastrosClassicosTests
         Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM AVD_COMPETENCIA")))
     End Sub
 
-    ' ---- 14 Itens de competência ----
+    ' ---- Itens de competência ----
 
     ''' <summary>Opens the items of competency 1 through the competency register's button.</summary>
     Private Shared Function AbreItens(Optional ByVal pCliente As String = "") As f77CadItemCompetencia
@@ -188,7 +188,7 @@ Public Class CadastrosClassicosTests
         Assert.Empty(Dialogos.Mensagens)
     End Sub
 
-    ' ---- 17 Níveis hierárquicos ----
+    ' ---- Níveis hierárquicos ----
 
     <Fact>
     Public Sub NiveisHierarquicos_EditaEExcluiSoOQueNaoEstaEmFicha()
@@ -214,7 +214,7 @@ Public Class CadastrosClassicosTests
         Assert.Equal("1", CStr(Valor("SELECT GROUP_CONCAT(CodNivel) FROM AVD_NIVEL_HIERARQUICO")))
     End Sub
 
-    ' ---- 18 Tendências, 19 Recomendações ----
+    ' ---- Tendências, Recomendações ----
 
     <Fact>
     Public Sub Tendencias_IncluiComRecomendacaoEExcluiAsDuas()
@@ -294,7 +294,7 @@ Public Class CadastrosClassicosTests
         Assert.Empty(Dialogos.Mensagens)
     End Sub
 
-    ' ---- 24 Metas ----
+    ' ---- Metas ----
 
     Private Shared Sub EscolheFilialELotacao(ByVal f As f77CadMeta, ByVal pFilial As String, ByVal pLotacao As String)
         Escolhera(pFilial)
@@ -349,7 +349,7 @@ Public Class CadastrosClassicosTests
         Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM AVD_META")))
     End Sub
 
-    ' ---- 26 Parâmetros da ficha de gestão ----
+    ' ---- Parâmetros da ficha de gestão ----
 
     Private Shared Sub Datas(ByVal f As f77CadFichaGestaoParametro, ByVal ParamArray pDatas() As String)
         f.mskDataIniInclusao.Text = pDatas(0)
@@ -410,7 +410,7 @@ Public Class CadastrosClassicosTests
         Assert.False(fMeta.IsDisposed)
     End Sub
 
-    ' ---- 29 Conceitos de avaliação ----
+    ' ---- Conceitos de avaliação ----
 
     <Fact>
     Public Sub ConceitosDeAvaliacao_IncluiEditaEExcluiSoOQueNaoEstaEmFicha()
@@ -440,7 +440,7 @@ Public Class CadastrosClassicosTests
         Assert.Equal("1", CStr(Valor("SELECT GROUP_CONCAT(CodConceito) FROM AVD_CONCEITO_AVALIACAO")))
     End Sub
 
-    ' ---- 67 Avaliadores internos ----
+    ' ---- Avaliadores internos ----
 
     ''' <summary>Opens the evaluators from the management tabulation, whose evaluator button
     ''' opens once an employee with no supervisor is chosen.</summary>

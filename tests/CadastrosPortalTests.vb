@@ -42,7 +42,7 @@ Public Class CadastrosPortalTests
         ClicaBotao(pBarra, pBotao)
     End Sub
 
-    ' ---- 15 Competências, 32 Escalas (the scale-group picker) ----
+    ' ---- Competências, Escalas (the scale-group picker) ----
 
     <Fact>
     Public Sub Competencias_IncluiComOGrupoDeEscalasEscolhido()
@@ -95,7 +95,7 @@ Public Class CadastrosPortalTests
         Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM ADC_COMPETENCIA")))
     End Sub
 
-    ' ---- 25 Metas ----
+    ' ---- Metas ----
 
     <Fact>
     Public Sub Metas_IncluiNoPortalComEdicaoEColaborador()
@@ -119,7 +119,7 @@ Public Class CadastrosPortalTests
         Assert.Equal(501, CInt(Valor("SELECT CodPessoaVinculada FROM ADC_COMPETENCIA WHERE CodCompetencia = 'M1'")))
     End Sub
 
-    ' ---- 16 Itens, 30 Conceitos (the concept-group picker) ----
+    ' ---- Itens, Conceitos (the concept-group picker) ----
 
     <Fact>
     Public Sub Itens_IncluiComOGrupoDeConceitosEscolhido()
@@ -173,7 +173,7 @@ Public Class CadastrosPortalTests
         Executa("INSERT INTO ADC_TIPO_FICHAS (CodEmpresa, Edicao, TipoFicha, NomeAvaliacao, UsaGrupoConceitos) VALUES ('001', '2024', 2, 'Metas', 1)")
     End Sub
 
-    ' ---- 20 Tendências, 21 Tendências do grupo ----
+    ' ---- Tendências, Tendências do grupo ----
 
     <Fact>
     Public Sub Tendencias_IncluiGrupoESuasTendencias()
@@ -225,7 +225,7 @@ Public Class CadastrosPortalTests
         Assert.True(oForm.IsDisposed)
     End Sub
 
-    ' ---- 22 Avaliadores, 23 Empresas do avaliador ----
+    ' ---- Avaliadores, Empresas do avaliador ----
 
     <Fact>
     Public Sub Avaliadores_IncluiExigindoOUsuarioDoPortal()
@@ -319,7 +319,7 @@ Public Class CadastrosPortalTests
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pGrade, {EventArgs.Empty})
     End Sub
 
-    ' ---- 27 Parâmetros, 28 Tipos de ficha ----
+    ' ---- Parâmetros, Tipos de ficha ----
 
     <Fact>
     Public Sub Parametros_IncluiEdicaoETipoDeFicha()
@@ -392,7 +392,7 @@ Public Class CadastrosPortalTests
         Assert.False(oTipos.IsDisposed)
     End Sub
 
-    ' ---- 30 Conceitos, 31 Conceitos do grupo ----
+    ' ---- Conceitos, Conceitos do grupo ----
 
     <Fact>
     Public Sub Conceitos_IncluiGrupoESeusConceitos()
@@ -490,7 +490,7 @@ Public Class CadastrosPortalTests
         Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM ADC_GRUPO_CONCEITOS")))
     End Sub
 
-    ' ---- 32 Escalas ----
+    ' ---- Escalas ----
 
     <Fact>
     Public Sub Escalas_IncluiGrupoESuasEscalasPeloSeletorDaCompetencia()
