@@ -215,7 +215,7 @@ Controle_Erro1:
 		
 		Me.Icon = CType(CR77LibView.FMDI, VBLibrary.VB6Form).Icon
 		
-		Call CR_s77SetLeftPos(CType(Me, VBLibrary.VB6Form), 0)
+		Call CR_s77SetLeftPos(Me, 0)
 		
 		SSTab1.Tab = 0
 		SSTab1.set_TabCaption(1, "...")
@@ -245,7 +245,7 @@ Controle_Erro1:
 		' Each release step runs even if an earlier one raises an error.
 		On Error Resume Next
 		
-		Call CR_s77SetLeftPos(CType(Me, VBLibrary.VB6Form), 1)
+		Call CR_s77SetLeftPos(Me, 1)
 		
 		oCadEscalaAv = Nothing
 		oEscalaAv = Nothing

@@ -47,8 +47,8 @@ Partial Friend Class f77CadTendencia
       CRTBAR1.CR_SetBarra("2222222")
       fF77Rec = New f77CadRecomendacao
       Load6(fF77Rec)
-      fF77Rec.CodTendencia = CStr(txCodTendencia.Text)
-      fF77Rec.NomeTendencia = CStr(txDenominacao.Text)
+      fF77Rec.CodTendencia = txCodTendencia.Text
+      fF77Rec.NomeTendencia = txDenominacao.Text
       fF77Rec.Exibe(False, iPeriodo)
     End If
   End Sub
@@ -106,13 +106,13 @@ Partial Friend Class f77CadTendencia
             ' The trend's recommendations are deleted first, with period -1, and only then the
             ' trend itself.
             With oRec
-              .CodTendencia = CStr(txCodTendencia.Text)
+              .CodTendencia = txCodTendencia.Text
               .Periodo = -1
               oCadRec.Exclui(oRec)
             End With
 
             With oTend
-              .CodTendencia = CStr(txCodTendencia.Text)
+              .CodTendencia = txCodTendencia.Text
               oCadTend.Exclui(oTend)
             End With
 
@@ -152,8 +152,8 @@ Partial Friend Class f77CadTendencia
 
           MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
           With oTend
-            .CodTendencia = CStr(txCodTendencia.Text)
-            .Denominacao = CStr(txDenominacao.Text)
+            .CodTendencia = txCodTendencia.Text
+            .Denominacao = txDenominacao.Text
             ' The description is stored as six 250-character parts, which matches the
             ' 1500-character limit of txDescricao. For example, 600 characters give parts 1–250,
             ' 251–500 and 501–600, and the last three parts are empty.

@@ -273,7 +273,7 @@ Rotina_Erro:
                 sSql = "{AVD_FICHA_HEADER.Edicao} = '" & Replace(txEdicao.Text, "'", "''") & "'"
                 sSql = sSql & " AND "
 
-                sSql = sSql & "{AVD_FICHA_HEADER.CodNivel} = " & CStr(txCodNivel.Text)
+                sSql = sSql & "{AVD_FICHA_HEADER.CodNivel} = " & txCodNivel.Text
                 sSql = sSql & " AND "
 
                 ' The filter uses ItemData, the period code the forms were generated with.
