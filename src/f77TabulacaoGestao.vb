@@ -48,8 +48,8 @@ Partial Class f77TabulacaoGestao
                 cmdCorpo(I).Enabled = False
             Next
             With o77FichaGestao
-                .CodAvaliador = Val(txtCodAvaliador.Text)
-                .NomAvaliador = lblNomAvaliador.Caption
+                .CodAvaliador = 0
+                .NomAvaliador = ""
                 .AvaliadorSupervisor = False
             End With
         End If
