@@ -527,7 +527,6 @@ Erro_Carga:
                         Me.CRMATR1.CR_SetPessoa(.CodPessoaVinculada)
                     Else
                         Me.CRMATR1.CR_Reset()
-                        Me.lCodPessoa = 0
                     End If
                     Me.txEdicao.Text = If(.Edicao, "")
                     ' fLoading is set above, so these assignments do not fire the change and click
