@@ -197,11 +197,10 @@ error_Renamed:
                     .Periodo = mPeriodo
                     .CodCompetencia = CShort(txCodCompetencia.Text)
                 End With
-                ' fInclusao is True only after INCLUI and is cleared by EDITA and CANCELA.
+                ' fInclusao is True only after INCLUI and is cleared by EDITA and CANCELA. An edit
+                ' has nothing to write here: its items are stored as they are picked.
                 If fInclusao Then
                     Call oCadFC.IncluiCompetencia(oFC)
-                Else
-                    Call oCadFC.ExcluiCompetencia(oFC)
                 End If
 
                 ' Runs only if the write did not raise. Example text: "Corpo
