@@ -30,7 +30,7 @@ Partial Friend Class MDIAvalDesemp
     ''' the date the toolbar calendar returned.
     ''' </summary>
     Private I_ModBloqInatRestAcesso As Boolean
-    Private I_TempoAnterior As Short
+    Private I_TempoAnterior As Integer
     Private I_dArgRet As String
 
 	<System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
@@ -796,7 +796,7 @@ End Sub
 
         Dim LiInput As LASTINPUTINFO
         Dim lDevi As Integer
-        Dim dIdle As Short
+        Dim dIdle As Integer
         Dim oFrm As VB6Form
 
         LiInput.cbSize = Len6(LiInput)
@@ -804,8 +804,8 @@ End Sub
         ' GetTickCount and dwTime are both in milliseconds, so this is idle time; e.g. 125400 ms
         ' since the last input gives dIdle = 125 seconds.
         lDevi = GetTickCount() - LiInput.dwTime
-        ' Seconds are rounded to whole numbers before being stored in a Short.
-        dIdle = CShort(FormatNumber(lDevi / 1000, 0))
+        ' Seconds are rounded to whole numbers.
+        dIdle = CInt(FormatNumber(lDevi / 1000, 0))
 
         ' I_ModBloqInatRestAcesso marks the lock set by this timer. It is separate from
         ' fModuloBloqueado and the Tag of mnuArqOpc(3), which belong to the manual lock.
