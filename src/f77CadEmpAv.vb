@@ -154,6 +154,8 @@ L1:
         Dim nomeEmpresa As String = ""
         Dim codEmpresa As String = ""
 
+        On Error GoTo L1
+
         With Grid1
 
             .Col = 0
@@ -180,18 +182,18 @@ L1:
                         GoTo L0
                     End If
 
-                    ' The mark is cleared before Exclui runs, so the grid changes even if the
-                    ' delete call raises.
-                    .CellPicture = VBLibrary.VB6Methods.LoadPicture6(Nothing, Nothing, Nothing, Nothing, Nothing)
-
+                    ' The mark is cleared after Exclui runs, so a delete call that raises
+                    ' leaves the grid as it was.
                     oCadEmpAval.Exclui(CodAvaliador, codEmpresa)
+
+                    .CellPicture = VBLibrary.VB6Methods.LoadPicture6(Nothing, Nothing, Nothing, Nothing, Nothing)
 
                     oAudit.CR_aNroModulo = HSIS.NroModulo
                     oAudit.CR_Registra("Avaliadores/Empresa/Exclui: " & CodAvaliador & "-" & codEmpresa & "-" & nomeEmpresa)
                 Else
-                    Me.Grid1.CellPicture = Me.picOK.Picture
-
                     oCadEmpAval.Inclui(CodAvaliador, codEmpresa)
+
+                    Me.Grid1.CellPicture = Me.picOK.Picture
 
                     oAudit.CR_aNroModulo = HSIS.NroModulo
                     oAudit.CR_Registra("Avaliadores/Empresa/Inclui: " & CodAvaliador & "-" & codEmpresa & "-" & nomeEmpresa)
@@ -202,6 +204,11 @@ L0:
                 Grid1.Col = 0
             End If
         End With
+        Exit Sub
+
+L1:
+        Dim ErrNum As Short = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
     End Sub
 
 End Class

@@ -273,7 +273,7 @@ Public Class CadastrosPortalTests
     Public Sub EmpresasDoAvaliador_VinculaEDesvinculaConfirmando()
         LimpaTabelas("ADC_AVALIADOR", "ADC_AVALIADOR_EMPRESA")
         Executa("INSERT INTO ADC_AVALIADOR (CodAvaliador, NomeAvaliador, Usuario) VALUES (1, 'João Externo', 'JOAO')")
-        Dim iVinculos As Integer, iDesvinculo As Integer
+        Dim iVinculos As Integer, iDesvinculo As Integer, iMensagens As Integer, iRestantes As Integer, bMarcada As Boolean, sEscapou As String = ""
         Quando(Of f77CadAvaliadorAv)(
             Sub(f)
                 ClicaLinha(f.grGrid, Linha(f.grGrid, "0001"))
@@ -287,6 +287,16 @@ Public Class CadastrosPortalTests
                         DuploClique(e.Grid1)
                         Dialogos.Responde(DialogResult.Yes)
                         DuploClique(e.Grid1)
+                        iMensagens = Dialogos.Mensagens.Count
+                        iRestantes = CInt(Valor("SELECT COUNT(*) FROM ADC_AVALIADOR_EMPRESA"))
+                        ' Linked meanwhile from elsewhere: the insert's error is shown and the grid shows no link.
+                        Executa("INSERT INTO ADC_AVALIADOR_EMPRESA (CodAvaliador, CodEmpresa) VALUES (1, '001')")
+                        Try
+                            DuploClique(e.Grid1)
+                        Catch ex As Reflection.TargetInvocationException
+                            sEscapou = ex.InnerException.Message
+                        End Try
+                        bMarcada = e.Grid1.CellPicture Is e.picOK.Picture
                         ClicaBotao(e.CRTBAR1, "SAI")
                     End Sub)
                 f.cmdEmpresasVinc.PerformClick()
@@ -295,8 +305,11 @@ Public Class CadastrosPortalTests
         oMDI.mnuCadOpc(4).PerformClick()
         Verifica()
         Assert.Equal(1, iVinculos)
-        Assert.Equal(iDesvinculo + 2, Dialogos.Mensagens.Count)    ' unlinking asks each time
-        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM ADC_AVALIADOR_EMPRESA")))
+        Assert.Equal(iDesvinculo + 2, iMensagens)    ' unlinking asks each time
+        Assert.Equal(0, iRestantes)
+        Assert.Equal("", sEscapou)
+        Assert.StartsWith("Erro 15", Dialogos.Mensagens.Last())
+        Assert.False(bMarcada)
     End Sub
 
     <Fact>
