@@ -40,6 +40,7 @@ Friend Class f77TabulacaoGestaoCompCom
 		Dim i As Short
 		Dim bAltera As Boolean
 		Dim bRevisao As Boolean
+		Dim bTransacao As Boolean
 		On Error GoTo Trata_Erro
 
         Select Case button.Key
@@ -112,10 +113,15 @@ Friend Class f77TabulacaoGestaoCompCom
                     End If
                 End With
                 ' Saving deletes and then inserts, so it works whether or not a row already
-                ' exists. If Inclui raises an error, Exclui has already run.
+                ' exists. Both run in one transaction: if Inclui raises an error, the handler
+                ' undoes Exclui.
                 With o77CadTabulacaoGestaoCompet
+                    CR77LibLogin.HSIS.BDConexao.BeginTrans()
+                    bTransacao = True
                     .Exclui(o77TabulacaoGestaoCompetencia)
                     .Inclui(o77TabulacaoGestaoCompetencia)
+                    CR77LibLogin.HSIS.BDConexao.CommitTrans()
+                    bTransacao = False
                 End With
                 CRTBAR1.CR_ClicaBotao(crEnumTBBotoes.crTBBotExcluirNo)
             Case "CANCELA"
@@ -127,6 +133,7 @@ Trata_Fim:
 		Exit Sub
 		
 Trata_Erro: 
+		If bTransacao Then CR77LibLogin.HSIS.BDConexao.RollbackTrans()
 		D_DES.J_sExibeMsg(Err, "CRTBAR1_Clicado")
 		Resume Trata_Fim
 	End Sub

@@ -36,6 +36,7 @@ Partial Friend Class f77TabulacaoGestaoCompetencia
     Private Sub CRTBAR1_Clicado(ByVal button As VBLibrary.VB6Button) Handles CRTBAR1.Clicado
         Dim fFicGestaoSemestralSF As Boolean
         Dim fFicGestaoAnuallSF As Boolean
+        Dim bTransacao As Boolean
         On Error GoTo Erro_CRTBAR1_Clicado
         Select Case button.Key
             Case "SAI"
@@ -113,9 +114,14 @@ Partial Friend Class f77TabulacaoGestaoCompetencia
                 End With
                 With o77CadTabulacaoGestaoCompet
                     ' A save replaces the row: it is deleted by key, then inserted again. Inclui
-                    ' relies on Exclui having cleared that key first.
+                    ' relies on Exclui having cleared that key first, in one transaction that the
+                    ' handler undoes if Inclui raises.
+                    CR77LibLogin.HSIS.BDConexao.BeginTrans()
+                    bTransacao = True
                     .Exclui(o77TabulacaoGestaoCompetencia)
                     .Inclui(o77TabulacaoGestaoCompetencia)
+                    CR77LibLogin.HSIS.BDConexao.CommitTrans()
+                    bTransacao = False
                     ' Clicking Cancel clears the fields, resets the toolbar and reloads the grid
                     ' with the saved values.
                     CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.vbTBCancela)
@@ -133,6 +139,7 @@ Partial Friend Class f77TabulacaoGestaoCompetencia
 Fim:
         Exit Sub
 Erro_CRTBAR1_Clicado:
+        If bTransacao Then CR77LibLogin.HSIS.BDConexao.RollbackTrans()
         J_sExibeMsg(Err(), "CRTBAR1_Clicado")
         Resume Fim
     End Sub

@@ -1,7 +1,8 @@
 ' Stand-in for ADODB (Microsoft ActiveX Data Objects), which can't be had here. It hands the
 ' work on to MySqlConnector: a Connection runs SQL on the server, Execute and Command return
 ' the rows read into memory (so several recordsets can stay open on one connection), and a
-' keyset Recordset writes AddNew/Update back with parameterised INSERT/UPDATE statements.
+' keyset Recordset writes AddNew/Update back with parameterised INSERT/UPDATE statements; a
+' transaction is the server's own.
 
 Namespace ADODB
 
@@ -92,6 +93,20 @@ Namespace ADODB
             Execute = Executa(CommandText, Nothing, iAfetados)
             RecordsAffected = iAfetados
         End Function
+
+        ''' <summary>The server's own transaction: the statements up to CommitTrans are kept
+        ''' together, or undone by RollbackTrans.</summary>
+        Public Sub BeginTrans()
+            Execute("START TRANSACTION")
+        End Sub
+
+        Public Sub CommitTrans()
+            Execute("COMMIT")
+        End Sub
+
+        Public Sub RollbackTrans()
+            Execute("ROLLBACK")
+        End Sub
 
         Friend Function Executa(ByVal pSql As String, ByVal pParametros As IEnumerable(Of Parameter), ByRef pAfetados As Integer) As Recordset
             If mCnx Is Nothing Then Throw New ADOException("Operation is not allowed when the object is closed.", ADOException.ErroFechado)

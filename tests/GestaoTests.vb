@@ -285,6 +285,14 @@ Public Class GestaoTests
         Assert.True(fComp.Enabled)
         Assert.Equal("951:6.0000:9.0000:Cresci no semestre:Bom ano", Valor("SELECT CONCAT(CodAvaliador, ':', NotaSemestral, ':', NotaAnual, ':', SemComAvaliado, ':', AnoComAvaliador) FROM AVD_FICHA_GESTAO_TAB_COMP WHERE CodPessoa = 9501 AND Edicao = '2091' AND CodCompetencia = 941"))
         Assert.Empty(Dialogos.Mensagens)
+        ' A comment the insert can't take shows its error and leaves the stored row as it was.
+        ClicaDuplo(fComp.grGrid, 1)
+        fComp.cmdComentarios.PerformClick()
+        fCom = Aberto(Of f77TabulacaoGestaoCompCom)()
+        fCom.txtComentario(3).Text = "Bom ano [revisar]"
+        ClicaBotao(fCom.CRTBAR1, "SALVA")
+        Assert.Single(Dialogos.Mensagens)
+        Assert.Equal("Cresci no semestre:Bom ano", Valor("SELECT CONCAT(SemComAvaliado, ':', AnoComAvaliador) FROM AVD_FICHA_GESTAO_TAB_COMP WHERE CodPessoa = 9501 AND CodCompetencia = 941"))
     End Sub
 
     <Fact>
