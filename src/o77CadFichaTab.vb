@@ -641,6 +641,7 @@ Friend Class o77CadFichaTab
         lSql = lSql & ", CodAvaliado"
         lSql = lSql & ", CodAvaliador"
         lSql = lSql & ", CodConceitoSel"
+        lSql = lSql & ", CodConceitoSelConsensual"
         lSql = lSql & ", Nota"
         lSql = lSql & ", NotaConsensual"
         lSql = lSql & ", CodGPConceitoSel"
@@ -658,6 +659,7 @@ Friend Class o77CadFichaTab
             lSql = lSql & ",%" & .CodAvaliado
             lSql = lSql & ",%" & .CodAvaliador
             lSql = lSql & ", %" & .CodConceitoSel
+            lSql = lSql & ", %" & .CodConceitoSelConsensual
             lSql = lSql & ",#" & .Nota
             lSql = lSql & ",#" & .NotaConsensual
             lSql = lSql & ",$[" & .CodGPConceitoSel
@@ -914,7 +916,8 @@ Friend Class o77CadFichaTab
             lSql = lSql & "], CodGPConceitoSelConsensual =$[" & .CodGPConceitoSelConsensual
             lSql = lSql & "] "
             lSql = lSql & " WHERE "
-            lSql = lSql & " ChvIdentificacao = $[" & .ChvIdentificacao & "]"
+            lSql = lSql & " Edicao = $[" & .Edicao & "]"
+            lSql = lSql & " AND ChvIdentificacao = $[" & .ChvIdentificacao & "]"
             lSql = lSql & " AND TipoAvaliador = %" & .TipoAvaliador
             lSql = lSql & " AND CodAvaliado = %" & .CodAvaliado
             lSql = lSql & " AND CodCompetencia = $[" & .CodCompetencia & "]"
@@ -1123,9 +1126,9 @@ Friend Class o77CadFichaTab
         lSql = lSql & " ADC_PARAM_DET ON ( "
         lSql = lSql & " ADC_FICHA_TAB.ChvIdentificacao = ADC_PARAM_DET.ChvIdentificacao "
         lSql = lSql & " AND ADC_FICHA_TAB.CodCompetencia = ADC_PARAM_DET.CodCompetencia "
-        lSql = lSql & " AND ADC_FICHA_TAB.CodItemCompet = ADC_PARAM_DET.CodItemCompet ))"
+        lSql = lSql & " AND ADC_FICHA_TAB.CodItemCompet = ADC_PARAM_DET.CodItemCompet "
+        lSql = lSql & " AND ADC_PARAM_DET.CodEmpresa = $[" & CR77LibLogin.HSIS.CodEmpresa & "] ))"
         lSql = lSql & " WHERE ADC_FICHA_TAB.ChvIdentificacao = $[" & pFD.ChvIdentificacao & "]"
-        lSql = lSql & " AND ADC_PARAM_DET.CodEmpresa = $[" & CR77LibLogin.HSIS.CodEmpresa & "]"
         With CR77Lib.oSQL
             If .CR_Traduz(lSql, False) Then
                 'UPGRADE_WARNING: O arquivo de Configurações detectou um erro diferente de 0 em uma chamada de método lPerCol = mCnx.Execute(.CR_SQLGerado, , adCmdText + adExecuteNoRecords) ''

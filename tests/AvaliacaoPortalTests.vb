@@ -432,11 +432,14 @@ Public Class AvaliacaoPortalTests
         Assert.Contains("103        - Carla", sResumo)
         Assert.DoesNotContain("Davi", sResumo)
 
-        ' Generating again keeps the answers, unless the sheets are cleared first.
+        ' Generating again keeps the answers, unless the sheets are cleared first, and drops
+        ' those of a question taken out of the model.
         Executa("UPDATE ADC_FICHA_TAB SET Nota = 80")
+        Executa("DELETE FROM ADC_PARAM_DET WHERE CodCompetencia = 'C2'")
         Dialogos.Responde(DialogResult.No)
         g.cmdGeraFichas.PerformClick()
         Assert.Equal(80, CInt(Valor("SELECT MIN(Nota) FROM ADC_FICHA_TAB")))
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM ADC_FICHA_TAB WHERE CodCompetencia = 'C2'")))
         ' Answered sheets are in the portal general report (of the edition's tendency group).
         Executa("REPLACE INTO ADC_GRUPO_TENDENCIA_AVALIACAO (Codigo, Descricao) VALUES (1, 'Única')")
         Executa("REPLACE INTO ADC_TENDENCIA_AVALIACAO (CodGrupo, Codigo, Descricao) VALUES (1, 1, 'Boa')")
