@@ -145,11 +145,11 @@ Friend Class o77FichaItemCompetencia
         End Set
     End Property
 
-    Public Property CodAvaliador() As Short
+    Public Property CodAvaliador() As Integer
         Get
             CodAvaliador = mCodAvaliador
         End Get
-        Set(ByVal Value As Short)
+        Set(ByVal Value As Integer)
             mCodAvaliador = Value
         End Set
     End Property
