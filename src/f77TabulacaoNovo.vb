@@ -685,6 +685,8 @@ PROC_ERR:
                                         iAux = oItem.NotaAuto
                                 End Select
 
+                                ' An item without a score (no matching entry) shows none.
+                                cmbNota.ListIndex = -1
                                 For i = 0 To cmbNota.ListCount - 1
                                     If Val(cmbNota.List(i)) = iAux Then
                                         cmbNota.ListIndex = i

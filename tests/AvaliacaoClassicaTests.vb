@@ -443,12 +443,14 @@ Public Class AvaliacaoClassicaTests
     <Fact>
     Public Sub TabulacaoOutrosClientes_AvaliacaoDoGestorSemNota_CriticadaDepoisGravada()
         FichaGerada()
+        Executa("UPDATE AVD_FICHA_PESSOA SET NotaGestor = 3 WHERE CodItem = 2")
         Dim f As f77TabulacaoNovo = Programa.Abre(Programa.Inicia().mnuAvalOpc(6))
         Dialogos.Esquece()
         f.txtEdicao.Text = "2026"
         EscolheNivel(f.cmdCodNivel)
         f.cmbTipoAvaliacao.ListIndex = 1  ' Gestor
         Digita(f.CRMATR1, "txMatricula", "101")
+        ClicaLinha(f.msfGrid, 2)                ' scored 3, then the item without a score
         ClicaLinha(f.msfGrid, 1)
         ClicaBotao(f.CRTBAR1, "EDITA")
         f.txtCodAvaliador.Text = "7"
