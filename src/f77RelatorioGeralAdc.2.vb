@@ -377,6 +377,8 @@ Partial Friend Class f77RelatorioGeralAdc
             PesoTipoFichaEixoX = 0
             TotalEdicaoEixoX = 0
             TotalEdicaoEixoY = 0
+            pTiposFichasEixoX = ""
+            pTiposFichasEixoY = ""
 
             GerouRelatorio = True
 
@@ -407,9 +409,8 @@ Partial Friend Class f77RelatorioGeralAdc
                     Select Case RsSelTipoFichas.Fields("NroEixo").Value
                         Case 1
                             PesoTipoFichaEixoX = PesoTipoFichaEixoX + RsSelTipoFichas.Fields("PesoTotal").Value
-                            ' The ByRef axis lists are appended to, comma-terminated, for every
-                            ' person and are never cleared in this function. Whatever the caller
-                            ' passed in is kept as a prefix.
+                            ' The ByRef axis lists are appended to, comma-terminated, and start
+                            ' empty for each person.
                             pTiposFichasEixoX = pTiposFichasEixoX & RsSelTipoFichas.Fields("TipoFicha").Value & ","
                         Case 2
                             PesoTipoFichaEixoY = PesoTipoFichaEixoY + RsSelTipoFichas.Fields("PesoTotal").Value
@@ -1058,11 +1059,10 @@ Partial Friend Class f77RelatorioGeralAdc
                                 Ret = Ret + 1
                             End If
 
-                            ' This is a substring test on the accumulated X-axis list, so any
+                            ' This is a substring test on the person's X-axis list, so any
                             ' form-type code containing the digit 2 (e.g. "12,") takes this
-                            ' branch. For the first three columns the cell code is Ret +
-                            ' (QuadranteX - 1) * n; the other branch swaps the roles of the two
-                            ' axes.
+                            ' branch. The cell code is Ret + (QuadranteX - 1) * n; the other
+                            ' branch swaps the roles of the two axes.
                             If pTiposFichasEixoX.IndexOf("2") > -1 Then
 
                                 Select Case QuadranteX
@@ -1073,7 +1073,7 @@ Partial Friend Class f77RelatorioGeralAdc
                                     Case 3
                                         CodTendenciaFinalEixos = (Ret + (2 * RaizTend))
                                     Case 4
-                                        CodTendenciaFinalEixos = (Ret + RaizTend)
+                                        CodTendenciaFinalEixos = (Ret + (3 * RaizTend))
                                 End Select
 
                             Else
@@ -1086,7 +1086,7 @@ Partial Friend Class f77RelatorioGeralAdc
                                     Case 3
                                         CodTendenciaFinalEixos = (QuadranteX + (2 * RaizTend))
                                     Case 4
-                                        CodTendenciaFinalEixos = (QuadranteX + RaizTend)
+                                        CodTendenciaFinalEixos = (QuadranteX + (3 * RaizTend))
                                 End Select
 
                             End If

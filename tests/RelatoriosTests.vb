@@ -282,6 +282,22 @@ Public Class RelatoriosTests
         Assert.Equal("701", "" & Valor("SELECT GROUP_CONCAT(CodPessoa) FROM ADC_RESUMO_HEADER"))
         Assert.Equal("4 - Ótimo", Valor("SELECT TendenciaFinal FROM ADC_RESUMO_HEADER"))
         Assert.Equal("3 - Bom", Valor("SELECT TendenciaFinal FROM ADC_RESUMO_SUBHEADER WHERE TipoFicha = 2"))
+
+        ' Each person's axes are their own: Ana's competencies typed 12 don't swap the axes of
+        ' Bruno, whose 100 and 40 fall in the second column and first row: cell 2.
+        Executa("INSERT INTO ADC_TIPO_FICHAS (CodEmpresa, Edicao, TipoFicha, NomeAvaliacao, NroEixo, PesoTotal, TipoPeso, CodGrupoTendencias, UsaGrupoConceitos, DataIniTabulacao, DataFimTabulacao) VALUES ('001', '2024', 12, 'Competências 2', 1, 100, 1, 1, 1, '2024-01-01', '2024-12-31')")
+        Executa("UPDATE ADC_PARAM_DET SET TipoAvaliacao = 12 WHERE ChvIdentificacao = 'K1'")
+        Executa("INSERT INTO ADC_PARAM_DET (CodEmpresa, Edicao, ChvIdentificacao, CodCompetencia, CodItemCompet, TipoAvaliacao, CodPessoaAvaliado) VALUES ('001', '2024', 'K2M', 'C1', 'I1', 2, 702)")
+        Executa("INSERT INTO ADC_FICHA_TAB (Edicao, ChvIdentificacao, CodAvaliado, TipoAvaliador, CodCompetencia, CodItemCompet, CodAvaliador, Nota) VALUES ('2024', 'K2M', 702, 1, 'C1', 'I1', 801, 40)")
+        ClicaBotao(oForm.CRTBAR1, "IMPRIME")
+        Assert.Equal("2 - Regular", Valor("SELECT TendenciaFinal FROM ADC_RESUMO_HEADER WHERE CodPessoa = 702"))
+        ' Sixteen cells, bands of 25: Bruno's 100 and 80 fall in the fourth column and row, cell 16.
+        Executa("UPDATE ADC_FICHA_TAB SET Nota = 80 WHERE ChvIdentificacao = 'K2M'")
+        For i As Integer = 5 To 16
+            Executa("INSERT INTO ADC_TENDENCIA_AVALIACAO (CodGrupo, Codigo, Descricao) VALUES (1, ?, ?)", i, "Célula " & i)
+        Next
+        ClicaBotao(oForm.CRTBAR1, "IMPRIME")
+        Assert.Equal("16 - Célula 16", Valor("SELECT TendenciaFinal FROM ADC_RESUMO_HEADER WHERE CodPessoa = 702"))
     End Sub
 
     <Fact>
